@@ -1,0 +1,517 @@
+Partial Public Class frmMain
+    Inherits DevComponents.DotNetBar.Office2007RibbonForm
+
+    Private Sub EnumFeed(ByRef Filename As String)
+        If IO.File.Exists(Filename) Then
+            Dim Key As Short
+            Dim O As TreeNode
+            Dim FeedXML As String = LoadFileToString(Filename, False)
+            Kill(Filename)
+            If FeedXML.Length > 0 Then
+                Key = Val(GetToken(1, Filename, "enumfeed", ".txt"))
+
+                ' Does the xml need fixing?
+                FixWebText(FeedXML)
+                RewriteAtom(FeedXML)
+
+                ' Extract Title from the FeedXML
+                Dim Title As String = GetToken(1, FeedXML, "<title>", "</title>")
+                If Title.Length > 0 Then
+                    ' Now time to add the Title to the feed tree, only if is new feed.
+                    If FeedXML.Length > 0 Then
+                        If IsNewFeed(FeedURLs(Key)) Then
+                            If Not NodeExists(tvRSS, FeedURLs(Key)) Then
+                                O = tvRSS.Nodes.Add(FeedURLs(Key), Title)
+                                O.ImageIndex = 1
+                                O.SelectedImageIndex = 1
+                                O = Nothing
+                            End If
+                        End If
+                    End If
+                    GetHeadlines(FeedURLs(Key), FeedXML)
+                End If
+            End If
+        End If
+        BuildMyMelnoRexRSS()
+    End Sub
+
+    Public Sub BuildMyMelnoRexRSS()
+        Dim ParentNode As TreeNode
+        Dim ChildNode As TreeNode
+        Dim FeedHTML As System.Text.StringBuilder
+        Dim F As frmDocument
+        Dim i As Integer = 0
+
+        Dim Count2 As Integer = 0
+
+        FeedHTML = New System.Text.StringBuilder
+
+        If tvRSS.Nodes.Count = 0 Then Exit Sub
+
+        FindURL(F, "/home.htm")
+        If F Is Nothing Then FindURL(F, "http://www.headlines.example/home.htm")
+        If F Is Nothing Then Exit Sub
+
+        FeedHTML.Append("RSS Headlines from your subscribed feeds<br><small><i>&nbsp;&nbsp;")
+        FeedHTML.Append("&nbsp;&nbsp; (Click on the Feed's title to view more than the latest ")
+        FeedHTML.Append("5 headlines)</i></small><blockquote><blockquote>")
+
+        For i = 0 To tvRSS.Nodes.Count - 1
+            ParentNode = tvRSS.Nodes(i)
+            If ParentNode.Nodes.Count > 0 Then
+                Count2 = 0
+                FeedHTML.Append("</blockquote><h3><a target=")
+                FeedHTML.Append(Chr(34))
+                FeedHTML.Append("_blank")
+                FeedHTML.Append(Chr(34))
+                FeedHTML.Append(" href=")
+                FeedHTML.Append(Chr(34))
+                FeedHTML.Append(ParentNode.Name)
+                FeedHTML.Append(Chr(34))
+                FeedHTML.Append(">")
+                FeedHTML.Append(ParentNode.Text)
+                FeedHTML.Append("</a></h3><blockquote>")
+                Count2 = 0
+                For i2 = 0 To ParentNode.Nodes.Count - 1
+                    Count2 += 1
+                    If Count2 <= 5 Then
+                        ChildNode = ParentNode.Nodes(i2)
+                        FeedHTML.Append("<li><a target=")
+                        FeedHTML.Append(Chr(34))
+                        FeedHTML.Append("_blank")
+                        FeedHTML.Append(Chr(34))
+                        FeedHTML.Append(" href=")
+                        FeedHTML.Append(Chr(34))
+                        FeedHTML.Append(ChildNode.Name)
+                        FeedHTML.Append(Chr(34))
+                        FeedHTML.Append(">")
+                        FeedHTML.Append(ChildNode.Text)
+                        FeedHTML.Append("</a></li>")
+                    End If
+                Next
+            End If
+        Next
+
+        FeedHTML.Append("</blockquote></blockquote>")
+
+        ParentNode = Nothing
+        ChildNode = Nothing
+
+        F.wb.Document.All("divRSS").innerHTML = FeedHTML.ToString
+    End Sub
+
+    Private Function IsNewFeed(ByRef FeedURL As String) As Boolean
+        If InStr(1, RSSFeeds.ToString, FeedURL, 1) = 0 Then
+            RSSFeeds.Append(FeedURL)
+            RSSFeeds.Append(vbCrLf)
+            IsNewFeed = True
+        Else
+            IsNewFeed = False
+        End If
+    End Function
+
+    Private Sub FixWebText(ByRef Source As String)
+        Dim W1, W2
+        Dim W3 As Short
+        Dim Temp, Token As String
+        W1 = New Object() {"&apos;", "&amp;", "&quot;", "&lt;", "&gt;", "%20", "&#x2019;"}
+        W2 = New Object() {"'", "&", """", "", "", " ", "'"}
+
+        For W3 = 0 To UBound(W1)
+            If InStr(Source, W1(W3), 1) > 0 Then Source = Replace(Source, W1(W3), W2(W3), , , 1)
+        Next
+
+        Temp = Source
+        Do
+            Token = GetToken(1, Temp, "&#", ";")
+            Temp = Replace(Temp, "&#" & Token & ";", " ", , , 1)
+            If Val(Token) > 0 And Val(Token) < 256 Then
+                Source = Replace(Source, "&#" & Token & ";", Chr(Val(Token)), , , 1)
+            End If
+        Loop Until Token.Length = 0
+    End Sub
+
+    Private Function RewriteAtom(ByRef RSS As String) As Boolean
+        If InStr(1, RSS, "/atom/", 1) Then
+            RewriteAtom = True
+            RSS = Replace(RSS, " mode=" & Chr(34) & "escaped" & Chr(34), "", , , 1)
+            RSS = Replace(RSS, "feedburner:orig", "", , , 1)
+            RSS = Replace(RSS, " type=" & Chr(34) & "text/html" & Chr(34), "", , , 1)
+            RSS = Replace(RSS, " rel=" & Chr(34) & "alternate" & Chr(34), "", , , 1)
+            RSS = Replace(RSS, "<name>", "", , , 1)
+            RSS = Replace(RSS, "</name>", "", , , 1)
+            RSS = Replace(RSS, "<entry", "<item", , , 1)
+            RSS = Replace(RSS, "</entry>", "</item>", , , 1)
+            RSS = Replace(RSS, "issued>", "pubDate>", , , 1)
+            RSS = Replace(RSS, "<tagline", "<description", , , 1)
+            RSS = Replace(RSS, "tagline>", "description>", , , 1)
+            RSS = Replace(RSS, "<content", "<description", , , 1)
+            RSS = Replace(RSS, "content>", "description>", , , 1)
+            RSS = Replace(RSS, "feed>", "rss>", , , 1)
+        End If
+
+
+        If InStr(1, RSS, "<itunes", 1) Then
+            RSS = Replace(RSS, "<itunes:", "<", , , 1)
+            RSS = Replace(RSS, "</itunes:", "</", , , 1)
+        End If
+        RSS = Replace(RSS, "<![CDATA[", "", , , 1)
+        RSS = Replace(RSS, "]]>", "", , , vbBinaryCompare)
+        If InStr(1, RSS, "dc:", 1) Then
+            RSS = Replace(RSS, "dc:subject", "category", , , 1)
+            RSS = Replace(RSS, "dc:creator", "author", , , 1)
+            RSS = Replace(RSS, "dc:date", "pubDate", , , 1)
+        End If
+        RSS = Replace(RSS, "> - ", ">", , , vbBinaryCompare)
+
+        RSS = Replace(RSS, vbTab, " ", , , vbBinaryCompare)
+        RSS = Replace(RSS, vbCrLf, " ", , , vbBinaryCompare)
+
+    End Function
+
+    Public Function IsRSSXML(ByRef Source As String) As Boolean
+        Dim Temp As String
+        Temp = IncludesAnyArray(Strings.Left(Source, 5000), RealRSS)
+        IsRSSXML = (Temp.Length <> 0)
+
+    End Function
+
+    Public Function ConvertRSS2HTML(ByVal wb As AxSHDocVw.AxWebBrowser, ByVal RSS As String, ByVal FeedHTML As String, ByRef URL As String, ByRef LinkList As String) As String
+        Dim Items As String
+        Dim Item As String
+
+        Dim FeedTitle As String
+        Dim Category As String
+        Dim Author As String
+
+        Dim FeedLink As String
+
+        Dim FeedDescription As String
+
+        Dim FeedImageContainer As String
+
+        Dim EnClosureURL As String
+        Dim Run As String
+
+        Dim H As New System.Text.StringBuilder
+
+        Dim FeedCopyRight As String
+        Dim PubDate As String
+        Dim Name As String
+
+        Dim Result As String
+
+
+        ConvertRSS2HTML = ""
+
+        If wb IsNot Nothing Then
+            If InStr(RSS, "the xml page cannot be displayed", 1) > 0 Then
+                wb.Refresh()
+                Exit Function
+            End If
+        End If
+
+        If IsRSSXML(RSS) = False Then Exit Function
+
+        If InStr(RSS, "powered by FeedBurner", 1) > 0 Then Exit Function
+        If InStr(1, URL, "www.feedsfarm.com", 1) > 0 Then Exit Function
+        Dim IsAtom As Boolean = RewriteAtom(RSS)
+
+        Items = GetToken(1, RSS, "<item", "</rss>")
+        If Items.Length = 0 Then Items = GetToken(1, RSS, "<item", "</rdf:RDF>")
+        Items = "<item>" & Items
+
+        H.Append("<html><head>")
+
+        FeedTitle = Trim(GetToken(1, RSS, "<title>", "</title>"))
+        If FeedTitle.Length = 0 Then FeedTitle = URL
+
+        H.Append("<title>" & FeedTitle & "</title>")
+
+        Run = "addfeedtobookshelf " & URL & vbCrLf & "readbookshelf 0"
+        FeedTitle = CleanString(FeedTitle, Characters & " -")
+        SaveStringToFile(Run, AppPath & "\FeedScripts\" & FeedTitle & ".fmr", True)
+
+        Name = FeedTitle
+
+        H.Append("</head><body><h2>" & vbCrLf)
+
+        If IsAtom = False Then
+            ' Prepare Content if RSS1
+            ' Get the feed's image container (if any)
+            FeedImageContainer = GetToken(1, RSS, "<image>", "</image>")
+            If FeedImageContainer.Length > 0 Then
+                ' Get the feed's image link to the site
+                FeedLink = GetToken(1, FeedImageContainer, "<link>", "</link>")
+                ' Get the feed's image url
+                FeedImageContainer = Trim(GetToken(1, FeedImageContainer, "<url>", "</url>"))
+                ' Now render the image (if any)
+                If FeedLink.Length > 0 Then
+                    H.Append("<a href=")
+                    H.Append(FeedLink)
+                    H.Append(">")
+                End If
+                If FeedImageContainer.Length > 0 Then
+                    H.Append("<img src=")
+                    H.Append(FeedImageContainer)
+                    H.Append(">")
+                End If
+                If FeedLink.Length > 0 Then H.Append("</a><nbsp><nbsp><nbsp>")
+            End If
+        End If
+
+
+        If IsAtom = True Then
+            GetAtomLink(RSS, FeedLink)
+        Else
+            FeedLink = GetToken(1, RSS, "<link>", "</link>")
+        End If
+        If FeedLink.Length > 0 Then
+            H.Append("<a href=")
+            H.Append(FeedLink)
+            H.Append(">")
+        End If
+        H.Append(FeedTitle)
+        If FeedLink.Length > 0 Then H.Append("</a>")
+        H.Append("</h2><blockquote>")
+        H.Append(vbCrLf)
+
+
+        If IsFeedSubscribed(URL) = False Then
+            H.Append("<p id=""MelnoRexSubscribe"" url=""")
+            H.Append(URL)
+            H.Append("""><a href=""MelnoRexSubscribe"">Subscribe to this RSS Feed</a></p>")
+        End If
+
+        ' Get Description 
+        FeedDescription = Trim(GetToken(1, RSS, "<description", "</description>"))
+        If Strings.Left(FeedDescription, 1) = ">" Then FeedDescription = Strings.Right(FeedDescription, FeedDescription.Length - 1)
+        If FeedDescription <> FeedTitle Then
+            H.Append("<a href=")
+            H.Append(FeedLink)
+            H.Append(">")
+            H.Append(FeedDescription)
+            H.Append("</a></h2>")
+            H.Append(vbCrLf)
+        End If
+
+        FeedCopyRight = GetToken(1, RSS, "<copyright>", "</copyright>")
+        If FeedCopyRight.Length > 0 Then Result &= "<p><i>" & FeedCopyRight & vbCrLf
+
+
+        ' Get Pub date
+        PubDate = GetToken(1, RSS, "<pubDate>", "</pubDate>")
+        If PubDate.Length > 0 Then
+            If FeedCopyRight.Length > 0 Then Result &= " | "
+            Result &= PubDate & "</i></p>" & vbCrLf
+        End If
+
+        H.Append("<blockquote><oi>")
+        H.Append(vbCrLf)
+
+        Do
+            Item = GetToken(1, Items, "<item", "</item>")
+            If Item.Length > 0 Then
+
+                ' Get title
+                FeedTitle = Trim(GetToken(1, Item, "<title>", "</title>"))
+                If FeedTitle.Length = 0 Then
+                    FeedTitle = Trim(GetToken(1, Item, "<author>", "</author>"))
+                End If
+
+                ' Get Description
+                FeedDescription = Trim(GetToken(1, Item, "<content:encoded", "</content:encoded>"))
+                If FeedDescription.Length = 0 Then FeedDescription = Trim(GetToken(1, Item, "<description", "</description>"))
+                If Strings.Left(FeedDescription, 8) = "xml:base" Then GetToken(1, FeedDescription, "xml:base", ">")
+                FeedDescription = Trim(FeedDescription)
+                If Strings.Left(FeedDescription, 1) = ">" Then FeedDescription = Strings.Right(FeedDescription, FeedDescription.Length - 1)
+                FeedDescription = Trim(FeedDescription)
+                If Strings.Left(FeedDescription, 2) = "- " Then FeedDescription = Strings.Right(FeedDescription, FeedDescription.Length - 2)
+                FeedDescription = Trim(FeedDescription)
+                ' Get Pub date
+                PubDate = GetToken(1, Item, "<pubDate>", "</pubDate>")
+                ' Get Category
+                Category = GetToken(1, Item, "<category>", "</category>")
+
+
+                ' Get Author
+
+                Author = Trim(GetToken(1, Item, "<author>", "</author>"))
+
+                ' Get Link
+                FeedLink = ""
+                If IsAtom = True Then GetAtomLink(Item, FeedLink)
+                If FeedLink.Length = 0 Then
+                    FeedLink = GetToken(1, Item, "<guid", "</guid>")
+                    FeedLink = GetToken(1, Item, "<link>", "</link>")
+                    FeedLink = Replace(FeedLink, " - ", "", , , vbBinaryCompare)
+                    FeedLink = Trim(FeedLink)
+                End If
+
+                ' Set FeedTitle
+                If FeedTitle.Length = 0 Then
+                    FeedTitle = FeedDescription
+                    FeedDescription = ""
+                End If
+                If Category.Length > 0 Then FeedTitle = Category & ": " & FeedTitle
+
+                H.Append("<li><a href=")
+                H.Append(FeedLink)
+                H.Append("><b>")
+                H.Append(FeedTitle)
+                H.Append("</b></a><br><blockquote>")
+
+                FeedTitle = Replace(FeedTitle, "|", "", , , vbBinaryCompare)
+                FeedLink = Replace(FeedLink, "|", "", , , vbBinaryCompare)
+
+                EnClosureURL = IncludesAny(FeedTitle, "adv: |video: ")
+                If EnClosureURL.Length = 0 Then
+                    EnClosureURL = IncludesAny(FeedTitle, "photoessay")
+                    If EnClosureURL.Length = 0 Then
+                        LinkList = LinkList & "|" & FeedTitle & "|" & FeedLink
+                    End If
+                End If
+
+                ' Get Enclosure
+                EnClosureURL = GetToken(1, Item, "<enclosure url=", ".mp3")
+
+                ' Show Description, Pub Date, Author, Link Icon
+                If FeedDescription.Length > 0 Then
+                    H.Append(FeedDescription)
+                    H.Append(vbCrLf)
+                End If
+                If Author.Length > 0 Then
+                    H.Append("<br>by ")
+                    H.Append(Author)
+                End If
+
+                If PubDate.Length > 0 Then
+                    If FeedDescription.Length > 0 Then H.Append("<br>")
+                    H.Append(PubDate)
+                End If
+
+                If EnClosureURL.Length > 0 Then
+                    EnClosureURL = Replace(EnClosureURL, Chr(34), "", , , vbBinaryCompare)
+                    H.Append("<br><br><a href=")
+                    H.Append(EnClosureURL)
+                    H.Append(".mp3>Podcast</a>")
+                    H.Append(vbCrLf)
+                End If
+                H.Append("<br><nbsp></blockquote></li>")
+                H.Append(vbCrLf)
+            End If
+        Loop Until Item.Length = 0
+        RemoveLeftPipeline(LinkList)
+        LinkList = Replace(LinkList, "&amp;", "&", , , 1)
+
+        H.Append("</blockquote></oi>" & Result & vbCrLf & "</body></html>")
+        ConvertRSS2HTML = "{" & Name & "}" & H.ToString
+    End Function
+
+    Private Sub GetAtomLink(ByRef RSS As String, ByRef Result As String)
+        Dim Item As String
+        Item = GetToken(1, RSS, "<link", "/>")
+        Item = Replace(Item, "href=", "", , , 1)
+        Item = Replace(Item, Chr(34), "", , , vbBinaryCompare)
+        Item = Trim(Item)
+        Result = Item
+    End Sub
+
+    Private Sub GetDefaultTextFiles()
+        Dim Filename
+        Dim H As String
+
+        For Each Filename In Split("abbreviations.txt|blocked.txt|common.txt|dictionary.txt|lookup2.txt|range.txt|rss.txt|TypedURLs.txt|url.txt|NoFavIcon.txt", "|")
+            If IO.File.Exists(AppPath & "\" & Filename) = False Then
+                H = DownloadToString("http://www.headlines.example/txt/" & Filename)
+                If H.Length > 0 Then
+                    SaveStringToFile(H, AppPath & "\" & Filename, False)
+                End If
+            End If
+        Next
+    End Sub
+
+    Private Sub tmrRss_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrRss.Tick
+        With tmrRss
+            .Enabled = True
+            Select Case tmrRSSCount
+
+                Case -1
+                    .Enabled = False
+                    EnumFeeds()
+                    .Enabled = True
+
+                Case 30
+                    tmrRSSCount = 0
+                    EnumFeeds()
+            End Select
+            tmrRSSCount += 1
+        End With
+    End Sub
+
+    Private Function EnumFeeds() As Short
+        Dim i As Integer
+        Dim set_s_I As Integer
+        If SubscribedFeeds.Length = 0 Then Exit Function
+        Dim I_s As Object
+        Dim Feed
+
+        i = 0
+        set_s_I = -1
+
+        SubscribedFeeds = Replace(SubscribedFeeds, Chr(34), "", , , vbBinaryCompare)
+        SubscribedFeeds = Replace(SubscribedFeeds, vbCrLf & vbCrLf, vbCrLf, , , vbBinaryCompare)
+
+        I_s = Split(Replace(SubscribedFeeds, Chr(34), "", , , vbBinaryCompare), vbCrLf)
+
+        ReDim FeedURLs(UBound(I_s))
+
+        For Each Feed In I_s
+            If Unloading Then Exit Function
+            If Feed.Length > 0 Then
+
+                set_s_I += 1
+                GetFile(Feed & "", TempFolder & "\enumfeed" & set_s_I & ".txt")
+                FeedURLs(set_s_I) = Feed
+            End If
+
+        Next
+        EnumFeeds = set_s_I
+    End Function
+
+    Private Sub tvRSS_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvRSS.DoubleClick
+        If tvRSS.SelectedNode Is Nothing Then Exit Sub
+        If Not tvRSS.SelectedNode.ImageIndex = 1 Then CreateNewDocument(tvRSS.SelectedNode.Name, True)
+    End Sub
+
+    Private Sub bRSSUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bRSSUpdate.Click
+        EnumFeeds()
+    End Sub
+
+    Private Sub bRSSDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bRSSDelete.Click
+        If tvRSS.SelectedNode Is Nothing Then Exit Sub
+        DeleteFeed(tvRSS.SelectedNode.Name)
+    End Sub
+
+    Private Sub bRSSAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bRSSAdd.Click
+        Dim URL As String
+
+        If Curwin Is Nothing Then Exit Sub
+
+        If InStr(1, Curwin.wb.LocationURL, "xml", 1) <> 0 Or _
+            InStr(1, Curwin.wb.LocationURL, "rss", 1) <> 0 Then
+            URL = Curwin.wb.LocationURL
+        End If
+        URL = InputBox("Please enter the URL of the RSS feed.", "Add RSS Feed", URL)
+        If URL.Length > 0 Then AddFeed(URL)
+    End Sub
+
+    Public Sub AddFeed(ByVal URL As String)
+        If IsFeedSubscribed(URL) = True Then Exit Sub
+        SubscribedFeeds &= vbCrLf & URL
+        SaveStringToFile(SubscribedFeeds, AppPath & "\rss.txt", True)
+        If Not Loading Then EnumFeeds()
+    End Sub
+
+
+End Class
