@@ -23,5 +23,10 @@ namespace DataInter
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60030005)]
         bool SendData([In, Out, MarshalAs(UnmanagedType.BStr)] ref string Data, [In, Optional] bool BlockToSelf);
+        /// <summary>
+        /// How many controls, in any process, are connected to this control's channel, itself included.
+        /// </summary>
+        [DispId(0x60030006)]
+        int Receptors { [MethodImpl(MethodImplOptions.InternalCall)] get; }
     }
 }

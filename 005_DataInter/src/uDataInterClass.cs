@@ -21,5 +21,10 @@ namespace DataInter
         public virtual extern void Finish();
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60030005)]
         public virtual extern bool SendData([In, Out, MarshalAs(UnmanagedType.BStr)] ref string Data, [In, Optional] bool BlockToSelf);
+        [DispId(0x60030006)]
+        public virtual extern int Receptors { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern event __uDataInter_DataReceivedEventHandler DataReceived;
+        public virtual extern event __uDataInter_ReceptorConnectedEventHandler ReceptorConnected;
+        public virtual extern event __uDataInter_ReceptorDisconnectedEventHandler ReceptorDisconnected;
     }
 }
