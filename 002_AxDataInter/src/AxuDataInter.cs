@@ -12,7 +12,7 @@ namespace AxDataInter
     /// AxHost; OcxState and ISupportInitialize are kept for the designer code. The control is made with
     /// CreateObject("DataInter.uDataInter") and its events reach AxuDataInterEventMulticaster through the
     /// control's connection point for DataInter.__uDataInter; they are raised on the thread that owns
-    /// this control's window.
+    /// the window of the form it is on. Like the control, it shows nothing.
     /// </summary>
     public class AxuDataInter : Control, ISupportInitialize
     {
@@ -24,6 +24,7 @@ namespace AxDataInter
         {
             ocx = (DataInter._uDataInter)Microsoft.VisualBasic.Interaction.CreateObject("DataInter.uDataInter");
             CreateSink();
+            Visible = false;
         }
 
         public event __uDataInter_DataReceivedEventHandler DataReceived;
@@ -95,8 +96,9 @@ namespace AxDataInter
 
         private void OnUIThread(MethodInvoker raise)
         {
-            if (IsHandleCreated && InvokeRequired)
-                Invoke(raise);
+            Control owner = TopLevelControl ?? this;
+            if (owner.IsHandleCreated && owner.InvokeRequired)
+                owner.Invoke(raise);
             else
                 raise();
         }

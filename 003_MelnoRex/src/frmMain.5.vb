@@ -8,7 +8,7 @@ Partial Public Class frmMain
 #End Region
 
     'List contains pipelined list sorted by contents.
-    Private Sub SortList(ByRef Unsorted As String, ByRef Threshhold As Short, ByRef MaxWords As Short, ByRef Result As String)
+    Friend Sub SortList(ByRef Unsorted As String, ByRef Threshhold As Short, ByRef MaxWords As Short, ByRef Result As String)
 
         ' Unsorted is rewritten to the kept entries, highest count first, each wrapped as
         ' "|word=count|", and Result gets the words separated by spaces. Example:

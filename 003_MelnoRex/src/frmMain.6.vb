@@ -259,11 +259,11 @@ Partial Public Class frmMain
         Agent.Speak(VoiceHeader & AgentMap & "\mrk=3\")
     End Sub
 
-    Private Sub Voice_Bookmark(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal Bookmark As String, ByVal BookmarkId As Integer)
+    Private Sub Voice_Bookmark(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal Bookmark As String, ByVal BookmarkId As Integer) Handles Voice.Bookmark
         VoiceBookmark(BookmarkId)
     End Sub
 
-    Private Sub Voice_EndStream(ByVal StreamNumber As Integer, ByVal StreamPosition As Object)
+    Private Sub Voice_EndStream(ByVal StreamNumber As Integer, ByVal StreamPosition As Object) Handles Voice.EndStream
         If IsATT() Then
             If Reading() Then
                 ' A "skip" Tag consumes one end-of-stream event; otherwise the end of stream is

@@ -118,7 +118,7 @@ Partial Public Class frmMain
         W2 = New Object() {"'", "&", """", "", "", " ", "'"}
 
         For W3 = 0 To UBound(W1)
-            If InStr(Source, W1(W3), 1) > 0 Then Source = Replace(Source, W1(W3), W2(W3), , , 1)
+            If InStr(Source, W1(W3), CompareMethod.Text) > 0 Then Source = Replace(Source, W1(W3), W2(W3), , , 1)
         Next
 
         Temp = Source
@@ -205,7 +205,7 @@ Partial Public Class frmMain
         ConvertRSS2HTML = ""
 
         If wb IsNot Nothing Then
-            If InStr(RSS, "the xml page cannot be displayed", 1) > 0 Then
+            If InStr(RSS, "the xml page cannot be displayed", CompareMethod.Text) > 0 Then
                 wb.Refresh()
                 Exit Function
             End If
@@ -213,7 +213,7 @@ Partial Public Class frmMain
 
         If IsRSSXML(RSS) = False Then Exit Function
 
-        If InStr(RSS, "powered by FeedBurner", 1) > 0 Then Exit Function
+        If InStr(RSS, "powered by FeedBurner", CompareMethod.Text) > 0 Then Exit Function
         If InStr(1, URL, "www.feedsfarm.com", 1) > 0 Then Exit Function
         Dim IsAtom As Boolean = RewriteAtom(RSS)
 
