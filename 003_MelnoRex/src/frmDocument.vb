@@ -171,7 +171,7 @@ Public Class frmDocument
         FindRSS()
         FindNextURL()
         FillForms()
-        PrinterFriendlyURL = ""
+        If DocURL <> PrinterFriendlyURL Then PrinterFriendlyURL = ""
         ExcludePrinterFriendly = DocDomain.Length > 0 AndAlso InStr(1, frmMain.BadDomains, "|" & DocDomain, CompareMethod.Text) > 0
         If frmMain.chkImageAds.Checked Or frmMain.chkTextAds.Checked Then EliminateAds(Doc, 0, False)
         DocStatus = "complete"

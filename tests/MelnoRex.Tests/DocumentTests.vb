@@ -1,0 +1,189 @@
+Imports System.IO
+Imports MelnoRex
+Imports MSHTML
+
+''' <summary>The page window's jobs, on small pages the tests write, through frmMain as the program runs them.</summary>
+<Collection("Program")>
+Public Class DocumentTests
+    Implements IDisposable
+
+    Private ReadOnly Main As frmMain = ProgramFixture.Main
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "MelnoRexPages")
+
+    Public Sub New()
+        Directory.CreateDirectory(Folder)
+    End Sub
+
+    ' Writes a page and opens it as the program does, returning its window once it has loaded.
+    Private Function Open(ByVal Name As String, ByVal Html As String) As frmDocument
+        Dim Page As String = Path.Combine(Folder, Name)
+        File.WriteAllText(Page, Html)
+        Dim Doc As frmDocument = ProgramFixture.UI(Function() Main.CreateNewDocument(Page, True))
+        ProgramFixture.WaitFor(Function() Doc.DocStatus = "complete")
+        Return Doc
+    End Function
+
+    Private Shared Function Selected(ByVal Doc As frmDocument) As String
+        Return ProgramFixture.UI(Function() CType(Doc.Doc.selection.createRange(), IHTMLTxtRange).text)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ProgramFixture.UI(Sub()
+                              For Each Child As Form In Main.MdiChildren
+                                  Child.Close()
+                              Next
+                          End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpeningAPageGivesItsTitleURLAndTab()
+        Dim Doc = Open("open.htm", "<html><head><title>Open Me</title></head><body><p>Hello there.</p></body></html>")
+        Assert.Equal("Open Me", Doc.Title)
+        Assert.Equal("file://" & Path.Combine(Folder, "open.htm"), Doc.DocURL)
+        Assert.Same(Doc, Main.Curwin)
+        Assert.Equal("Open Me", ProgramFixture.UI(Function() Doc.bTab.Text))
+    End Sub
+
+    <Theory>
+    <InlineData(0)>
+    <InlineData(1)>
+    Public Sub ReadingSpeaksTheSentencesInOrderHighlightingEachAndSkipsAndStops(ByVal Voice As Integer)
+        ProgramFixture.UI(Sub() Main.cboVoices.SelectedIndex = Voice)
+        Dim Doc = Open("read.htm", "<html><head><title>Read</title></head><body><p>The first sentence is here. The second one follows it.</p><p>A third sentence ends the page.</p></body></html>")
+        Dim Spoken As New StringWriter
+        Dim Highlighted As New List(Of String)
+        Dim Output As TextWriter = Console.Out
+        Console.SetOut(TextWriter.Synchronized(Spoken))
+        Try
+            ProgramFixture.UI(Sub() ProgramFixture.Click(Main.bRead))
+            Do While ProgramFixture.UI(Function() Main.Reading())
+                Dim Text As String = Selected(Doc)
+                If Highlighted.Count = 0 OrElse Highlighted(Highlighted.Count - 1) <> Text Then Highlighted.Add(Text)
+                Threading.Thread.Sleep(5)
+            Loop
+        Finally
+            Console.SetOut(Output)
+        End Try
+        Dim Sentences = {"The first sentence is here.", "The second one follows it.", "A third sentence ends the page."}
+        Assert.Equal(Sentences, Highlighted)
+        Assert.Equal(String.Join(vbLf, Sentences) & vbLf, Spoken.ToString.Replace(vbCr, "").Replace(" " & vbLf, vbLf))
+        Assert.Equal("Start Reading", ProgramFixture.UI(Function() Main.bRead.Text))
+
+        ' Skipping leaves the first sentence for the second; the Read button stops it.
+        ProgramFixture.UI(Sub() ProgramFixture.Click(Main.bRead))
+        ProgramFixture.UI(Sub() ProgramFixture.Click(Main.bSkipSentence))
+        Assert.Equal(Sentences(1), Selected(Doc))
+        ProgramFixture.UI(Sub() ProgramFixture.Click(Main.bRead))
+        Assert.False(ProgramFixture.UI(Function() Main.Reading()))
+        Assert.False(ProgramFixture.UI(Function() Main.bRead.Checked))
+        ProgramFixture.UI(Sub() Main.cboVoices.SelectedIndex = 0)
+    End Sub
+
+    <Fact>
+    Public Sub LearningModesWalkThePageWordByWord()
+        Dim Doc = Open("learn.htm", "<html><head><title>Learn</title></head><body><p>Big dogs run. Cats nap.</p></body></html>")
+        ProgramFixture.UI(Sub()
+                              Main.cboMode.SelectedIndex = 1
+                              ProgramFixture.Click(Main.cboMode)
+                              ProgramFixture.Click(Main.bRead)
+                          End Sub)
+        Assert.Equal("Big", Selected(Doc))
+        Assert.Equal(3, NumWords)
+        ProgramFixture.UI(Sub() Main.LearnNextWord())
+        Assert.Equal("dogs", Selected(Doc))
+        ProgramFixture.UI(Sub()
+                              Main.StopReading("test")
+                              Main.cboMode.SelectedIndex = 0
+                          End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AFreeUserGetsThePurchasePageInsteadOfAdBlocking()
+        ProgramFixture.UI(Sub()
+                              Main.chkImageAds.Checked = True
+                              ProgramFixture.Click(Main.chkImageAds)
+                          End Sub)
+        Assert.False(ProgramFixture.UI(Function() Main.chkImageAds.Checked))
+        ProgramFixture.WaitFor(Function() Main.Curwin.DocURL = "http://www.product.example/purchase.html")
+    End Sub
+
+    <Fact>
+    Public Sub ASummaryKeepsTheTopSentencesAndRefreshBringsThePageBack()
+        Dim Doc = Open("summary.htm", "<html><head><title>Cats</title></head><body><p>Cats purr. Dogs bark at night. The cats and the cats sleep. The weather was mild.</p></body></html>")
+        ProgramFixture.UI(Sub() Main.scrSummaryLevel.Value = 25)
+        ProgramFixture.UI(Sub() ProgramFixture.Click(Main.bSummarize))
+        Assert.True(Doc.Summarized)
+        Assert.Equal("The cats and the cats sleep.", ProgramFixture.UI(Function() Doc.Doc.body.innerText.Trim))
+        ProgramFixture.UI(Sub() Doc.Refresh())
+        ProgramFixture.WaitFor(Function() Doc.DocStatus = "complete")
+        Assert.False(Doc.Summarized)
+        Assert.Contains("The weather was mild.", ProgramFixture.UI(Function() Doc.Doc.body.innerText))
+    End Sub
+
+    <Fact>
+    Public Sub APrinterFriendlyLinkIsFoundAndLoadedButNotForAnExcludedDomain()
+        File.WriteAllText(Path.Combine(Folder, "print.htm"), "<html><head><title>Printable</title></head><body><p>All of it.</p></body></html>")
+        Dim Doc = Open("story.htm", "<html><head><title>Story</title></head><body><p>Part of it.</p><a href=""print.htm"">Print this article</a> <a href=""comments.htm"">comments</a></body></html>")
+        ProgramFixture.UI(Sub() ProgramFixture.Click(Main.bLoadPF))
+        ProgramFixture.WaitFor(Function() Doc.Title = "Printable")
+        Assert.Equal("file://" & Path.Combine(Folder, "print.htm"), Doc.PrinterFriendlyURL)
+
+        Dim Excluded = Open("excluded.htm", "<html><head><title>Excluded</title></head><body><a href=""print.htm"">Printer friendly</a></body></html>")
+        ProgramFixture.UI(Sub() Excluded.ExcludePrinterFriendly = True)
+        Assert.False(ProgramFixture.UI(Function() Excluded.LoadPrinterFriendlyPage(False)))
+        Assert.Equal("", Excluded.PrinterFriendlyURL)
+    End Sub
+
+    <Fact>
+    Public Sub HighlightColoursEveryPlaceOfTheWords()
+        Dim Doc = Open("colour.htm", "<html><head><title>Colour</title></head><body><p>red fish, blue fish, red boat</p></body></html>")
+        ProgramFixture.UI(Sub()
+                              Main.cboSearchString2.ControlText = "red"
+                              ProgramFixture.Click(Main.bHighlight)
+                          End Sub)
+        Dim Colours As String = ProgramFixture.UI(Function()
+                                                      Dim Box = ProgramFixture.Shown(Of RichTextBox)(Doc.wb)(0)
+                                                      Dim Marks As String = ""
+                                                      For Each Word As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(Box.Text, "\w+")
+                                                          Box.Select(Word.Index, Word.Length)
+                                                          Marks &= If(Box.SelectionColor <> Box.ForeColor, Word.Value.ToUpper, Word.Value) & " "
+                                                      Next
+                                                      Return Marks.Trim
+                                                  End Function)
+        Assert.Equal("RED fish blue fish RED boat", Colours)
+    End Sub
+
+    <Fact>
+    Public Sub AnRSSPageIsShownAsHTMLAndItsLinkSubscribes()
+        Dim Feed As String = "http://www.feeds.example/rss/topstories.xml"
+        Dim Subscribed As String = SubscribedFeeds
+        SubscribedFeeds = ""
+        Try
+            Dim Doc As frmDocument = ProgramFixture.UI(Function() Main.CreateNewDocument(Feed, True))
+            ProgramFixture.WaitFor(Function() Doc.DocStatus = "complete")
+            Dim Link As IHTMLElement = ProgramFixture.UI(Function() CType(Doc.Doc, IHTMLDocument3).getElementById("MelnoRexSubscribe"))
+            Assert.NotNull(Link)
+            Assert.Equal(ProgramFixture.UI(Function() Doc.Doc.links.Cast(Of IHTMLElement).Count(Function(Item) Item.getAttribute("href") Like "*stories/story*")), 3)
+            ProgramFixture.UI(Sub() Doc.wb.Navigate("MelnoRexSubscribe"))
+            ProgramFixture.WaitFor(Function() IsFeedSubscribed(Feed))
+        Finally
+            SubscribedFeeds = Subscribed
+            SaveStringToFile(Subscribed, AppPath & "\rss.txt", True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WhatIsTypedInAFormIsSavedAndFilledBackNextTime()
+        Const Form As String = "<html><head><title>Form</title></head><body><input type=""text"" id=""city"" value=""""></body></html>"
+        Dim Doc = Open("form.htm", Form)
+        ProgramFixture.UI(Sub()
+                              ' The user types in the page's box and leaves it.
+                              Dim Box = ProgramFixture.Shown(Of TextBox)(Doc.wb)(0)
+                              Box.Text = "Springfield"
+                              GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Box, {EventArgs.Empty})
+                          End Sub)
+        Dim Again = Open("form.htm", Form)
+        Assert.Equal("Springfield", ProgramFixture.UI(Function() CType(CType(Again.Doc, IHTMLDocument3).getElementById("city"), IHTMLInputElement).value))
+    End Sub
+
+End Class
