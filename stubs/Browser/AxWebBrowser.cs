@@ -175,9 +175,17 @@ namespace AxSHDocVw
         {
         }
 
-        /// <summary>OLECMDID_ZOOM only: pvaIn 0 (smallest) to 4 (largest) sets the text size; null reads it into pvaOut.</summary>
+        /// <summary>
+        /// OLECMDID_ZOOM: pvaIn 0 (smallest) to 4 (largest) sets the text size; null reads it into pvaOut.
+        /// OLECMDID_PRINT: the print dialog, then the page's text on the printer chosen.
+        /// </summary>
         public void ExecWB(OLECMDID cmdID, OLECMDEXECOPT cmdexecopt, ref object pvaIn, ref object pvaOut)
         {
+            if (cmdID == OLECMDID.OLECMDID_PRINT)
+            {
+                Print();
+                return;
+            }
             if (cmdID != OLECMDID.OLECMDID_ZOOM)
             {
                 return;
@@ -193,6 +201,29 @@ namespace AxSHDocVw
             if (page != null)
             {
                 ShowPage(page);
+            }
+        }
+
+        private void Print()
+        {
+            using (var document = new System.Drawing.Printing.PrintDocument())
+            using (var dialog = new PrintDialog())
+            {
+                dialog.Document = document;
+                if (dialog.ShowDialog(this) != DialogResult.OK)
+                {
+                    return;
+                }
+                string rest = box.Text;
+                document.PrintPage += (sender, e) =>
+                {
+                    int chars, lines;
+                    e.Graphics.MeasureString(rest, box.Font, e.MarginBounds.Size, StringFormat.GenericDefault, out chars, out lines);
+                    e.Graphics.DrawString(rest.Substring(0, chars), box.Font, Brushes.Black, e.MarginBounds, StringFormat.GenericDefault);
+                    rest = rest.Substring(chars);
+                    e.HasMorePages = rest.Length > 0;
+                };
+                document.Print();
             }
         }
 

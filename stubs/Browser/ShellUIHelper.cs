@@ -17,11 +17,13 @@ namespace SHDocVw
 
     public enum OLECMDID
     {
+        OLECMDID_PRINT = 6,
         OLECMDID_ZOOM = 19
     }
 
     public enum OLECMDEXECOPT
     {
+        OLECMDEXECOPT_DODEFAULT = 0,
         OLECMDEXECOPT_DONTPROMPTUSER = 2
     }
 

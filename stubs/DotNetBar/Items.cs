@@ -334,10 +334,18 @@ namespace DevComponents.DotNetBar
             }
         }
 
+        // Text that is not one of the items leaves none selected, as typing it does.
         public override string Text
         {
             get { return combo.Text; }
-            set { combo.Text = value; }
+            set
+            {
+                if (combo.FindStringExact(value) < 0)
+                {
+                    combo.SelectedIndex = -1;
+                }
+                combo.Text = value;
+            }
         }
 
         // The text in the edit box.

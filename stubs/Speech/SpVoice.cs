@@ -120,6 +120,8 @@ namespace SpeechLib
             @"<\s*bookmark\s+mark\s*=\s*(?:""(?<mark>[^""]*)""|'(?<mark>[^']*)')\s*/?>|<[^>]*>",
             RegexOptions.IgnoreCase);
 
+        private readonly SpFileStream speakers = new SpFileStream();
+        private SpFileStream output;
         private readonly SpeechQueue queue;
         private readonly int uiThread;
         private int streams;
@@ -138,8 +140,17 @@ namespace SpeechLib
         public int Volume { get; set; } = 100;
         public SpObjectToken Voice { get; set; }
 
-        /// <summary>When set, Speak writes to this file instead of saying the text, and raises no event.</summary>
-        public SpFileStream AudioOutputStream { get; set; }
+        /// <summary>
+        /// The speakers unless a file is set: Speak then writes to the file instead of saying the
+        /// text, and raises no event. Setting null (or the speakers) goes back to the speakers.
+        /// </summary>
+        public SpFileStream AudioOutputStream
+        {
+            get { return output ?? speakers; }
+            set { output = value == speakers ? null : value; }
+        }
+
+        public bool AllowAudioOutputFormatChangesOnNextSet { get; set; } = true;
 
         public ISpeechObjectTokens GetVoices(string RequiredAttributes = "", string OptionalAttributes = "")
         {
@@ -184,9 +195,9 @@ namespace SpeechLib
             shown.Append(rest);
             words += CountWords(rest);
             string said = Regex.Replace(shown.ToString(), @"\s+", " ").Trim();
-            if (AudioOutputStream != null)
+            if (output != null)
             {
-                AudioOutputStream.WriteWords(CountWords(said));
+                output.WriteWords(CountWords(said));
                 return stream;
             }
             if (said.Length == 0 && steps.Count == 0)
