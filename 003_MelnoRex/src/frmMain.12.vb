@@ -103,6 +103,7 @@ Partial Public Class frmMain
             ' The old node is removed only after the insert, so nodeOver.Index is still valid when
             ' the copy is placed.
             CurBookNode.Remove()
+            SaveBookshelf()
         End If
     End Sub
 

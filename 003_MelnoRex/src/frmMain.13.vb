@@ -88,6 +88,7 @@ Partial Public Class frmMain
         ' The work that can wait until the window is up.
         tmrStartup.Enabled = False
         tmrRss.Enabled = True
+        tmrUsers.Enabled = True
         SetupFiles()
         UpgradeMelnoRex()
         HideSplashScreen()
