@@ -375,7 +375,7 @@ Partial Public Class frmMain
         'This subroutine loads the favorites list
         tvFavorites.Nodes.Clear()
         LoadSubFolders(Nothing, FavoritesPath)
-        tvFavorites.Nodes(FavoritesPath + "\Links").Expand()
+        tvFavorites.Nodes(Path.Combine(FavoritesPath, "Links")).Expand()
     End Sub
     Private Sub LoadSubFolders(ByVal mNode As TreeNode, ByVal mPath As String)
 

@@ -157,7 +157,7 @@ Partial Public Class frmMain
         Catch ex As Exception
         Finally
             fs = Nothing
-            sr = Nothing
+            If sr IsNot Nothing Then sr.Close()
             L = Nothing
         End Try
         Return str
