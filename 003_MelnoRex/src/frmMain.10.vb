@@ -235,6 +235,7 @@ Partial Public Class frmMain
         stringbuilder1.Append("</SELECT>")
         stringbuilder1.Append(vbCrLf)
 		If Misspelling.Length = 0 Then Misspelling = Word
+		temp = Misspelling
 		Phonemes = ""
 		If temp.Length > 0 Then
 			NumPhonemes = 0
