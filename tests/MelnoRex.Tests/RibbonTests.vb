@@ -1,0 +1,69 @@
+Imports MelnoRex
+
+<Collection("Program")>
+Public Class RibbonTests
+
+    Private ReadOnly Main As frmMain = ProgramFixture.Main
+    Private Const Story As String = "http://www.feeds.example/stories/story3.htm"
+
+    <Fact>
+    Public Sub ASearchOpensTheURLTheSitesTemplateMakesForTheTextTheHostOrTheType()
+        CloseAll()
+        ProgramFixture.UI(Sub() Main.CreateNewDocument(Story, True))
+        PageLoaded(Story)
+        ' "This site" searches the current host: the box is locked to it.
+        ProgramFixture.UI(Sub() Main.cboSearchSites.SelectedIndex = Main.cboSearchSites.Items.IndexOf("This site"))
+        Press(Main.cboSearchSites)
+        Assert.False(Main.cboSearchString.Enabled)
+        Press(Main.bSearchGo1)
+        PageLoaded("http://www.google.com/search?q=www.feeds.example+site:www.feeds.example")
+        ' Another type brings its own sites.
+        ProgramFixture.UI(Sub() Main.cboSearchTypes.SelectedItem = "Dictionary")
+        Assert.Equal({"Merriam-Webster", "Dictionary.com"}, ProgramFixture.UI(Function() Main.cboSearchSites2.Items.Cast(Of String).ToArray()))
+        ProgramFixture.UI(Sub() Main.cboSearchString2.Text = "colonel")
+        Press(Main.bSearchGo2)
+        PageLoaded("http://www.merriam-webster.com/dictionary/colonel")
+        CloseAll()
+        ProgramFixture.UI(Sub()
+                              Main.cboSearchTypes.SelectedItem = "Web"
+                              Main.cboSearchString.Items.Remove("This domain")
+                              Main.cboSearchString.Items.Remove("colonel")
+                              Main.cboSearchString2.Items.Remove("This domain")
+                              Main.cboSearchString2.Items.Remove("colonel")
+                          End Sub)
+        Assert.True(Main.cboSearchString.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub TheVoiceListSwitchesToTheSpeechVoiceChosenAndTheFormatListSetsItsAudio()
+        ProgramFixture.UI(Sub() Main.cboVoices.SelectedIndex = 2)
+        Press(Main.cboVoices)
+        Assert.Equal(Main.Voices(2), ProgramFixture.UI(Function() Main.Voice.Voice.GetDescription()))
+        ProgramFixture.UI(Sub() Main.cboFormat.SelectedIndex = 0)
+        Press(Main.cboFormat)
+        Assert.Equal(SpeechLib.SpeechAudioFormatType.SAFT8kHz8BitMono, ProgramFixture.UI(Function() Main.Voice.AudioOutputStream.Format.Type))
+        ProgramFixture.UI(Sub() Main.cboFormat.SelectedIndex = Main.cboFormat.Items.IndexOf("SAFT22kHz16BitMono"))
+        Press(Main.cboFormat)
+        ProgramFixture.UI(Sub() Main.cboVoices.SelectedIndex = 0)
+        Press(Main.cboVoices)
+    End Sub
+
+    <Fact>
+    Public Sub CopyPutsTheSelectedTextOnTheClipboardWhichOpensInANewTab()
+        Dim Page As frmDocument
+        CloseAll()
+        ProgramFixture.UI(Sub() Main.CreateNewDocument(Story, True))
+        Page = PageLoaded(Story)
+        ProgramFixture.UI(Sub()
+                              Dim Range As MSHTML.IHTMLTxtRange = CType(Page.Doc.body, MSHTML.IHTMLBodyElement).createTextRange()
+                              Range.findText("Fans filled the streets")
+                              Range.select()
+                          End Sub)
+        Press(Main.bCopy)
+        Press(Main.bClipboard)
+        ProgramFixture.WaitFor(Function() Pages().Any(Function(Doc) Doc.DocStatus = "complete" AndAlso Doc.Title = "Fans filled the streets"))
+        CloseAll()
+        ProgramFixture.UI(Sub() Clipboard.Clear())
+    End Sub
+
+End Class

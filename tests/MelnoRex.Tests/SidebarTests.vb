@@ -1,0 +1,48 @@
+Imports System.IO
+Imports MelnoRex
+
+<Collection("Program")>
+Public Class SidebarTests
+
+    Private ReadOnly Main As frmMain = ProgramFixture.Main
+    Private Const Story As String = "http://www.feeds.example/stories/story2.htm"
+
+    <Fact>
+    Public Sub AGroupMadeOfTheOpenPagesIsListedAndOpensThemOnDoubleClick()
+        Dim Group As String = Path.Combine(AppPath, "Test Group.fmg")
+        CloseAll()
+        ProgramFixture.UI(Sub() Main.CreateNewDocument(Story, True))
+        PageLoaded(Story)
+        ' bGroupCreate's dialog gives SaveFile the group's file.
+        Run("SaveFile", Group, CShort(1))
+        Assert.Equal("open " & Story & vbCrLf, File.ReadAllText(Group))
+        CloseAll()
+        ProgramFixture.UI(Sub() Main.tvGroups.SelectedNode = Main.tvGroups.Nodes("Test Group.fmg"))
+        Assert.Equal("Test Group", ProgramFixture.UI(Function() Main.tvGroups.SelectedNode.Text))
+        Raise(Main.tvGroups, "OnDoubleClick", EventArgs.Empty)
+        PageLoaded(Story)
+        CloseAll()
+        File.Delete(Group)
+        ProgramFixture.UI(Sub() Main.EnumGroups())
+    End Sub
+
+    <Fact>
+    Public Sub AFavoriteRenamedInTheTreeIsRenamedOnDiskAndOpensOnDoubleClick()
+        Dim Favorite As String = Path.Combine(FavoritesPath, "Test Favorite.url")
+        CreateHyperlink(Favorite, Story)
+        Press(Main.bFavorites)
+        Run("LoadFavorites")
+        Dim Node As TreeNode = ProgramFixture.UI(Function() Main.tvFavorites.Nodes.Cast(Of TreeNode).First(Function(N) N.Text = "Test Favorite"))
+        ProgramFixture.UI(Sub() Main.tvFavorites.SelectedNode = Node)
+        Raise(Main.tvFavorites, "OnAfterLabelEdit", New NodeLabelEditEventArgs(Node, "Renamed Favorite"))
+        Assert.False(File.Exists(Favorite))
+        Node = ProgramFixture.UI(Function() Main.tvFavorites.Nodes.Cast(Of TreeNode).First(Function(N) N.Text = "Renamed Favorite"))
+        ProgramFixture.UI(Sub() Main.tvFavorites.SelectedNode = Node)
+        Raise(Main.tvFavorites, "OnDoubleClick", EventArgs.Empty)
+        PageLoaded(Story)
+        CloseAll()
+        Press(Main.bFavoriteDelete)
+        Assert.False(File.Exists(Path.Combine(FavoritesPath, "Renamed Favorite.url")))
+    End Sub
+
+End Class

@@ -1,0 +1,50 @@
+Imports System.Reflection
+Imports MelnoRex
+
+''' <summary>
+''' What a user does to the running program, on its thread: clicks a ribbon item, raises a control's
+''' event, or calls a member of frmMain that a button's dialog would reach. Also closes what a test
+''' opened.
+''' </summary>
+Friend Module UserActions
+
+    Private Const Any As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>Clicks a ribbon item: its Click runs the handlers joined to it.</summary>
+    Public Sub Press(ByVal Item As DevComponents.DotNetBar.BaseItem)
+        ProgramFixture.UI(Sub() GetType(DevComponents.DotNetBar.BaseItem).GetMethod("RaiseClick", Any).Invoke(Item, Nothing))
+    End Sub
+
+    ''' <summary>Raises a control's event through its On... method, e.g. Raise(tree, "OnDoubleClick", EventArgs.Empty).</summary>
+    Public Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal e As EventArgs)
+        ProgramFixture.UI(Sub() Target.GetType().GetMethod(Method, Any).Invoke(Target, New Object() {e}))
+    End Sub
+
+    ''' <summary>Calls a member of frmMain by name, private ones too.</summary>
+    Public Sub Run(ByVal Name As String, ByVal ParamArray Arguments() As Object)
+        ProgramFixture.UI(Sub() GetType(frmMain).GetMethod(Name, Any).Invoke(ProgramFixture.Main, Arguments))
+    End Sub
+
+    ''' <summary>The page windows open now.</summary>
+    Public Function Pages() As frmDocument()
+        Return ProgramFixture.UI(Function() ProgramFixture.Main.MdiChildren.OfType(Of frmDocument).ToArray())
+    End Function
+
+    ''' <summary>Waits for a window whose InitialURL is URL to have loaded, and returns it.</summary>
+    Public Function PageLoaded(ByVal URL As String) As frmDocument
+        ProgramFixture.WaitFor(Function() Pages().Any(Function(Doc) Doc.InitialURL = URL AndAlso Doc.DocStatus = "complete"))
+        Return Pages().First(Function(Doc) Doc.InitialURL = URL)
+    End Function
+
+    ''' <summary>Stops reading and closes every page window.</summary>
+    Public Sub CloseAll()
+        ProgramFixture.UI(Sub()
+                              If ProgramFixture.Main.Reading() Then ProgramFixture.Main.StopReading("test")
+                              For Each Doc As frmDocument In Pages()
+                                  Doc.Close()
+                              Next
+                          End Sub)
+        ProgramFixture.WaitFor(Function() Pages().Length = 0)
+    End Sub
+
+End Module
