@@ -235,6 +235,7 @@ Partial Public Class frmMain
         stringbuilder1.Append("</SELECT>")
         stringbuilder1.Append(vbCrLf)
 		If Misspelling.Length = 0 Then Misspelling = Word
+		temp = Misspelling
 		Phonemes = ""
 		If temp.Length > 0 Then
 			NumPhonemes = 0
@@ -375,7 +376,7 @@ Partial Public Class frmMain
         'This subroutine loads the favorites list
         tvFavorites.Nodes.Clear()
         LoadSubFolders(Nothing, FavoritesPath)
-        tvFavorites.Nodes(FavoritesPath + "\Links").Expand()
+        tvFavorites.Nodes(Path.Combine(FavoritesPath, "Links")).Expand()
     End Sub
     Private Sub LoadSubFolders(ByVal mNode As TreeNode, ByVal mPath As String)
 
