@@ -27,6 +27,8 @@ Partial Public Class frmMain
         End If
         CreatingNewDocument = False
         NewDoc.NavigateTo(URL)
+        ' A page open twice loses one of its windows, once it has loaded.
+        tmrDuplicateWindows.Enabled = True
         Return NewDoc
     End Function
 

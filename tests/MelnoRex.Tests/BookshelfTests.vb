@@ -34,6 +34,7 @@ Public Class BookshelfTests
         File.Delete(Script)
 
         ' A page read is taken off and kept in the read list, which bClear empties.
+        Press(Main.bClear)
         Run("RemoveBook", One)
         Assert.Equal(One & vbCrLf, File.ReadAllText(Path.Combine(AppPath, "UnloadedBookshelfPages.txt")))
         Press(Main.bClear)

@@ -28,11 +28,7 @@ Public Class DocumentTests
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ProgramFixture.UI(Sub()
-                              For Each Child As Form In Main.MdiChildren
-                                  Child.Close()
-                              Next
-                          End Sub)
+        CloseAll()
     End Sub
 
     <Fact>
@@ -55,7 +51,7 @@ Public Class DocumentTests
         Dim Output As TextWriter = Console.Out
         Console.SetOut(TextWriter.Synchronized(Spoken))
         Try
-            ProgramFixture.UI(Sub() ProgramFixture.Click(Main.bRead))
+            Press(Main.bRead)
             Do While ProgramFixture.UI(Function() Main.Reading())
                 Dim Text As String = Selected(Doc)
                 If Highlighted.Count = 0 OrElse Highlighted(Highlighted.Count - 1) <> Text Then Highlighted.Add(Text)
@@ -70,10 +66,12 @@ Public Class DocumentTests
         Assert.Equal("Start Reading", ProgramFixture.UI(Function() Main.bRead.Text))
 
         ' Skipping leaves the first sentence for the second; the Read button stops it.
-        ProgramFixture.UI(Sub() ProgramFixture.Click(Main.bRead))
-        ProgramFixture.UI(Sub() ProgramFixture.Click(Main.bSkipSentence))
+        ProgramFixture.UI(Sub()
+                              Press(Main.bRead)
+                              Press(Main.bSkipSentence)
+                          End Sub)
         Assert.Equal(Sentences(1), Selected(Doc))
-        ProgramFixture.UI(Sub() ProgramFixture.Click(Main.bRead))
+        Press(Main.bRead)
         Assert.False(ProgramFixture.UI(Function() Main.Reading()))
         Assert.False(ProgramFixture.UI(Function() Main.bRead.Checked))
         ProgramFixture.UI(Sub() Main.cboVoices.SelectedIndex = 0)
@@ -84,8 +82,8 @@ Public Class DocumentTests
         Dim Doc = Open("learn.htm", "<html><head><title>Learn</title></head><body><p>Big dogs run. Cats nap.</p></body></html>")
         ProgramFixture.UI(Sub()
                               Main.cboMode.SelectedIndex = 1
-                              ProgramFixture.Click(Main.cboMode)
-                              ProgramFixture.Click(Main.bRead)
+                              Press(Main.cboMode)
+                              Press(Main.bRead)
                           End Sub)
         Assert.Equal("Big", Selected(Doc))
         Assert.Equal(3, NumWords)
@@ -101,7 +99,7 @@ Public Class DocumentTests
     Public Sub AFreeUserGetsThePurchasePageInsteadOfAdBlocking()
         ProgramFixture.UI(Sub()
                               Main.chkImageAds.Checked = True
-                              ProgramFixture.Click(Main.chkImageAds)
+                              Press(Main.chkImageAds)
                           End Sub)
         Assert.False(ProgramFixture.UI(Function() Main.chkImageAds.Checked))
         ProgramFixture.WaitFor(Function() Main.Curwin.DocURL = "http://www.product.example/purchase.html")
@@ -111,7 +109,7 @@ Public Class DocumentTests
     Public Sub ASummaryKeepsTheTopSentencesAndRefreshBringsThePageBack()
         Dim Doc = Open("summary.htm", "<html><head><title>Cats</title></head><body><p>Cats purr. Dogs bark at night. The cats and the cats sleep. The weather was mild.</p></body></html>")
         ProgramFixture.UI(Sub() Main.scrSummaryLevel.Value = 25)
-        ProgramFixture.UI(Sub() ProgramFixture.Click(Main.bSummarize))
+        Press(Main.bSummarize)
         Assert.True(Doc.Summarized)
         Assert.Equal("The cats and the cats sleep.", ProgramFixture.UI(Function() Doc.Doc.body.innerText.Trim))
         ProgramFixture.UI(Sub() Doc.Refresh())
@@ -124,7 +122,7 @@ Public Class DocumentTests
     Public Sub APrinterFriendlyLinkIsFoundAndLoadedButNotForAnExcludedDomain()
         File.WriteAllText(Path.Combine(Folder, "print.htm"), "<html><head><title>Printable</title></head><body><p>All of it.</p></body></html>")
         Dim Doc = Open("story.htm", "<html><head><title>Story</title></head><body><p>Part of it.</p><a href=""print.htm"">Print this article</a> <a href=""comments.htm"">comments</a></body></html>")
-        ProgramFixture.UI(Sub() ProgramFixture.Click(Main.bLoadPF))
+        Press(Main.bLoadPF)
         ProgramFixture.WaitFor(Function() Doc.Title = "Printable")
         Assert.Equal("file://" & Path.Combine(Folder, "print.htm"), Doc.PrinterFriendlyURL)
 
@@ -139,10 +137,10 @@ Public Class DocumentTests
         Dim Doc = Open("colour.htm", "<html><head><title>Colour</title></head><body><p>red fish, blue fish, red boat</p></body></html>")
         ProgramFixture.UI(Sub()
                               Main.cboSearchString2.ControlText = "red"
-                              ProgramFixture.Click(Main.bHighlight)
+                              Press(Main.bHighlight)
                           End Sub)
         Dim Colours As String = ProgramFixture.UI(Function()
-                                                      Dim Box = ProgramFixture.Shown(Of RichTextBox)(Doc.wb)(0)
+                                                      Dim Box = Shown(Of RichTextBox)(Doc.wb)(0)
                                                       Dim Marks As String = ""
                                                       For Each Word As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(Box.Text, "\w+")
                                                           Box.Select(Word.Index, Word.Length)
@@ -151,6 +149,47 @@ Public Class DocumentTests
                                                       Return Marks.Trim
                                                   End Function)
         Assert.Equal("RED fish blue fish RED boat", Colours)
+    End Sub
+
+    <Fact>
+    Public Sub TheLinksOfTheSelectionGoOnTheBookshelfOrElseThePage()
+        Dim Doc = Open("links.htm", "<html><head><title>Links</title></head><body><p>See <a href=""http://www.feeds.example/stories/story1.htm"">one</a> and <a href=""http://www.feeds.example/stories/story2.htm"">two</a>.</p><p><a href=""http://www.feeds.example/stories/story3.htm"">three</a></p></body></html>")
+        ProgramFixture.UI(Sub()
+                              Dim Range = CType(CType(Doc.Doc.body, IHTMLBodyElement).createTextRange(), IHTMLTxtRange)
+                              Range.findText("See one and two.")
+                              Range.select()
+                              Press(Main.bBookshelfAdd)
+                          End Sub)
+        Assert.Equal({"http://www.feeds.example/stories/story1.htm", "http://www.feeds.example/stories/story2.htm"}, ProgramFixture.UI(Function() Main.tvBookshelf.Nodes.Cast(Of TreeNode).Select(Function(Node) Node.Name).ToArray))
+        ProgramFixture.UI(Sub()
+                              Main.tvBookshelf.Nodes.Clear()
+                              Doc.Doc.selection.empty()
+                              Press(Main.bBookshelfAdd)
+                          End Sub)
+        Assert.Equal("Links", ProgramFixture.UI(Function() Main.tvBookshelf.Nodes(0).Text))
+        ProgramFixture.UI(Sub()
+                              Main.tvBookshelf.Nodes.Clear()
+                              Main.SaveBookshelf()
+                          End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AtTheEndOfAPageReadingGoesOnWithTheNextPageOfTheBookshelf()
+        Dim Doc = Open("first.htm", "<html><head><title>First</title></head><body><p>Only this.</p></body></html>")
+        ProgramFixture.UI(Sub()
+                              Main.tvBookshelf.Nodes.Clear()
+                              Main.AddToBookshelf("First", Doc.DocURL, True)
+                              Main.AddToBookshelf("Rain expected this weekend", "http://www.feeds.example/stories/story2.htm", True)
+                              Press(Main.bRead)
+                          End Sub)
+        ProgramFixture.WaitFor(Function() Main.Reading() AndAlso Main.ReadWin.DocURL = "http://www.feeds.example/stories/story2.htm")
+        Assert.Equal({"http://www.feeds.example/stories/story2.htm"}, ProgramFixture.UI(Function() Main.tvBookshelf.Nodes.Cast(Of TreeNode).Select(Function(Node) Node.Name).ToArray))
+        Assert.True(Doc.IsDisposed)
+        ProgramFixture.UI(Sub()
+                              Main.StopReading("test")
+                              Main.tvBookshelf.Nodes.Clear()
+                              Main.SaveBookshelf()
+                          End Sub)
     End Sub
 
     <Fact>
@@ -178,7 +217,7 @@ Public Class DocumentTests
         Dim Doc = Open("form.htm", Form)
         ProgramFixture.UI(Sub()
                               ' The user types in the page's box and leaves it.
-                              Dim Box = ProgramFixture.Shown(Of TextBox)(Doc.wb)(0)
+                              Dim Box = Shown(Of TextBox)(Doc.wb)(0)
                               Box.Text = "Springfield"
                               GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Box, {EventArgs.Empty})
                           End Sub)

@@ -58,21 +58,6 @@ Public Class ProgramFixture
         Main.Invoke(Work)
     End Sub
 
-    ''' <summary>Clicks a ribbon or sidebar item as the user does (on the program's thread).</summary>
-    Public Shared Sub Click(ByVal Item As DevComponents.DotNetBar.BaseItem)
-        GetType(DevComponents.DotNetBar.BaseItem).GetMethod("RaiseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Item, Nothing)
-    End Sub
-
-    ''' <summary>The controls a page window shows, at every depth.</summary>
-    Public Shared Function Shown(Of T As Control)(ByVal Parent As Control) As List(Of T)
-        Dim Found As New List(Of T)
-        For Each Child As Control In Parent.Controls
-            If TypeOf Child Is T Then Found.Add(CType(Child, T))
-            Found.AddRange(Shown(Of T)(Child))
-        Next
-        Return Found
-    End Function
-
     ''' <summary>Waits, while the program runs, until Condition holds on its thread.</summary>
     Public Shared Sub WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Integer = 20)
         Dim Until As Date = Now.AddSeconds(Seconds)

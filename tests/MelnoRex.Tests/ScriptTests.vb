@@ -12,6 +12,7 @@ Public Class ScriptTests
     <Fact>
     Public Sub OpenAddfeedtobookshelfAndReadbookshelfRunAndOtherLinesArePassedOver()
         CloseAll()
+        ProgramFixture.UI(Sub() Main.tvBookshelf.Nodes.Clear())
         ProgramFixture.UI(Sub() Main.ExecScript("frobnicate now" & vbCrLf & "open " & Home & vbCrLf & "addfeedtobookshelf " & Feed))
         PageLoaded(Home)
         Assert.Single(Pages())

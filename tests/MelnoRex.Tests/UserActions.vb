@@ -36,6 +36,16 @@ Friend Module UserActions
         Return Pages().First(Function(Doc) Doc.InitialURL = URL)
     End Function
 
+    ''' <summary>The controls a page window shows, at every depth.</summary>
+    Public Function Shown(Of T As Control)(ByVal Parent As Control) As List(Of T)
+        Dim Found As New List(Of T)
+        For Each Child As Control In Parent.Controls
+            If TypeOf Child Is T Then Found.Add(CType(Child, T))
+            Found.AddRange(Shown(Of T)(Child))
+        Next
+        Return Found
+    End Function
+
     ''' <summary>Stops reading and closes every page window.</summary>
     Public Sub CloseAll()
         ProgramFixture.UI(Sub()
