@@ -1144,7 +1144,7 @@ Partial Module Functions
         LoadFilePipelineStringArray(BlankText, Source, vbCrLf)
 
 
-        Source = LoadFileToString(AppPath & "\RANGE.TXT", False)
+        Source = LoadFileToString(AppPath & "\range.txt", False)
         ' "##year##" becomes the current year and "##169##" becomes the character with code 169.
         ' Tabs then split items like line breaks.
         Source = Replace(Source, "##year##", Year(Now), 1, -1, CompareMethod.Text)
@@ -1169,7 +1169,7 @@ Partial Module Functions
         ' Lowered here because IncludesAnyArray compares only against a lowered Source.
         LoadFilePipelineStringArray(NoSave, LCase("search|keyword|mm|dd|yy|Same as pick-up|Enter city, point of interest or airport...|Enter your name|Enter the url|City, State, ZIP Code or ICAO|Enter city or US zip|[ Your Destination or Travel Interest ]|Enter City|E-mail|Name|Zip/Postal|City|Enter City|Enter ZIP/City|[Use current map view]|Enter destination|Enter Zip|enter e-mail|Zip/Postal|your password|Enter ZIP/City|Enter Last Name|Loading|Find a tech job|City or suburb|When do you want to travel?|Going to|Car Class|Pick up location|Destination City|Going to|Departing from"), "|")
 
-        NoFavIcon = LoadFileToString(AppPath & "\NoFavIcon.TXT", True)
+        NoFavIcon = LoadFileToString(AppPath & "\NoFavIcon.txt", True)
 
         'preset the known bad titles, so they can be deleted from Favorites, and otherwise removed from reading
         ' Used only in ClsmsiE

@@ -157,8 +157,9 @@ Public Class frmDocument
     End Sub
 
     Private Sub wb_NewWindow3(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_NewWindow3Event) Handles wb.NewWindow3
-        ' Links that open a window get a tab of their own.
+        ' Links that open a window get a tab of their own, unless the window is a blocked popup.
         e.cancel = True
+        If frmMain.chkBlockPopups.Checked AndAlso GetDomain(e.bstrUrl).Length > 0 AndAlso InStr(1, Blocked, GetDomain(e.bstrUrl), CompareMethod.Text) > 0 Then Exit Sub
         frmMain.CreateNewDocument(e.bstrUrl, True)
     End Sub
 
@@ -175,6 +176,7 @@ Public Class frmDocument
         ExcludePrinterFriendly = DocDomain.Length > 0 AndAlso InStr(1, frmMain.BadDomains, "|" & DocDomain, CompareMethod.Text) > 0
         If frmMain.chkImageAds.Checked Or frmMain.chkTextAds.Checked Then EliminateAds(Doc, 0, False)
         DocStatus = "complete"
+        If InStr(DocURL, "/home.htm", CompareMethod.Text) > 0 Then frmMain.BuildMyMelnoRexRSS()
         If frmMain.IsCurWin(Me) Then ShowFeeds()
         If ReadAfterPrinterFriendly Then
             ReadAfterPrinterFriendly = False

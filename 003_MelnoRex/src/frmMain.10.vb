@@ -398,7 +398,7 @@ Partial Public Class frmMain
             For Each sPath As String In temp
                 My.Application.DoEvents()
                 NewNode = New TreeNode
-                Dim tArr() As String = Split(sPath, "\", , CompareMethod.Text)
+                Dim tArr() As String = Split(sPath, IO.Path.DirectorySeparatorChar, , CompareMethod.Text)
                 ptr = UBound(tArr)
                 With NewNode
                     .ImageIndex = 1

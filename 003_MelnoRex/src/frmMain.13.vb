@@ -77,6 +77,8 @@ Partial Public Class frmMain
         SetTheme(Theme)
         LoadBookshelf()
 
+        ' The user report page loads in the background, not over the pages.
+        wbUsers.Visible = False
         ' Only now may a second start reach this copy.
         uDataInter1.Connect(1)
         Loading = False

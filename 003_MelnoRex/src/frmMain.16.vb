@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class frmMain
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
-    ''' <summary>The home page; BuildMyMelnoRexRSS puts the subscribed feeds' headlines on it.</summary>
+    ''' <summary>The home page; once it has loaded, BuildMyMelnoRexRSS puts the subscribed feeds' headlines on it.</summary>
     Const HomePage As String = "http://www.headlines.example/home.htm"
 
 #Region "Page"
@@ -28,12 +28,6 @@ Partial Public Class frmMain
         Else
             Home.NavigateTo(HomePage)
         End If
-        AddHandler Home.wb.DocumentComplete, AddressOf Home_DocumentComplete
-    End Sub
-
-    Private Sub Home_DocumentComplete(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_DocumentCompleteEvent)
-        RemoveHandler CType(sender, AxSHDocVw.AxWebBrowser).DocumentComplete, AddressOf Home_DocumentComplete
-        BuildMyMelnoRexRSS()
     End Sub
 
     Private Sub bPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bPrint.Click
