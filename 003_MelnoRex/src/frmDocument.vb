@@ -444,6 +444,7 @@ Public Class frmDocument
         Dim Text As String = Range.text
         frmMain.SessionWordsRead += UBound(Split(Trim(Text), " ")) + 1
         SaveSetting("MelnoRex", "Words", "Read", CStr(frmMain.TotalWordsRead() + UBound(Split(Trim(Text), " ")) + 1))
+        PrepareText(Text)
         frmMain.SpeakText(Text, 2)
     End Sub
 
@@ -556,7 +557,7 @@ Public Class frmDocument
             For Each Link In Doc.links
                 LinkRange = CType(Doc.body, IHTMLBodyElement).createTextRange()
                 LinkRange.moveToElementText(Link)
-                If Selected.inRange(LinkRange) Then
+                If InsideReadingRange(Selected, LinkRange) Then
                     frmMain.AddToBookshelf(Trim(Link.innerText), Link.getAttribute("href") & "", True)
                     Added = True
                 End If
