@@ -72,10 +72,11 @@ Public Class frmDocument
     ''' <summary>
     ''' Opens an http URL, a file or folder path, a file:// URL, an address without its http://, the
     ''' first page of the bookshelf ("bookshelf", which is then read aloud) or, for anything else,
-    ''' the text itself as a page.
+    ''' the text itself as a page. "" leaves the window blank.
     ''' </summary>
     Public Sub NavigateTo(ByVal URL As String)
         URL = Trim(URL)
+        If URL.Length = 0 Then Exit Sub
         If URL = "bookshelf" Then
             URL = frmMain.GetBook(0)
             ReadWhenLoaded = True
@@ -442,8 +443,9 @@ Public Class frmDocument
         Range.select()
         Range.scrollIntoView(True)
         Dim Text As String = Range.text
-        frmMain.SessionWordsRead += UBound(Split(Trim(Text), " ")) + 1
-        SaveSetting("MelnoRex", "Words", "Read", CStr(frmMain.TotalWordsRead() + UBound(Split(Trim(Text), " ")) + 1))
+        Dim Words As Integer = UBound(Split(Trim(Text), " ")) + 1
+        frmMain.SessionWordsRead += Words
+        SaveSetting("MelnoRex", "Words", "Read", CStr(frmMain.TotalWordsRead() + Words))
         PrepareText(Text)
         frmMain.SpeakText(Text, 2)
     End Sub
