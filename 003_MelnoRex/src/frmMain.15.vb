@@ -186,7 +186,7 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Starts the next downloads of the queue GetFile fills (RemoteFiles to LocalFiles), one on each
-    ''' Inet control that is free. Inet_StateChanged hands each file on and starts the next.
+    ''' Inet control that is free. Inet_StateChanged writes each file, hands it on and starts the next.
     ''' </summary>
     Private Sub GetNextFile()
         Dim Control As AxInetCtlsObjects.AxInet
@@ -201,15 +201,22 @@ Partial Public Class frmMain
             CurInetFile += 1
             Control.Tag = CurInetFile
             Directory.CreateDirectory(Path.GetDirectoryName(Replace(LocalFiles(CurInetFile), "\", Path.DirectorySeparatorChar)))
-            Control.Download(RemoteFiles(CurInetFile), LocalFiles(CurInetFile))
+            Control.Execute(RemoteFiles(CurInetFile), "GET")
         Loop
     End Sub
 
     Private Sub Inet_StateChanged(ByVal sender As Object, ByVal e As AxInetCtlsObjects.DInetEvents_StateChangedEvent) Handles Inet.StateChanged, Inet2.StateChanged
         Dim Filename As String = LocalFiles(sender.Tag)
+        Dim Chunk() As Byte
         ' 12: the file has come. A feed goes to EnumFeed. A favicon is now in the icons folder,
         ' where GetFavIcon finds it, and an update of SetupFiles in its place.
         If e.state = 12 Then
+            Using Output As New FileStream(Filename, FileMode.Create)
+                Do
+                    Chunk = sender.GetChunk(65536, 1)
+                    Output.Write(Chunk, 0, Chunk.Length)
+                Loop While Chunk.Length > 0
+            End Using
             If InStr(Filename, "\enumfeed", CompareMethod.Text) > 0 Then
                 EnumFeed(Filename)
             ElseIf InStr(Filename, "\icons\", CompareMethod.Text) = 0 Then

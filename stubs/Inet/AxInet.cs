@@ -2,7 +2,6 @@
 // A plain Control (Mono has no ActiveX) that really downloads with WebClient, which honours http_proxy.
 using System;
 using System.ComponentModel;
-using System.IO;
 using System.Net;
 using System.Threading;
 using System.Threading.Tasks;
@@ -24,10 +23,14 @@ namespace AxInetCtlsObjects
 
     public class AxInet : Control, ISupportInitialize
     {
-        public const int icError = 11;
-        public const int icResponseCompleted = 12;
+        private const int icError = 11;
+        private const int icResponseCompleted = 12;
 
         private readonly SynchronizationContext ui;
+
+        // What the last Execute fetched, and how much of it GetChunk has handed out.
+        private byte[] data = new byte[0];
+        private int read;
 
         public AxInet()
         {
@@ -36,17 +39,13 @@ namespace AxInetCtlsObjects
             Visible = false;
         }
 
-        // Raised on the UI thread: icResponseCompleted once the file is written, icError if the fetch failed.
+        // Raised on the UI thread: icResponseCompleted once GetChunk can read the data, icError if the fetch failed.
         public event DInetEvents_StateChangedEventHandler StateChanged;
 
         // Kept so the designer code stays as it is; Nothing is accepted.
         public AxHost.State OcxState { get; set; }
 
-        public string URL { get; private set; } = "";
         public bool StillExecuting { get; private set; }
-
-        // The HTTP status of the last fetch (200 when it succeeded), 0 when no server answered.
-        public int ResponseCode { get; private set; }
 
         public void BeginInit()
         {
@@ -56,38 +55,42 @@ namespace AxInetCtlsObjects
         {
         }
 
-        // Starts fetching url into fileName and returns at once.
-        public void Download(string url, string fileName)
+        // Starts fetching url and returns at once. The program only asks for "GET".
+        public void Execute(object url, object operation)
         {
-            URL = url;
             StillExecuting = true;
             Task.Run(() =>
             {
-                int code;
+                byte[] fetched = new byte[0];
                 int state = icResponseCompleted;
                 try
                 {
-                    byte[] data;
                     using (var client = new WebClient())
                     {
-                        data = client.DownloadData(url);
+                        fetched = client.DownloadData(Convert.ToString(url));
                     }
-                    File.WriteAllBytes(fileName, data);
-                    code = 200;
                 }
-                catch (Exception ex)
+                catch (Exception)
                 {
-                    var response = (ex as WebException)?.Response as HttpWebResponse;
-                    code = response == null ? 0 : (int)response.StatusCode;
                     state = icError;
                 }
                 ui.Post(s =>
                 {
-                    ResponseCode = code;
+                    data = fetched;
+                    read = 0;
                     StillExecuting = false;
                     StateChanged?.Invoke(this, new DInetEvents_StateChangedEvent(state));
                 }, null);
             });
+        }
+
+        // The next size bytes of what Execute fetched (dataType 1, icByteArray); none once all are read.
+        public object GetChunk(ref int size, ref object dataType)
+        {
+            byte[] chunk = new byte[Math.Min(size, data.Length - read)];
+            Array.Copy(data, read, chunk, 0, chunk.Length);
+            read += chunk.Length;
+            return chunk;
         }
     }
 }
