@@ -215,7 +215,7 @@ Public Class frmDocument
 
     ' A page that is an RSS feed is shown as the HTML ConvertRSS2HTML makes of it.
     Private Sub ShowRSSFeed()
-        Dim Source As String = wb.Source
+        Dim Source As String = CType(Doc, IHTMLDocument3).documentElement.outerHTML
         Dim Links As String = ""
         If Not frmMain.IsRSSXML(Source) Then Exit Sub
         Dim Feed As String = InitialURL

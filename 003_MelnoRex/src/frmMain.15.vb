@@ -335,7 +335,7 @@ Partial Public Class frmMain
                 SaveStringToFile(Text.ToString, Filename, True)
             Case 5
                 If IsDocument(Filename) Then
-                    SaveStringToFile(Curwin.wb.Source, Filename, False)
+                    SaveStringToFile(CType(Curwin.Doc, MSHTML.IHTMLDocument3).documentElement.outerHTML, Filename, False)
                 Else
                     SaveStringToFile(Curwin.Doc.body.innerText, Filename, False)
                 End If

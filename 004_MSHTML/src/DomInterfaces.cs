@@ -20,6 +20,7 @@ namespace MSHTML
 
     public interface IHTMLDocument3
     {
+        IHTMLElement documentElement { get; }
         IHTMLElement getElementById(string v);
         IHTMLElementCollection getElementsByTagName(string v);
     }

@@ -160,9 +160,6 @@ namespace AxSHDocVw
             }
         }
 
-        /// <summary>The page as it was loaded (HTML or XML). Not in the real control.</summary>
-        public string Source { get; private set; }
-
         public bool Busy { get; private set; }
 
         public tagREADYSTATE ReadyState { get; private set; }
@@ -315,7 +312,6 @@ namespace AxSHDocVw
             {
                 return;
             }
-            Source = html;
             page = new PageDocument(this, url, html);
             page.Render();
             if (at < 0)

@@ -433,6 +433,12 @@ namespace AxSHDocVw
             return Root.Descendants().FirstOrDefault(e => string.Equals(e.id, v, StringComparison.OrdinalIgnoreCase));
         }
 
+        /// <summary>The html element; the body when the page was written without one.</summary>
+        public IHTMLElement documentElement
+        {
+            get { return Root.Children.OfType<PageElement>().FirstOrDefault(e => e.Tag == "html") ?? Body; }
+        }
+
         public IHTMLElementCollection getElementsByTagName(string v)
         {
             return new PageElements(Root.Descendants().Where(e => v == "*" || string.Equals(e.Tag, v, StringComparison.OrdinalIgnoreCase)));

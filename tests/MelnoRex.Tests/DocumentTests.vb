@@ -225,4 +225,13 @@ Public Class DocumentTests
         Assert.Equal("Springfield", ProgramFixture.UI(Function() CType(CType(Again.Doc, IHTMLDocument3).getElementById("city"), IHTMLInputElement).value))
     End Sub
 
+    <Fact>
+    Public Sub SavingAPageAsAWebPageWritesItsHTML()
+        Open("save.htm", "<html><head><title>Saved</title></head><body><p>Keep this.</p></body></html>")
+        Dim Saved As String = Path.Combine(Folder, "saved.htm")
+        Run("SaveFile", Saved, CShort(5))
+        Assert.Contains("<title>Saved</title></head><body><p>Keep this.</p>", File.ReadAllText(Saved))
+        File.Delete(Saved)
+    End Sub
+
 End Class
