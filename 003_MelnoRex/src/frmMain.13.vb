@@ -16,7 +16,6 @@ Partial Public Class frmMain
         FavoritesPath = Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
         If FavoritesPath.Length = 0 Then FavoritesPath = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "\Favorites"
         Directory.CreateDirectory(FavoritesPath & "\Links")
-        SHDocVw.ShellUIHelper.FavoritesFolder = FavoritesPath
         AgentPath = Environment.GetFolderPath(Environment.SpecialFolder.Windows) & "\msagent\chars\"
         DefaultAttachmentFolder = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\MelnoRex Audio"
         RSSAttachmentFolder = DefaultAttachmentFolder

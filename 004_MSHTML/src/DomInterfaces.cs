@@ -36,7 +36,6 @@ namespace MSHTML
         /// <summary>Setting it replaces the element's content and shows the page again.</summary>
         string innerHTML { get; set; }
         string outerHTML { get; }
-        IHTMLElement parentElement { get; }
 
         /// <summary>Null when the element has no such attribute; href and src come back absolute.</summary>
         object getAttribute(string strAttributeName, int lFlags = 0);
@@ -66,9 +65,6 @@ namespace MSHTML
 
     public interface IHTMLSelectionObject
     {
-        /// <summary>"Text" or "None".</summary>
-        string type { get; }
-
         /// <summary>An IHTMLTxtRange over the selected text (empty, at the caret, when none is).</summary>
         object createRange();
         void empty();
@@ -81,20 +77,13 @@ namespace MSHTML
     public interface IHTMLTxtRange
     {
         string text { get; set; }
-        string htmlText { get; }
-        IHTMLElement parentElement();
         IHTMLTxtRange duplicate();
-        bool inRange(IHTMLTxtRange Range);
-        bool isEqual(IHTMLTxtRange Range);
         void scrollIntoView(bool fStart = true);
         void collapse(bool Start = true);
-        bool expand(string Unit);
-        int move(string Unit, int Count = 1);
         int moveStart(string Unit, int Count = 1);
         int moveEnd(string Unit, int Count = 1);
         void select();
         void moveToElementText(IHTMLElement element);
-        void setEndPoint(string how, IHTMLTxtRange SourceRange);
         int compareEndPoints(string how, IHTMLTxtRange SourceRange);
 
         /// <summary>

@@ -160,10 +160,6 @@ namespace AxSHDocVw
             }
         }
 
-        public bool Busy { get; private set; }
-
-        public tagREADYSTATE ReadyState { get; private set; }
-
         public void BeginInit()
         {
         }
@@ -247,27 +243,15 @@ namespace AxSHDocVw
             }
         }
 
-        public void GoForward()
-        {
-            if (historyIndex + 1 < history.Count)
-            {
-                Load(history[historyIndex + 1], historyIndex + 1);
-            }
-        }
-
         public void Stop()
         {
             navigation++;
-            Busy = false;
-            ReadyState = page == null ? tagREADYSTATE.READYSTATE_UNINITIALIZED : tagREADYSTATE.READYSTATE_COMPLETE;
         }
 
         // at: the history entry this load shows, or -1 for a new one.
         private void Load(string url, int at)
         {
             int id = ++navigation;
-            Busy = true;
-            ReadyState = tagREADYSTATE.READYSTATE_LOADING;
             ui.Post(state => Begin(id, url, at), null);
         }
 
@@ -324,7 +308,6 @@ namespace AxSHDocVw
             {
                 historyIndex = at;
             }
-            ReadyState = tagREADYSTATE.READYSTATE_INTERACTIVE;
             if (NavigateComplete2 != null)
             {
                 NavigateComplete2(this, new DWebBrowserEvents2_NavigateComplete2Event(this, url));
@@ -341,8 +324,6 @@ namespace AxSHDocVw
             {
                 return;
             }
-            ReadyState = tagREADYSTATE.READYSTATE_COMPLETE;
-            Busy = false;
             if (DocumentComplete != null)
             {
                 DocumentComplete(this, new DWebBrowserEvents2_DocumentCompleteEvent(this, url));
@@ -456,15 +437,15 @@ namespace AxSHDocVw
                         changed = true;
                     }
                 };
-                text.KeyUp += (s, e) => input.Raise(sink => sink.onkeyup(new PageEvent(input)));
+                text.KeyUp += (s, e) => input.Raise(sink => sink.onkeyup(new PageEvent()));
                 text.Leave += (s, e) =>
                 {
                     if (changed)
                     {
                         changed = false;
-                        input.Raise(sink => sink.onchange(new PageEvent(input)));
+                        input.Raise(sink => sink.onchange(new PageEvent()));
                     }
-                    input.Raise(sink => sink.onblur(new PageEvent(input)));
+                    input.Raise(sink => sink.onblur(new PageEvent()));
                 };
                 input.Box = text;
                 inputs.Controls.Add(text);

@@ -96,11 +96,6 @@ namespace AxSHDocVw
             }
         }
 
-        public IHTMLElement parentElement
-        {
-            get { return Parent == Doc.Root ? null : Parent; }
-        }
-
         public object getAttribute(string strAttributeName, int lFlags = 0)
         {
             string value = Attribute(strAttributeName);
@@ -269,12 +264,6 @@ namespace AxSHDocVw
     /// <summary>The event object handed to input sinks.</summary>
     public sealed class PageEvent : IHTMLEventObj
     {
-        public IHTMLElement srcElement { get; private set; }
-
-        internal PageEvent(IHTMLElement source)
-        {
-            srcElement = source;
-        }
     }
 
     public sealed class PageElements : IHTMLElementCollection
@@ -472,16 +461,6 @@ namespace AxSHDocVw
             start = Math.Max(0, Math.Min(start, Shown.Length));
             end = Math.Max(start, Math.Min(end, Shown.Length));
             return Shown.Substring(start, end - start);
-        }
-
-        internal string HtmlOf(int start, int end)
-        {
-            var sb = new StringBuilder();
-            foreach (PageNode child in Body.Children)
-            {
-                HtmlParser.Write(child, sb, start, end);
-            }
-            return sb.ToString();
         }
 
         // Replaces a span of the shown text with plain text; returns the change in length.

@@ -1,19 +1,11 @@
-// Stand-in for SHDocVw's ShellUIHelper, ready states and command ids (Internet Explorer); not the vendor's
-// code. Favorites are Internet shortcut files in a folder the program names.
+// Stand-in for SHDocVw's ShellUIHelper and command ids (Internet Explorer); not the vendor's
+// code. Favorites are Internet shortcut files in the user's Favorites folder.
 namespace SHDocVw
 {
     using System;
     using System.Diagnostics;
     using System.IO;
     using System.Linq;
-
-    public enum tagREADYSTATE
-    {
-        READYSTATE_UNINITIALIZED = 0,
-        READYSTATE_LOADING = 1,
-        READYSTATE_INTERACTIVE = 3,
-        READYSTATE_COMPLETE = 4
-    }
 
     public enum OLECMDID
     {
@@ -29,8 +21,8 @@ namespace SHDocVw
 
     public class ShellUIHelper
     {
-        /// <summary>The favorites folder; the program sets it at start (default ~/Favorites).</summary>
-        public static string FavoritesFolder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "Favorites");
+        // The shell's Favorites folder, which Mono leaves empty: ~/Favorites, as the program takes it.
+        private static readonly string FavoritesFolder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "Favorites");
 
         /// <summary>Writes "Title.url" pointing to URL into the favorites folder, as Functions.CreateHyperlink does.</summary>
         public void AddFavorite(string URL, ref object Title)

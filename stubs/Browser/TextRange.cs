@@ -35,40 +35,9 @@ namespace AxSHDocVw
             }
         }
 
-        public string htmlText
-        {
-            get { return doc.HtmlOf(start, end); }
-        }
-
-        public IHTMLElement parentElement()
-        {
-            PageElement found = doc.Body;
-            foreach (PageElement element in doc.Body.Descendants())
-            {
-                // Descendants come parents first, so the last that holds the span is the innermost.
-                if (element.Start <= start && end <= element.End && element.End > element.Start)
-                {
-                    found = element;
-                }
-            }
-            return found;
-        }
-
         public IHTMLTxtRange duplicate()
         {
             return new PageRange(doc, start, end);
-        }
-
-        public bool inRange(IHTMLTxtRange Range)
-        {
-            var other = (PageRange)Range;
-            return start <= other.start && other.end <= end;
-        }
-
-        public bool isEqual(IHTMLTxtRange Range)
-        {
-            var other = (PageRange)Range;
-            return start == other.start && end == other.end;
         }
 
         public void scrollIntoView(bool fStart = true)
@@ -86,40 +55,6 @@ namespace AxSHDocVw
             {
                 start = end;
             }
-        }
-
-        public bool expand(string Unit)
-        {
-            int s = start;
-            int e = end;
-            if (Unit.ToLowerInvariant() == "textedit")
-            {
-                s = 0;
-                e = Shown.Length;
-            }
-            else
-            {
-                if (!IsStart(Unit, s))
-                {
-                    s = Step(Unit, s, -1);
-                }
-                if (e == s || !IsStart(Unit, e))
-                {
-                    e = Step(Unit, e, 1);
-                }
-            }
-            bool changed = s != start || e != end;
-            start = s;
-            end = e;
-            return changed;
-        }
-
-        public int move(string Unit, int Count = 1)
-        {
-            end = start;
-            int moved = Move(Unit, ref start, Count);
-            end = start;
-            return moved;
         }
 
         public int moveStart(string Unit, int Count = 1)
@@ -147,21 +82,6 @@ namespace AxSHDocVw
             start = target.Start;
             end = target.End;
             Clamp();
-        }
-
-        public void setEndPoint(string how, IHTMLTxtRange SourceRange)
-        {
-            int value = Point(how, (PageRange)SourceRange);
-            if (how.StartsWith("start", StringComparison.OrdinalIgnoreCase))
-            {
-                start = value;
-                end = Math.Max(start, end);
-            }
-            else
-            {
-                end = value;
-                start = Math.Min(start, end);
-            }
         }
 
         public int compareEndPoints(string how, IHTMLTxtRange SourceRange)
@@ -294,11 +214,6 @@ namespace AxSHDocVw
         internal PageSelection(PageDocument doc)
         {
             this.doc = doc;
-        }
-
-        public string type
-        {
-            get { return doc.Owner.Selected(doc)[1] > 0 ? "Text" : "None"; }
         }
 
         public object createRange()

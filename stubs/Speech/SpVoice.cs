@@ -137,7 +137,6 @@ namespace SpeechLib
         public event _ISpeechVoiceEvents_EndStreamEventHandler EndStream;
 
         public int Rate { get; set; }
-        public int Volume { get; set; } = 100;
         public SpObjectToken Voice { get; set; }
 
         /// <summary>
