@@ -434,7 +434,7 @@ Public Class frmDocument
     Private Sub ReadSentence()
         If Sentence >= SentenceStarts.Count Then
             ' The end of the page: reading goes on with the next page, if there is one.
-            Sentence = 0
+            ReadingRange = False
             ReadingNow = False
             frmMain.PageFinished(Me)
             Exit Sub

@@ -80,6 +80,9 @@ Public Class DocumentTests
     <Fact>
     Public Sub LearningModesWalkThePageWordByWord()
         Dim Doc = Open("learn.htm", "<html><head><title>Learn</title></head><body><p>Big dogs run. Cats nap.</p></body></html>")
+        ' A page read before is learnt from its first sentence.
+        Press(Main.bRead)
+        ProgramFixture.WaitFor(Function() Not Main.Reading())
         ProgramFixture.UI(Sub()
                               Main.cboMode.SelectedIndex = 1
                               Press(Main.cboMode)
