@@ -78,11 +78,10 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' Says Text with the reading voice: the character (cboVoices 0) or the speech voice. Flags 0
-    ''' interrupts what is being said; 4 waits for it to end.
+    ''' Says Text with the reading voice: the character (cboVoices 0) or the speech voice, after
+    ''' what is being said (callers that interrupt stop it first). Flags is not used.
     ''' </summary>
     Public Sub Say(ByVal Text As String, ByVal Flags As Integer)
-        If Flags <> 4 Then ShutUp()
         SpeakText(Text, 0)
     End Sub
 

@@ -45,7 +45,19 @@ Public Class ScriptTests
 
     <Fact>
     Public Sub ThePhonicsPageHasTheWordsSoundsAndItsTitleRunsClosephonics()
-        Run("LearnWord", "cat", "")
+        Dim Spoken As New StringWriter
+        Dim Output As TextWriter = Console.Out
+        Console.SetOut(TextWriter.Synchronized(Spoken))
+        Try
+            ' Phonics starts while something is being said.
+            ProgramFixture.UI(Sub() Main.Say("Let us hear the sounds of a word one by one and then build the word from them.", 0))
+            ProgramFixture.WaitFor(Function() Spoken.ToString.Contains("Let us"))
+            Run("LearnWord", "cat", "")
+            ProgramFixture.WaitFor(Function() Spoken.ToString.Contains("the word cat?"))
+        Finally
+            Console.SetOut(Output)
+        End Try
+        Assert.Contains("cat contains 3 sounds.", Spoken.ToString)
         Dim Page As String = File.ReadAllText(Path.Combine(AppPath, "phonicsx.htm"))
         Assert.Contains("<h2>cat</h2>", Page)
         Assert.Contains("lstPhonemes3", Page)
