@@ -144,13 +144,13 @@ Partial Public Class frmMain
 		SaveStringToFile(UserSubject, AppPath + "\subjects.txt", True)
 	End Sub
 	Private Sub cboSearchString_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-		If e.KeyValue = Keys.Enter Then
+		If e.KeyCode = Keys.Enter Then
 			bSearchGo1_Click(sender, Nothing)
 		End If
 	End Sub
 	Private Sub cboSearchString2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 
-		If e.KeyValue = Keys.Enter Then
+		If e.KeyCode = Keys.Enter Then
 			bSearchGo2_Click(sender, Nothing)
 		End If
 	End Sub
@@ -304,7 +304,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub lstAddress_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-        If e.KeyValue = Keys.Enter Then
+        If e.KeyCode = Keys.Enter Then
             If e.Control Then
                 If InStr(lstAddress.ControlText, "www.", CompareMethod.Text) = 0 Then
                     lstAddress.ControlText = "www." & lstAddress.ControlText

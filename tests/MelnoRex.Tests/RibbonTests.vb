@@ -66,4 +66,22 @@ Public Class RibbonTests
         ProgramFixture.UI(Sub() Clipboard.Clear())
     End Sub
 
+    <Fact>
+    Public Sub CtrlEnterInTheAddressBarOpensTheNameAsADotComAddressAndInTheSearchBoxSearches()
+        CloseAll()
+        ProgramFixture.UI(Sub()
+                              Main.lstAddress.ControlText = "mysite"
+                              Main.cboSearchString.Text = "bees"
+                          End Sub)
+        Raise(Main.lstAddress.ComboBoxEx, "OnKeyUp", New KeyEventArgs(Keys.Enter Or Keys.Control))
+        PageLoaded("www.mysite.com")
+        Raise(Main.cboSearchString.ComboBoxEx, "OnKeyUp", New KeyEventArgs(Keys.Enter Or Keys.Control))
+        PageLoaded("http://www.google.com/search?q=bees")
+        CloseAll()
+        ProgramFixture.UI(Sub()
+                              Main.cboSearchString.Items.Remove("bees")
+                              Main.cboSearchString2.Items.Remove("bees")
+                          End Sub)
+    End Sub
+
 End Class
