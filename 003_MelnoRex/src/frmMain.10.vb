@@ -375,6 +375,7 @@ Partial Public Class frmMain
 
         'This subroutine loads the favorites list
         tvFavorites.Nodes.Clear()
+        CurNode = Nothing 'Clearing may have selected a node it removed: no row is chosen now
         LoadSubFolders(Nothing, FavoritesPath)
         tvFavorites.Nodes(Path.Combine(FavoritesPath, "Links")).Expand()
     End Sub
@@ -412,7 +413,7 @@ Partial Public Class frmMain
                 Else
 					mNode.Nodes.Add(NewNode)
 				End If
-                If InStr(sPath, "\links", CompareMethod.Text) > 0 Then
+                If InStr(sPath, IO.Path.DirectorySeparatorChar & "links", CompareMethod.Text) > 0 Then
                     LoadSubFolders(NewNode, sPath)
 					NewNode.Expand()
 				End If

@@ -92,7 +92,6 @@ Partial Public Class frmMain
         Else
             File.Move(e.Node.Name, NewName & ".url")
         End If
-        CurNode = Nothing
         LoadFavorites()
     End Sub
 
@@ -103,7 +102,6 @@ Partial Public Class frmMain
         Else
             File.Delete(CurNode.Name)
         End If
-        CurNode = Nothing
         LoadFavorites()
     End Sub
 

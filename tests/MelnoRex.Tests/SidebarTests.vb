@@ -45,4 +45,25 @@ Public Class SidebarTests
         Assert.False(File.Exists(Path.Combine(FavoritesPath, "Renamed Favorite.url")))
     End Sub
 
+    <Fact>
+    Public Sub TheLinksFolderIsOpenAndDeleteRightAfterARenameDeletesNothing()
+        Dim Link As String = Path.Combine(FavoritesPath, "Links", "Test Link.url")
+        Dim Other As String = Path.Combine(FavoritesPath, "Other.url")
+        CreateHyperlink(Link, Story)
+        CreateHyperlink(Other, Story)
+        Directory.CreateDirectory(Path.Combine(FavoritesPath, "Test Folder"))
+        Run("LoadFavorites")
+        Assert.Equal("Test Link", ProgramFixture.UI(Function() Main.tvFavorites.Nodes(Path.Combine(FavoritesPath, "Links")).Nodes(0).Text))
+        ' A folder comes before another row, which clearing the tree after the rename selects.
+        Dim Node As TreeNode = ProgramFixture.UI(Function() Main.tvFavorites.Nodes(Path.Combine(FavoritesPath, "Test Folder")))
+        ProgramFixture.UI(Sub() Main.tvFavorites.SelectedNode = Node)
+        Raise(Main.tvFavorites, "OnAfterLabelEdit", New NodeLabelEditEventArgs(Node, "Renamed Folder"))
+        Press(Main.bFavoriteDelete)
+        Assert.True(File.Exists(Link) And File.Exists(Other))
+        File.Delete(Link)
+        File.Delete(Other)
+        Directory.Delete(Path.Combine(FavoritesPath, "Renamed Folder"))
+        Run("LoadFavorites")
+    End Sub
+
 End Class
