@@ -407,8 +407,8 @@ skip:
     End Sub
     Public Sub CreateDesktopURL(ByVal [Name] As String, ByVal URL As String)
         Dim DesktopPath As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
-        ' An empty desktop path means no shortcut is written.
-        If DesktopPath.Length > 0 Then
+        ' A missing desktop folder means no shortcut is written.
+        If Directory.Exists(DesktopPath) Then
             [Name] = DesktopPath & "\" & [Name] & ".url"
             CreateHyperlink([Name], URL)
         End If

@@ -66,4 +66,21 @@ Public Class SidebarTests
         Run("LoadFavorites")
     End Sub
 
+    <Fact>
+    Public Sub DesktopIconWritesTheStationsShortcutOnlyWhereThereIsADesktopFolder()
+        Dim Desktop As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        Dim Had As Boolean = Directory.Exists(Desktop)
+        If Had Then Directory.Move(Desktop, Desktop & ".kept")
+        Try
+            ProgramFixture.UI(Sub() Main.tvRadio.SelectedNode = Main.tvRadio.Nodes(0).Nodes(0))
+            Press(Main.bRadioDesktopIcon)
+            Directory.CreateDirectory(Desktop)
+            Press(Main.bRadioDesktopIcon)
+            Assert.Single(Directory.GetFiles(Desktop, "*.url"))
+        Finally
+            If Directory.Exists(Desktop) Then Directory.Delete(Desktop, True)
+            If Had Then Directory.Move(Desktop & ".kept", Desktop)
+        End Try
+    End Sub
+
 End Class
