@@ -144,13 +144,13 @@ Partial Public Class frmMain
 		SaveStringToFile(UserSubject, AppPath + "\subjects.txt", True)
 	End Sub
 	Private Sub cboSearchString_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-		If e.KeyValue = Keys.Enter Then
+		If e.KeyCode = Keys.Enter Then
 			bSearchGo1_Click(sender, Nothing)
 		End If
 	End Sub
 	Private Sub cboSearchString2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 
-		If e.KeyValue = Keys.Enter Then
+		If e.KeyCode = Keys.Enter Then
 			bSearchGo2_Click(sender, Nothing)
 		End If
 	End Sub
@@ -304,7 +304,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub lstAddress_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-        If e.KeyValue = Keys.Enter Then
+        If e.KeyCode = Keys.Enter Then
             If e.Control Then
                 If InStr(lstAddress.ControlText, "www.", CompareMethod.Text) = 0 Then
                     lstAddress.ControlText = "www." & lstAddress.ControlText
@@ -375,6 +375,7 @@ Partial Public Class frmMain
 
         'This subroutine loads the favorites list
         tvFavorites.Nodes.Clear()
+        CurNode = Nothing 'Clearing may have selected a node it removed: no row is chosen now
         LoadSubFolders(Nothing, FavoritesPath)
         tvFavorites.Nodes(Path.Combine(FavoritesPath, "Links")).Expand()
     End Sub
@@ -412,7 +413,7 @@ Partial Public Class frmMain
                 Else
 					mNode.Nodes.Add(NewNode)
 				End If
-                If InStr(sPath, "\links", CompareMethod.Text) > 0 Then
+                If InStr(sPath, IO.Path.DirectorySeparatorChar & "links", CompareMethod.Text) > 0 Then
                     LoadSubFolders(NewNode, sPath)
 					NewNode.Expand()
 				End If
