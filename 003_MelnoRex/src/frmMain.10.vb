@@ -17,6 +17,8 @@ Partial Public Class frmMain
 
 		setup3 = ""
 		setup4 = AppPath + "\setup3.txt" 'Path to setup 3
+		setup3 = DownloadToString("http://www.updates.example/setup3.txt")
+		If setup3.Length > 0 Then SaveStringToFile(setup3, setup4, False)
 		FilesUpdated = 0
 		If Not File.Exists(setup4) Then Exit Sub
 		setup3 = LoadFileToString(setup4, True)

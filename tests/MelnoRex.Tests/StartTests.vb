@@ -43,4 +43,14 @@ Public Class StartTests
         Assert.Equal("MelnoRex Free Version" & vbCrLf, Message)
     End Sub
 
+    <Fact>
+    Public Sub TheUpdateListIsFetchedAndWhatIsNewerOnTheServerIsDownloaded()
+        Dim Dictionary As String = Path.Combine(AppPath, "dictionary.txt")
+        File.Delete(Path.Combine(AppPath, "setup3.txt"))
+        File.SetLastWriteTime(Dictionary, #1/1/1999#)
+        Run("SetupFiles")
+        ProgramFixture.WaitFor(Function() File.GetLastWriteTime(Dictionary) > #1/1/2000#)
+        Assert.True(File.Exists(Path.Combine(AppPath, "setup3.txt")))
+    End Sub
+
 End Class
