@@ -94,6 +94,8 @@ Partial Public Class frmMain
         SetupFiles()
         UpgradeMelnoRex()
         HideSplashScreen()
+        ' This start's argument is handled as a second start's is.
+        If My.Application.CommandLineArgs.Count > 0 Then uDataInter1_DataReceived(uDataInter1, New AxDataInter.__uDataInter_DataReceivedEvent(My.Application.CommandLineArgs(0)))
     End Sub
 
     Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize

@@ -53,4 +53,30 @@ Public Class StartTests
         Assert.True(File.Exists(Path.Combine(AppPath, "setup3.txt")))
     End Sub
 
+    <Fact>
+    Public Sub TheFirstStartRunsTheScriptItIsGiven()
+        Dim Home As String = Path.Combine(Path.GetTempPath(), "MelnoRexFirst")
+        Dim Script As String = Path.Combine(Home, "read.fmr")
+        Dim Said As String = ""
+        Directory.CreateDirectory(Home)
+        File.WriteAllText(Script, "open http://www.feeds.example/stories/story1.htm" & vbCrLf & "startreading")
+        ' Apart from the running copy: its own settings and channel folder.
+        Dim First As New ProcessStartInfo("mono", """" & GetType(frmMain).Assembly.Location & """ """ & Script & """")
+        First.UseShellExecute = False
+        First.RedirectStandardOutput = True
+        First.EnvironmentVariables("HOME") = Home
+        First.EnvironmentVariables("TMPDIR") = Home
+        Using Copy As Process = Process.Start(First)
+            AddHandler Copy.OutputDataReceived, Sub(Sender, e) Said &= e.Data & vbLf
+            Copy.BeginOutputReadLine()
+            Try
+                ProgramFixture.WaitFor(Function() Said.Contains("The city opened its new public library"), 60)
+            Finally
+                Copy.Kill()
+                Copy.WaitForExit()
+                Directory.Delete(Home, True)
+            End Try
+        End Using
+    End Sub
+
 End Class
