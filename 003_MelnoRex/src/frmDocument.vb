@@ -177,6 +177,11 @@ Public Class frmDocument
         ExcludePrinterFriendly = DocDomain.Length > 0 AndAlso InStr(1, frmMain.BadDomains, "|" & DocDomain, CompareMethod.Text) > 0
         If frmMain.chkImageAds.Checked Or frmMain.chkTextAds.Checked Then EliminateAds(Doc, 0, False)
         DocStatus = "complete"
+        ' The page handed over for reading (NewURL) is read now that it has loaded.
+        If frmMain.IsReadWin(Me) And InitialURL = NewURL Then
+            NewURL = ""
+            ReadWhenLoaded = True
+        End If
         If InStr(DocURL, "/home.htm", CompareMethod.Text) > 0 Then frmMain.BuildMyMelnoRexRSS()
         If frmMain.IsCurWin(Me) Then ShowFeeds()
         If ReadAfterPrinterFriendly Then

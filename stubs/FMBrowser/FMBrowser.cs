@@ -4,15 +4,26 @@
 using System;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using Microsoft.VisualBasic;
 
 namespace FMBrowser
 {
     internal static class Program
     {
+        // Started by a path written with "\", Mono takes the folder above this one as the base: the
+        // URL file and the libraries are looked for beside this exe instead.
+        private static readonly string Folder = Path.GetDirectoryName(typeof(Program).Assembly.Location.Replace('\\', '/'));
+
         private static void Main(string[] args)
         {
-            string file = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FMBrowser.url");
+            AppDomain.CurrentDomain.AssemblyResolve += (sender, e) => Assembly.LoadFrom(Path.Combine(Folder, new AssemblyName(e.Name).Name + ".dll"));
+            Send(args);
+        }
+
+        private static void Send(string[] args)
+        {
+            string file = Path.Combine(Folder, "FMBrowser.url");
             if (args.Length == 0 || !File.Exists(file))
             {
                 return;

@@ -1,3 +1,4 @@
+Imports System.IO
 Imports MelnoRex
 
 <Collection("Program")>
@@ -64,6 +65,20 @@ Public Class RibbonTests
         ProgramFixture.WaitFor(Function() Pages().Any(Function(Doc) Doc.DocStatus = "complete" AndAlso Doc.Title = "Fans filled the streets"))
         CloseAll()
         ProgramFixture.UI(Sub() Clipboard.Clear())
+    End Sub
+
+    <Fact>
+    Public Sub TheInternetExplorerButtonOpensThePageFMBrowserReportsAndReadsIt()
+        Dim Url As String = Path.Combine(AppPath, "FMBrowser.url")
+        CloseAll()
+        File.WriteAllText(Url, Story)
+        Try
+            Press(Main.bIE)
+            ProgramFixture.WaitFor(Function() Main.Reading() AndAlso Main.ReadWin.InitialURL = Story, 30)
+        Finally
+            File.Delete(Url)
+            CloseAll()
+        End Try
     End Sub
 
 End Class
