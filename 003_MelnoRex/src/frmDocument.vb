@@ -176,6 +176,8 @@ Public Class frmDocument
         If DocURL <> PrinterFriendlyURL Then PrinterFriendlyURL = ""
         ExcludePrinterFriendly = DocDomain.Length > 0 AndAlso InStr(1, frmMain.BadDomains, "|" & DocDomain, CompareMethod.Text) > 0
         If frmMain.chkImageAds.Checked Or frmMain.chkTextAds.Checked Then EliminateAds(Doc, 0, False)
+        ' The words of the search that opened this tab are highlighted on each of its pages.
+        If Search.Length > 0 Then ColorWords(Search)
         DocStatus = "complete"
         ' The page handed over for reading (NewURL) is read now that it has loaded.
         If frmMain.IsReadWin(Me) And InitialURL = NewURL Then

@@ -8,7 +8,7 @@ Public Class RibbonTests
     Private Const Story As String = "http://www.feeds.example/stories/story3.htm"
 
     <Fact>
-    Public Sub ASearchOpensTheURLTheSitesTemplateMakesForTheTextTheHostOrTheType()
+    Public Sub ASearchOpensTheURLTheSitesTemplateMakesForTheTextTheHostOrTheTypeAndHighlightsTheText()
         CloseAll()
         ProgramFixture.UI(Sub() Main.CreateNewDocument(Story, True))
         PageLoaded(Story)
@@ -23,7 +23,13 @@ Public Class RibbonTests
         Assert.Equal({"Merriam-Webster", "Dictionary.com"}, ProgramFixture.UI(Function() Main.cboSearchSites2.Items.Cast(Of String).ToArray()))
         ProgramFixture.UI(Sub() Main.cboSearchString2.Text = "colonel")
         Press(Main.bSearchGo2)
-        PageLoaded("http://www.merriam-webster.com/dictionary/colonel")
+        ' The search's words are highlighted on the page it opened.
+        Dim Page As frmDocument = PageLoaded("http://www.merriam-webster.com/dictionary/colonel")
+        Assert.True(ProgramFixture.UI(Function()
+                                          Dim Box = Shown(Of RichTextBox)(Page.wb)(0)
+                                          Box.Select(Box.Text.IndexOf("colonel"), 7)
+                                          Return Box.SelectionColor <> Box.ForeColor
+                                      End Function))
         CloseAll()
         ProgramFixture.UI(Sub()
                               Main.cboSearchTypes.SelectedItem = "Web"
