@@ -56,6 +56,8 @@ Partial Public Class frmMain
             cboVoices_Click(sender, e)
             chkViewReader.Checked = True
             ShowAgent()
+        Else
+            EnableAgentCommands(False)
         End If
         If Reading() AndAlso ReadWin IsNot Nothing Then ReadWin.StopReading("cboMode_Click")
         ' Index 0 is plain reading, so only the other modes are explained.

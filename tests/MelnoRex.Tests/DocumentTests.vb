@@ -93,6 +93,10 @@ Public Class DocumentTests
                               Main.StopReading("test")
                               Main.cboMode.SelectedIndex = 0
                           End Sub)
+        ' Leaving the learning mode gives the character's menu its commands back.
+        Assert.False(ProgramFixture.UI(Function() Main.Agent.Commands("Skip").Visible))
+        Press(Main.cboMode)
+        Assert.True(ProgramFixture.UI(Function() Main.Agent.Commands("Skip").Visible))
     End Sub
 
     <Fact>
