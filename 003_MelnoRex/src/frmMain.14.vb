@@ -1,5 +1,3 @@
-Imports System.Text
-
 Partial Public Class frmMain
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 

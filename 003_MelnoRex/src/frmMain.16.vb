@@ -112,10 +112,10 @@ Partial Public Class frmMain
 #Region "Timers and closing"
 
     Private Sub tmrUsers_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrUsers.Tick
-        ' Reports the user to the product's users page once more, with the version cookie and the
-        ' words read; wbUsers_DocumentComplete starts the timer again when the page has loaded.
+        ' Reports the user to the product's users page once more; wbUsers_DocumentComplete starts
+        ' the timer again when the page has loaded.
         tmrUsers.Enabled = False
-        wbUsers.Navigate("http://www.product.example/users?" & Cookie & "&session=" & SessionWordsRead & "&total=" & TotalWordsRead())
+        wbUsers.Navigate("http://www.product.example/users")
     End Sub
 
     Private Sub tmrBookshelfAudio_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrBookshelfAudio.Tick

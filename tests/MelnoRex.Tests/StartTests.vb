@@ -43,4 +43,10 @@ Public Class StartTests
         Assert.Equal("MelnoRex Free Version" & vbCrLf, Message)
     End Sub
 
+    <Fact>
+    Public Sub TheUsersPageIsLoadedAtItsOwnAddress()
+        Run("tmrUsers_Tick", Main, EventArgs.Empty)
+        ProgramFixture.WaitFor(Function() Main.wbUsers.LocationURL = "http://www.product.example/users")
+    End Sub
+
 End Class
