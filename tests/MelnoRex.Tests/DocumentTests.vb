@@ -52,11 +52,11 @@ Public Class DocumentTests
         Console.SetOut(TextWriter.Synchronized(Spoken))
         Try
             Press(Main.bRead)
-            Do While ProgramFixture.UI(Function() Main.Reading())
-                Dim Text As String = Selected(Doc)
-                If Highlighted.Count = 0 OrElse Highlighted(Highlighted.Count - 1) <> Text Then Highlighted.Add(Text)
-                Threading.Thread.Sleep(5)
-            Loop
+            ProgramFixture.WaitFor(Function()
+                                       Dim Text As String = Selected(Doc)
+                                       If Highlighted.Count = 0 OrElse Highlighted(Highlighted.Count - 1) <> Text Then Highlighted.Add(Text)
+                                       Return Not Main.Reading()
+                                   End Function, 20, 5)
         Finally
             Console.SetOut(Output)
         End Try

@@ -58,12 +58,12 @@ Public Class ProgramFixture
         Main.Invoke(Work)
     End Sub
 
-    ''' <summary>Waits, while the program runs, until Condition holds on its thread.</summary>
-    Public Shared Sub WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Integer = 20)
+    ''' <summary>Waits, while the program runs, until Condition holds on its thread, looking every Poll ms.</summary>
+    Public Shared Sub WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Integer = 20, Optional ByVal Poll As Integer = 50)
         Dim Until As Date = Now.AddSeconds(Seconds)
         Do Until UI(Condition)
             If Now > Until Then Throw New TimeoutException("The program did not get there in " & Seconds & " seconds.")
-            Thread.Sleep(50)
+            Thread.Sleep(Poll)
         Loop
     End Sub
 

@@ -29,20 +29,25 @@ Public Class SidebarTests
     <Fact>
     Public Sub AFavoriteRenamedInTheTreeIsRenamedOnDiskAndOpensOnDoubleClick()
         Dim Favorite As String = Path.Combine(FavoritesPath, "Test Favorite.url")
-        CreateHyperlink(Favorite, Story)
-        Press(Main.bFavorites)
-        Run("LoadFavorites")
-        Dim Node As TreeNode = ProgramFixture.UI(Function() Main.tvFavorites.Nodes.Cast(Of TreeNode).First(Function(N) N.Text = "Test Favorite"))
-        ProgramFixture.UI(Sub() Main.tvFavorites.SelectedNode = Node)
-        Raise(Main.tvFavorites, "OnAfterLabelEdit", New NodeLabelEditEventArgs(Node, "Renamed Favorite"))
-        Assert.False(File.Exists(Favorite))
-        Node = ProgramFixture.UI(Function() Main.tvFavorites.Nodes.Cast(Of TreeNode).First(Function(N) N.Text = "Renamed Favorite"))
-        ProgramFixture.UI(Sub() Main.tvFavorites.SelectedNode = Node)
-        Raise(Main.tvFavorites, "OnDoubleClick", EventArgs.Empty)
-        PageLoaded(Story)
-        CloseAll()
-        Press(Main.bFavoriteDelete)
-        Assert.False(File.Exists(Path.Combine(FavoritesPath, "Renamed Favorite.url")))
+        Try
+            CreateHyperlink(Favorite, Story)
+            Press(Main.bFavorites)
+            Run("LoadFavorites")
+            Dim Node As TreeNode = ProgramFixture.UI(Function() Main.tvFavorites.Nodes.Cast(Of TreeNode).First(Function(N) N.Text = "Test Favorite"))
+            ProgramFixture.UI(Sub() Main.tvFavorites.SelectedNode = Node)
+            Raise(Main.tvFavorites, "OnAfterLabelEdit", New NodeLabelEditEventArgs(Node, "Renamed Favorite"))
+            Assert.False(File.Exists(Favorite))
+            Node = ProgramFixture.UI(Function() Main.tvFavorites.Nodes.Cast(Of TreeNode).First(Function(N) N.Text = "Renamed Favorite"))
+            ProgramFixture.UI(Sub() Main.tvFavorites.SelectedNode = Node)
+            Raise(Main.tvFavorites, "OnDoubleClick", EventArgs.Empty)
+            PageLoaded(Story)
+            CloseAll()
+            Press(Main.bFavoriteDelete)
+            Assert.False(File.Exists(Path.Combine(FavoritesPath, "Renamed Favorite.url")))
+        Finally
+            File.Delete(Favorite)
+            File.Delete(Path.Combine(FavoritesPath, "Renamed Favorite.url"))
+        End Try
     End Sub
 
 End Class
