@@ -51,4 +51,23 @@ Public Class BookshelfTests
         Assert.Equal("", File.ReadAllText(Path.Combine(AppPath, "bookshelf.txt")))
     End Sub
 
+    <Fact>
+    Public Sub APageDraggedOntoAnotherGoesBeforeItAndTheShelfIsSaved()
+        Dim Saved As String() = {Two & "|Rain expected this weekend", One & "|City opens new library"}
+        Press(Main.bBookshelf)
+        ProgramFixture.UI(Sub()
+                              Main.tvBookshelf.Nodes.Clear()
+                              Main.AddToBookshelf("City opens new library", One, True)
+                              Main.AddToBookshelf("Rain expected this weekend", Two, True)
+                          End Sub)
+        Dim At As Func(Of Integer, Drawing.Point) = Function(Index) ProgramFixture.UI(Function() Main.tvBookshelf.PointToScreen(Main.tvBookshelf.Nodes(Index).Bounds.Location + New Drawing.Size(5, 5)))
+        Drag(At(1), At(0))
+        ProgramFixture.WaitFor(Function() Shelf().SequenceEqual(Saved))
+        Assert.Equal(String.Join(vbCrLf, Saved) & vbCrLf, File.ReadAllText(Path.Combine(AppPath, "bookshelf.txt")))
+        ProgramFixture.UI(Sub()
+                              Main.tvBookshelf.Nodes.Clear()
+                              Main.SaveBookshelf()
+                          End Sub)
+    End Sub
+
 End Class

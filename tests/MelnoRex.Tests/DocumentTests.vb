@@ -96,16 +96,6 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
-    Public Sub AFreeUserGetsThePurchasePageInsteadOfAdBlocking()
-        ProgramFixture.UI(Sub()
-                              Main.chkImageAds.Checked = True
-                              Press(Main.chkImageAds)
-                          End Sub)
-        Assert.False(ProgramFixture.UI(Function() Main.chkImageAds.Checked))
-        ProgramFixture.WaitFor(Function() Main.Curwin.DocURL = "http://www.product.example/purchase.html")
-    End Sub
-
-    <Fact>
     Public Sub ASummaryKeepsTheTopSentencesAndRefreshBringsThePageBack()
         Dim Doc = Open("summary.htm", "<html><head><title>Cats</title></head><body><p>Cats purr. Dogs bark at night. The cats and the cats sleep. The weather was mild.</p></body></html>")
         ProgramFixture.UI(Sub() Main.scrSummaryLevel.Value = 25)
@@ -223,6 +213,26 @@ Public Class DocumentTests
                           End Sub)
         Dim Again = Open("form.htm", Form)
         Assert.Equal("Springfield", ProgramFixture.UI(Function() CType(CType(Again.Doc, IHTMLDocument3).getElementById("city"), IHTMLInputElement).value))
+    End Sub
+
+    <Fact>
+    Public Sub AFreeUserGetsThePurchasePageInsteadOfPageAdOrPopupBlocking()
+        Const Purchase As String = "http://www.product.example/purchase.html"
+        Dim Doc = Open("block.htm", "<html><head><title>Block</title></head><body><p>Kept.</p></body></html>")
+        Dim Before As String = Blocked
+        Press(Main.bBlockPage)
+        PageLoaded(Purchase)
+        Assert.Equal(Before, Blocked)
+        Assert.False(Doc.IsDisposed)
+        For Each Box As DevComponents.DotNetBar.CheckBoxItem In {Main.chkImageAds, Main.chkBlockPopups}
+            CloseAll()
+            ProgramFixture.UI(Sub()
+                                  Box.Checked = True
+                                  Press(Box)
+                              End Sub)
+            Assert.False(ProgramFixture.UI(Function() Box.Checked))
+            PageLoaded(Purchase)
+        Next
     End Sub
 
 End Class

@@ -66,4 +66,34 @@ Public Class RibbonTests
         ProgramFixture.UI(Sub() Clipboard.Clear())
     End Sub
 
+    <Fact>
+    Public Sub TheThemeChosenColoursTheRibbon()
+        ProgramFixture.UI(Sub() Main.cboTheme.SelectedIndex = 1)
+        Press(Main.cboTheme)
+        Assert.Equal(DevComponents.DotNetBar.Rendering.eOffice2007ColorScheme.Black, ProgramFixture.UI(Function() Main.Ribbon.Office2007ColorTable))
+        ProgramFixture.UI(Sub() Main.cboTheme.SelectedIndex = 0)
+        Press(Main.cboTheme)
+        Assert.Equal(DevComponents.DotNetBar.Rendering.eOffice2007ColorScheme.VistaGlass, ProgramFixture.UI(Function() Main.Ribbon.Office2007ColorTable))
+    End Sub
+
+    <Fact>
+    Public Sub BackGoesToThePageBeforeAndStopKeepsThePageShown()
+        Const Two As String = "http://www.feeds.example/stories/story2.htm"
+        CloseAll()
+        ProgramFixture.UI(Sub() Main.CreateNewDocument(Story, True))
+        Dim Page As frmDocument = PageLoaded(Story)
+        ProgramFixture.UI(Sub() Page.NavigateTo(Two))
+        ProgramFixture.WaitFor(Function() Page.DocURL = Two AndAlso Not Page.wb.Busy)
+        Press(Main.bBack)
+        ProgramFixture.WaitFor(Function() Page.DocURL = Story AndAlso Not Page.wb.Busy)
+        ProgramFixture.UI(Sub()
+                              Page.NavigateTo(Two)
+                              Press(Main.bStop)
+                          End Sub)
+        Threading.Thread.Sleep(1000)
+        Assert.Equal(Story, Page.DocURL)
+        Assert.False(Page.wb.Busy)
+        CloseAll()
+    End Sub
+
 End Class

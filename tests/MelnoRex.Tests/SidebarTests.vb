@@ -50,4 +50,31 @@ Public Class SidebarTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AGroupEditedInItsDialogIsSavedWithThePagesRemovedAndAdded()
+        Const Other As String = "http://www.feeds.example/stories/story3.htm"
+        Dim Group As String = Path.Combine(AppPath, "Edit Group.fmg")
+        File.WriteAllText(Group, "open " & Story & vbCrLf)
+        ProgramFixture.UI(Sub()
+                              Main.EnumGroups()
+                              Main.tvGroups.SelectedNode = Main.tvGroups.Nodes("Edit Group.fmg")
+                              Main.lstAddress.ControlText = Other
+                          End Sub)
+        Main.BeginInvoke(Sub() Press(Main.bGroupEdit))
+        ProgramFixture.WaitFor(Function() Application.OpenForms.OfType(Of frmURL).Any())
+        ProgramFixture.UI(Sub()
+                              Dim Dialog As frmURL = Application.OpenForms.OfType(Of frmURL).First()
+                              Dialog.lstUrls.SelectedIndex = 0
+                              Dialog.cmdRemove.PerformClick()
+                              Dialog.cmdAdd.PerformClick()
+                              Dialog.cmdOK.PerformClick()
+                          End Sub)
+        ProgramFixture.WaitFor(Function() File.ReadAllText(Group) = "open " & Other & vbCrLf)
+        File.Delete(Group)
+        ProgramFixture.UI(Sub()
+                              Main.lstAddress.ControlText = ""
+                              Main.EnumGroups()
+                          End Sub)
+    End Sub
+
 End Class

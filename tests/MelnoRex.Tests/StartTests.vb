@@ -49,4 +49,23 @@ Public Class StartTests
         ProgramFixture.WaitFor(Function() Main.wbUsers.LocationURL = "http://www.product.example/users")
     End Sub
 
+    <Fact>
+    Public Sub TheRegistrationPageRefusesACodeThatIsNotAKeyAndTheProgramStaysFree()
+        CloseAll()
+        Press(Main.bRegister)
+        Dim Page As frmDocument = PageLoaded(AppPath & "\register.htm")
+        ProgramFixture.UI(Sub()
+                              Shown(Of TextBox)(Page.wb)(0).Text = "not a key"
+                              Page.wb.Navigate("MelnoRexRegister")
+                          End Sub)
+        ProgramFixture.WaitFor(Function() Application.OpenForms.Cast(Of Form).Any(Function(F) F.Text = "Registration"))
+        Dim Box As Form = ProgramFixture.UI(Function() Application.OpenForms.Cast(Of Form).First(Function(F) F.Text = "Registration"))
+        ' A message, not the box that asks for the registered user's name.
+        Assert.Empty(ProgramFixture.UI(Function() Shown(Of TextBox)(Box)))
+        ProgramFixture.UI(Sub() Box.Close())
+        Assert.False(Registered)
+        Assert.Equal("0", GetSetting("MelnoRex", "Install", "Series", "0"))
+        CloseAll()
+    End Sub
+
 End Class

@@ -46,6 +46,22 @@ Friend Module UserActions
         Return Found
     End Function
 
+    Private Declare Function XOpenDisplay Lib "libX11" (ByVal Name As IntPtr) As IntPtr
+    Private Declare Function XCloseDisplay Lib "libX11" (ByVal Display As IntPtr) As Integer
+    Private Declare Function XTestFakeMotionEvent Lib "libXtst.so.6" (ByVal Display As IntPtr, ByVal Screen As Integer, ByVal X As Integer, ByVal Y As Integer, ByVal Delay As ULong) As Integer
+    Private Declare Function XTestFakeButtonEvent Lib "libXtst.so.6" (ByVal Display As IntPtr, ByVal Button As UInteger, ByVal Press As Boolean, ByVal Delay As ULong) As Integer
+
+    ''' <summary>Drags with the mouse on the program's X display: presses at From, moves 10 pixels (a drag starts), lets go at To.</summary>
+    Public Sub Drag(ByVal From As Drawing.Point, ByVal [To] As Drawing.Point)
+        Dim Display As IntPtr = XOpenDisplay(IntPtr.Zero)
+        XTestFakeMotionEvent(Display, -1, From.X, From.Y, 0)
+        XTestFakeButtonEvent(Display, 1, True, 100)
+        XTestFakeMotionEvent(Display, -1, From.X + 10, From.Y, 100)
+        XTestFakeMotionEvent(Display, -1, [To].X, [To].Y, 300)
+        XTestFakeButtonEvent(Display, 1, False, 300)
+        XCloseDisplay(Display)
+    End Sub
+
     ''' <summary>Stops reading and closes every page window.</summary>
     Public Sub CloseAll()
         ProgramFixture.UI(Sub()
