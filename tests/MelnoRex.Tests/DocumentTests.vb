@@ -52,11 +52,11 @@ Public Class DocumentTests
         Console.SetOut(TextWriter.Synchronized(Spoken))
         Try
             Press(Main.bRead)
-            Do While ProgramFixture.UI(Function() Main.Reading())
-                Dim Text As String = Selected(Doc)
-                If Highlighted.Count = 0 OrElse Highlighted(Highlighted.Count - 1) <> Text Then Highlighted.Add(Text)
-                Threading.Thread.Sleep(5)
-            Loop
+            ProgramFixture.WaitFor(Function()
+                                       Dim Text As String = Selected(Doc)
+                                       If Highlighted.Count = 0 OrElse Highlighted(Highlighted.Count - 1) <> Text Then Highlighted.Add(Text)
+                                       Return Not Main.Reading()
+                                   End Function, 20, 5)
         Finally
             Console.SetOut(Output)
         End Try
@@ -100,16 +100,6 @@ Public Class DocumentTests
         Assert.False(ProgramFixture.UI(Function() Main.Agent.Commands("Skip").Visible))
         Press(Main.cboMode)
         Assert.True(ProgramFixture.UI(Function() Main.Agent.Commands("Skip").Visible))
-    End Sub
-
-    <Fact>
-    Public Sub AFreeUserGetsThePurchasePageInsteadOfAdBlocking()
-        ProgramFixture.UI(Sub()
-                              Main.chkImageAds.Checked = True
-                              Press(Main.chkImageAds)
-                          End Sub)
-        Assert.False(ProgramFixture.UI(Function() Main.chkImageAds.Checked))
-        ProgramFixture.WaitFor(Function() Main.Curwin.DocURL = "http://www.product.example/purchase.html")
     End Sub
 
     <Fact>
@@ -239,6 +229,26 @@ Public Class DocumentTests
         Run("SaveFile", Saved, CShort(5))
         Assert.Contains("<title>Saved</title></head><body><p>Keep this.</p>", File.ReadAllText(Saved))
         File.Delete(Saved)
+    End Sub
+
+    <Fact>
+    Public Sub AFreeUserGetsThePurchasePageInsteadOfPageAdOrPopupBlocking()
+        Const Purchase As String = "http://www.product.example/purchase.html"
+        Dim Doc = Open("block.htm", "<html><head><title>Block</title></head><body><p>Kept.</p></body></html>")
+        Dim Before As String = Blocked
+        Press(Main.bBlockPage)
+        PageLoaded(Purchase)
+        Assert.Equal(Before, Blocked)
+        Assert.False(Doc.IsDisposed)
+        For Each Box As DevComponents.DotNetBar.CheckBoxItem In {Main.chkImageAds, Main.chkBlockPopups}
+            CloseAll()
+            ProgramFixture.UI(Sub()
+                                  Box.Checked = True
+                                  Press(Box)
+                              End Sub)
+            Assert.False(ProgramFixture.UI(Function() Box.Checked))
+            PageLoaded(Purchase)
+        Next
     End Sub
 
 End Class

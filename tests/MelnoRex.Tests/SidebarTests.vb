@@ -29,20 +29,52 @@ Public Class SidebarTests
     <Fact>
     Public Sub AFavoriteRenamedInTheTreeIsRenamedOnDiskAndOpensOnDoubleClick()
         Dim Favorite As String = Path.Combine(FavoritesPath, "Test Favorite.url")
-        CreateHyperlink(Favorite, Story)
-        Press(Main.bFavorites)
-        Run("LoadFavorites")
-        Dim Node As TreeNode = ProgramFixture.UI(Function() Main.tvFavorites.Nodes.Cast(Of TreeNode).First(Function(N) N.Text = "Test Favorite"))
-        ProgramFixture.UI(Sub() Main.tvFavorites.SelectedNode = Node)
-        Raise(Main.tvFavorites, "OnAfterLabelEdit", New NodeLabelEditEventArgs(Node, "Renamed Favorite"))
-        Assert.False(File.Exists(Favorite))
-        Node = ProgramFixture.UI(Function() Main.tvFavorites.Nodes.Cast(Of TreeNode).First(Function(N) N.Text = "Renamed Favorite"))
-        ProgramFixture.UI(Sub() Main.tvFavorites.SelectedNode = Node)
-        Raise(Main.tvFavorites, "OnDoubleClick", EventArgs.Empty)
-        PageLoaded(Story)
-        CloseAll()
-        Press(Main.bFavoriteDelete)
-        Assert.False(File.Exists(Path.Combine(FavoritesPath, "Renamed Favorite.url")))
+        Try
+            CreateHyperlink(Favorite, Story)
+            Press(Main.bFavorites)
+            Run("LoadFavorites")
+            Dim Node As TreeNode = ProgramFixture.UI(Function() Main.tvFavorites.Nodes.Cast(Of TreeNode).First(Function(N) N.Text = "Test Favorite"))
+            ProgramFixture.UI(Sub() Main.tvFavorites.SelectedNode = Node)
+            Raise(Main.tvFavorites, "OnAfterLabelEdit", New NodeLabelEditEventArgs(Node, "Renamed Favorite"))
+            Assert.False(File.Exists(Favorite))
+            Node = ProgramFixture.UI(Function() Main.tvFavorites.Nodes.Cast(Of TreeNode).First(Function(N) N.Text = "Renamed Favorite"))
+            ProgramFixture.UI(Sub() Main.tvFavorites.SelectedNode = Node)
+            Raise(Main.tvFavorites, "OnDoubleClick", EventArgs.Empty)
+            PageLoaded(Story)
+            CloseAll()
+            Press(Main.bFavoriteDelete)
+            Assert.False(File.Exists(Path.Combine(FavoritesPath, "Renamed Favorite.url")))
+        Finally
+            File.Delete(Favorite)
+            File.Delete(Path.Combine(FavoritesPath, "Renamed Favorite.url"))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AGroupEditedInItsDialogIsSavedWithThePagesRemovedAndAdded()
+        Const Other As String = "http://www.feeds.example/stories/story3.htm"
+        Dim Group As String = Path.Combine(AppPath, "Edit Group.fmg")
+        File.WriteAllText(Group, "open " & Story & vbCrLf)
+        ProgramFixture.UI(Sub()
+                              Main.EnumGroups()
+                              Main.tvGroups.SelectedNode = Main.tvGroups.Nodes("Edit Group.fmg")
+                              Main.lstAddress.ControlText = Other
+                          End Sub)
+        Main.BeginInvoke(Sub() Press(Main.bGroupEdit))
+        ProgramFixture.WaitFor(Function() Application.OpenForms.OfType(Of frmURL).Any())
+        ProgramFixture.UI(Sub()
+                              Dim Dialog As frmURL = Application.OpenForms.OfType(Of frmURL).First()
+                              Dialog.lstUrls.SelectedIndex = 0
+                              Dialog.cmdRemove.PerformClick()
+                              Dialog.cmdAdd.PerformClick()
+                              Dialog.cmdOK.PerformClick()
+                          End Sub)
+        ProgramFixture.WaitFor(Function() File.ReadAllText(Group) = "open " & Other & vbCrLf)
+        File.Delete(Group)
+        ProgramFixture.UI(Sub()
+                              Main.lstAddress.ControlText = ""
+                              Main.EnumGroups()
+                          End Sub)
     End Sub
 
     <Fact>
