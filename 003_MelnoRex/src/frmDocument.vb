@@ -465,7 +465,7 @@ Public Class frmDocument
         If Not ReadingRange Then ReadingRange = SetReadingRange() : Sentence = -1
         Sentence += 1
         If Sentence >= SentenceStarts.Count Then
-            Sentence = 0
+            ReadingRange = False
             NumWords = 0
             Return ""
         End If

@@ -92,6 +92,14 @@ Public Class DocumentTests
         Assert.Equal(3, NumWords)
         ProgramFixture.UI(Sub() Main.LearnNextWord())
         Assert.Equal("dogs", Selected(Doc))
+        ' Learnt to its end, the page is learnt again from its first sentence.
+        ProgramFixture.UI(Sub()
+                              For Word As Integer = 1 To 9
+                                  If Main.Reading() Then Main.LearnNextWord()
+                              Next
+                              Press(Main.bRead)
+                          End Sub)
+        Assert.Equal("Big", Selected(Doc))
         ProgramFixture.UI(Sub()
                               Main.StopReading("test")
                               Main.cboMode.SelectedIndex = 0
