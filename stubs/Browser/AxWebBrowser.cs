@@ -210,7 +210,8 @@ namespace AxSHDocVw
             using (var dialog = new PrintDialog())
             {
                 dialog.Document = document;
-                if (dialog.ShowDialog(this) != DialogResult.OK)
+                // With no printer installed nothing is printed.
+                if (dialog.ShowDialog(this) != DialogResult.OK || !document.PrinterSettings.IsValid)
                 {
                     return;
                 }
