@@ -488,7 +488,8 @@ namespace AxSHDocVw
         // { start, length } of the selection in the box.
         internal int[] Selected(PageDocument doc)
         {
-            return doc == page ? new[] { box.SelectionStart, box.SelectionLength } : new[] { 0, 0 };
+            // Mono's SelectionLength counts line ends more than once; the selected text does not.
+            return doc == page ? new[] { box.SelectionStart, box.SelectedText.Length } : new[] { 0, 0 };
         }
 
         internal void SelectText(PageDocument doc, int start, int end)

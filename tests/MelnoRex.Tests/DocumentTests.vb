@@ -153,10 +153,11 @@ Public Class DocumentTests
 
     <Fact>
     Public Sub TheLinksOfTheSelectionGoOnTheBookshelfOrElseThePage()
-        Dim Doc = Open("links.htm", "<html><head><title>Links</title></head><body><p>See <a href=""http://www.feeds.example/stories/story1.htm"">one</a> and <a href=""http://www.feeds.example/stories/story2.htm"">two</a>.</p><p><a href=""http://www.feeds.example/stories/story3.htm"">three</a></p></body></html>")
+        Dim Doc = Open("links.htm", "<html><head><title>Links</title></head><body><p>See <a href=""http://www.feeds.example/stories/story1.htm"">one</a> and</p><p>then</p><p><a href=""http://www.feeds.example/stories/story2.htm"">two</a></p><p><a href=""http://www.feeds.example/stories/story3.htm"">three</a></p></body></html>")
         ProgramFixture.UI(Sub()
+                              ' The selection ends at a line's end.
                               Dim Range = CType(CType(Doc.Doc.body, IHTMLBodyElement).createTextRange(), IHTMLTxtRange)
-                              Range.findText("See one and two.")
+                              Range.findText("See one and" & vbCrLf & vbCrLf & "then" & vbCrLf & vbCrLf & "two")
                               Range.select()
                               Press(Main.bBookshelfAdd)
                           End Sub)
