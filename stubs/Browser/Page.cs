@@ -81,6 +81,7 @@ namespace AxSHDocVw
                     child.Parent = null;
                 }
                 Children.Clear();
+                Doc.Xml = false;
                 HtmlParser.Parse(Doc, this, value ?? "");
                 Doc.Render();
             }
@@ -323,8 +324,9 @@ namespace AxSHDocVw
         internal readonly PageElement Root;
         internal PageBody Body;
 
-        // An XML document (a feed): every element is shown, each on its own line.
-        internal readonly bool Xml;
+        // An XML document (a feed): every element is shown, each on its own line. HTML set
+        // through innerHTML makes it an HTML page.
+        internal bool Xml;
 
         // Filled by Render.
         internal string Shown = "";

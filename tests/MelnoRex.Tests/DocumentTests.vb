@@ -204,6 +204,7 @@ Public Class DocumentTests
             Dim Link As IHTMLElement = ProgramFixture.UI(Function() CType(Doc.Doc, IHTMLDocument3).getElementById("MelnoRexSubscribe"))
             Assert.NotNull(Link)
             Assert.Equal(ProgramFixture.UI(Function() Doc.Doc.links.Cast(Of IHTMLElement).Count(Function(Item) Item.getAttribute("href") Like "*stories/story*")), 3)
+            Assert.Contains("Local team wins final" & vbCrLf & "The home team won the final by two goals.", ProgramFixture.UI(Function() Doc.Doc.body.innerText))
             ProgramFixture.UI(Sub() Doc.wb.Navigate("MelnoRexSubscribe"))
             ProgramFixture.WaitFor(Function() IsFeedSubscribed(Feed))
         Finally
