@@ -97,7 +97,9 @@ namespace AxSHDocVw
         private readonly List<string> history = new List<string>();
         private readonly float baseSize;
         private Font linkFont;
-        private int zoom = 2;
+
+        // The text size, as the browser keeps it: for every page.
+        private static int zoom = 2;
         private int historyIndex = -1;
         private PageDocument page;
 
@@ -111,8 +113,8 @@ namespace AxSHDocVw
             box.HideSelection = false;
             box.BackColor = SystemColors.Window;
             box.Dock = DockStyle.Fill;
-            linkFont = new Font(box.Font, FontStyle.Underline);
             baseSize = box.Font.Size;
+            Zoom();
             box.MouseUp += BoxMouseUp;
             box.MouseMove += BoxMouseMove;
             inputs.Dock = DockStyle.Bottom;
@@ -196,12 +198,17 @@ namespace AxSHDocVw
                 return;
             }
             zoom = Math.Max(0, Math.Min(4, Convert.ToInt32(pvaIn)));
-            box.Font = new Font(box.Font.FontFamily, baseSize * new[] { 0.7f, 0.85f, 1f, 1.25f, 1.5f }[zoom]);
-            linkFont = new Font(box.Font, FontStyle.Underline);
+            Zoom();
             if (page != null)
             {
                 ShowPage(page);
             }
+        }
+
+        private void Zoom()
+        {
+            box.Font = new Font(box.Font.FontFamily, baseSize * new[] { 0.7f, 0.85f, 1f, 1.25f, 1.5f }[zoom]);
+            linkFont = new Font(box.Font, FontStyle.Underline);
         }
 
         private void Print()

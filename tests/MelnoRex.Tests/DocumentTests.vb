@@ -237,4 +237,16 @@ Public Class DocumentTests
         Main.EndInvoke(Pressed)
     End Sub
 
+    <Fact>
+    Public Sub TheTextSizeHoldsForAPageOpenedAfterIt()
+        Dim Size As Func(Of frmDocument, Single) = Function(Doc) ProgramFixture.UI(Function() Shown(Of RichTextBox)(Doc.wb)(0).Font.Size)
+        Dim Before = Open("size.htm", "<html><head><title>Size</title></head><body><p>Big.</p></body></html>")
+        Dim Normal As Single = Size(Before)
+        Press(Main.bFontLarger)
+        Dim After = Open("size.htm", "<html><head><title>Size</title></head><body><p>Big.</p></body></html>")
+        Dim Larger As Single = Size(After)
+        Press(Main.bFontSmaller)
+        Assert.True(Larger > Normal)
+    End Sub
+
 End Class
