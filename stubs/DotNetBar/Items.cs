@@ -297,8 +297,18 @@ namespace DevComponents.DotNetBar
             combo.Width = 64;
             combo.Margin = new Padding(1);
             View = combo;
-            // Click means the user picked an item; selections made by code raise nothing.
+            // Click means the user picked an item; selections made by code raise nothing. Mono
+            // commits mouse picks only: a key that changes the pick clicks too.
             combo.SelectionChangeCommitted += (sender, e) => RaiseClick();
+            int before = -1;
+            combo.PreviewKeyDown += (sender, e) => before = combo.SelectedIndex;
+            combo.KeyDown += (sender, e) =>
+            {
+                if (combo.SelectedIndex != before)
+                {
+                    RaiseClick();
+                }
+            };
         }
 
         /// <summary>

@@ -11,9 +11,10 @@ Public Class RibbonTests
         CloseAll()
         ProgramFixture.UI(Sub() Main.CreateNewDocument(Story, True))
         PageLoaded(Story)
-        ' "This site" searches the current host: the box is locked to it.
-        ProgramFixture.UI(Sub() Main.cboSearchSites.SelectedIndex = Main.cboSearchSites.Items.IndexOf("This site"))
-        Press(Main.cboSearchSites)
+        ' "This site" (picked with the arrow key) searches the current host: the box is locked to it.
+        ProgramFixture.UI(Sub() Main.cboSearchSites.SelectedIndex = Main.cboSearchSites.Items.IndexOf("This site") - 1)
+        Raise(Main.cboSearchSites.ComboBoxEx, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Down))
+        Raise(Main.cboSearchSites.ComboBoxEx, "OnKeyDown", New KeyEventArgs(Keys.Down))
         Assert.False(Main.cboSearchString.Enabled)
         Press(Main.bSearchGo1)
         PageLoaded("http://www.google.com/search?q=www.feeds.example+site:www.feeds.example")
