@@ -67,7 +67,11 @@ namespace SpeechLib
 
         public void Clear()
         {
-            Interlocked.Increment(ref generation);
+            lock (gate)
+            {
+                generation++;
+                Monitor.PulseAll(gate);
+            }
         }
 
         private bool Current(int gen)
@@ -87,7 +91,14 @@ namespace SpeechLib
             }
             foreach (KeyValuePair<int, Action> step in steps)
             {
-                Thread.Sleep(step.Key * MsPerWord);
+                // Clear wakes the wait, so a purge cuts the speech short.
+                lock (gate)
+                {
+                    if (Current(gen))
+                    {
+                        Monitor.Wait(gate, step.Key * MsPerWord);
+                    }
+                }
                 if (!Current(gen))
                 {
                     return;

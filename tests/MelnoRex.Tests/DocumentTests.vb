@@ -249,4 +249,13 @@ Public Class DocumentTests
         Assert.True(Larger > Normal)
     End Sub
 
+    <Fact>
+    Public Sub SkipSentenceCutsALongSentenceShort()
+        Open("skip.htm", "<html><head><title>Skip</title></head><body><p>" & String.Join(" ", Enumerable.Repeat("Long", 200)) & ". Short one.</p></body></html>")
+        Press(Main.bRead)
+        Threading.Thread.Sleep(500)
+        Press(Main.bSkipSentence)
+        ProgramFixture.WaitFor(Function() Not Main.Reading(), 2)
+    End Sub
+
 End Class
