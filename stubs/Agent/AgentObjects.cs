@@ -54,7 +54,7 @@ namespace AgentObjects
     public class IAgentCtlCharacterEx
     {
         private static readonly Regex Tag = new Regex(
-            @"\\(?:Map=""[^""]*""=""(?<shown>[^""]*)""|Mrk=(?<mark>\d+)|[A-Za-z]+(?:=[^\\]*)?)\\",
+            @"\\(?:Map=""(?<spoken>[^""]*)""=""[^""]*""|Mrk=(?<mark>\d+)|[A-Za-z]+(?:=[^\\]*)?)\\",
             RegexOptions.IgnoreCase);
 
         private readonly AxAgent owner;
@@ -99,9 +99,9 @@ namespace AgentObjects
             foreach (Match m in Tag.Matches(source))
             {
                 string part = source.Substring(last, m.Index - last);
-                if (m.Groups["shown"].Success)
+                if (m.Groups["spoken"].Success)
                 {
-                    part += m.Groups["shown"].Value;
+                    part += m.Groups["spoken"].Value;
                 }
                 shown.Append(part);
                 words += CountWords(part);

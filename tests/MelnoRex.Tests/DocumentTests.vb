@@ -45,7 +45,7 @@ Public Class DocumentTests
     <InlineData(1)>
     Public Sub ReadingSpeaksTheSentencesInOrderHighlightingEachAndSkipsAndStops(ByVal Voice As Integer)
         ProgramFixture.UI(Sub() Main.cboVoices.SelectedIndex = Voice)
-        Dim Doc = Open("read.htm", "<html><head><title>Read</title></head><body><p>The first sentence is here. The second one follows it.</p><p>A third sentence ends the page.</p></body></html>")
+        Dim Doc = Open("read.htm", "<html><head><title>Read</title></head><body><p>The first sentence is here. The colonel one follows it.</p><p>A third sentence ends the page.</p></body></html>")
         Dim Spoken As New StringWriter
         Dim Highlighted As New List(Of String)
         Dim Output As TextWriter = Console.Out
@@ -60,9 +60,10 @@ Public Class DocumentTests
         Finally
             Console.SetOut(Output)
         End Try
-        Dim Sentences = {"The first sentence is here.", "The second one follows it.", "A third sentence ends the page."}
+        Dim Sentences = {"The first sentence is here.", "The colonel one follows it.", "A third sentence ends the page."}
         Assert.Equal(Sentences, Highlighted)
-        Assert.Equal(String.Join(vbLf, Sentences) & vbLf, Spoken.ToString.Replace(vbCr, "").Replace(" " & vbLf, vbLf))
+        ' A word with its own pronunciation is heard as it is pronounced.
+        Assert.Equal(String.Join(vbLf, Sentences).Replace("colonel", "kernel") & vbLf, Spoken.ToString.Replace(vbCr, "").Replace(" " & vbLf, vbLf))
         Assert.Equal("Start Reading", ProgramFixture.UI(Function() Main.bRead.Text))
 
         ' Skipping leaves the first sentence for the second; the Read button stops it.
