@@ -236,16 +236,21 @@ namespace DevComponents.DotNetBar
     }
 
     /// <summary>
-    /// A toolbar: its items in a row, wrapping when the row is full; its height fits its rows.
+    /// A toolbar of the size the designer gives it: its items in a row, wrapping when the row is
+    /// full; its buttons are 20 px high, in a font that fits, so two rows fill a panel's 40 px bar.
     /// </summary>
     public class Bar : FlowLayoutPanel, ISupportInitialize, IItemHost
     {
         public Bar()
         {
-            AutoSize = true;
-            AutoSizeMode = AutoSizeMode.GrowAndShrink;
             Items = new SubItemsCollection(item =>
             {
+                if (item.View is ItemButton)
+                {
+                    item.View.MaximumSize = new Size(0, 20);
+                    item.View.Margin = new Padding(1, 0, 1, 0);
+                    item.View.Font = new Font(item.View.Font.FontFamily, 7f);
+                }
                 if (item.View != null)
                 {
                     Controls.Add(item.View);

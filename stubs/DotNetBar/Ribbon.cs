@@ -2,6 +2,7 @@
 // plain Windows Forms controls; not the vendor's code.
 using System.Collections.Generic;
 using System.Drawing;
+using System.Linq;
 using System.Windows.Forms;
 using DevComponents.DotNetBar.Rendering;
 
@@ -194,6 +195,18 @@ namespace DevComponents.DotNetBar
     public class RibbonPanel : Panel
     {
         public eDotNetBarStyle ColorSchemeStyle { get; set; }
+
+        // Its bars stand left to right in the order of their X, docked or not: each is docked Left,
+        // the leftmost last of all, since docking goes from the last control to the first.
+        protected override void OnCreateControl()
+        {
+            base.OnCreateControl();
+            foreach (Control bar in Controls.OfType<RibbonBar>().OrderBy(b => b.Left).ToList())
+            {
+                bar.Dock = DockStyle.Left;
+                bar.BringToFront();
+            }
+        }
     }
 
     /// <summary>
