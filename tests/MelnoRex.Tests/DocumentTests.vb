@@ -45,7 +45,7 @@ Public Class DocumentTests
     <InlineData(1)>
     Public Sub ReadingSpeaksTheSentencesInOrderHighlightingEachAndSkipsAndStops(ByVal Voice As Integer)
         ProgramFixture.UI(Sub() Main.cboVoices.SelectedIndex = Voice)
-        Dim Doc = Open("read.htm", "<html><head><title>Read</title></head><body><p>The first sentence is here. The second one follows it.</p><p>A third sentence ends the page.</p></body></html>")
+        Dim Doc = Open("read.htm", "<html><head><title>Read</title></head><body><p>The first sentence is here. The colonel one follows it.</p><p>A third sentence ends the page.</p></body></html>")
         Dim Spoken As New StringWriter
         Dim Highlighted As New List(Of String)
         Dim Output As TextWriter = Console.Out
@@ -60,9 +60,10 @@ Public Class DocumentTests
         Finally
             Console.SetOut(Output)
         End Try
-        Dim Sentences = {"The first sentence is here.", "The second one follows it.", "A third sentence ends the page."}
+        Dim Sentences = {"The first sentence is here.", "The colonel one follows it.", "A third sentence ends the page."}
         Assert.Equal(Sentences, Highlighted)
-        Assert.Equal(String.Join(vbLf, Sentences) & vbLf, Spoken.ToString.Replace(vbCr, "").Replace(" " & vbLf, vbLf))
+        ' A word with its own pronunciation is heard as it is pronounced.
+        Assert.Equal(String.Join(vbLf, Sentences).Replace("colonel", "kernel") & vbLf, Spoken.ToString.Replace(vbCr, "").Replace(" " & vbLf, vbLf))
         Assert.Equal("Start Reading", ProgramFixture.UI(Function() Main.bRead.Text))
 
         ' Skipping leaves the first sentence for the second; the Read button stops it.
@@ -158,10 +159,11 @@ Public Class DocumentTests
 
     <Fact>
     Public Sub TheLinksOfTheSelectionGoOnTheBookshelfOrElseThePage()
-        Dim Doc = Open("links.htm", "<html><head><title>Links</title></head><body><p>See <a href=""http://www.feeds.example/stories/story1.htm"">one</a> and <a href=""http://www.feeds.example/stories/story2.htm"">two</a>.</p><p><a href=""http://www.feeds.example/stories/story3.htm"">three</a></p></body></html>")
+        Dim Doc = Open("links.htm", "<html><head><title>Links</title></head><body><p>See <a href=""http://www.feeds.example/stories/story1.htm"">one</a> and</p><p>then</p><p><a href=""http://www.feeds.example/stories/story2.htm"">two</a></p><p><a href=""http://www.feeds.example/stories/story3.htm"">three</a></p></body></html>")
         ProgramFixture.UI(Sub()
+                              ' The selection ends at a line's end.
                               Dim Range = CType(CType(Doc.Doc.body, IHTMLBodyElement).createTextRange(), IHTMLTxtRange)
-                              Range.findText("See one and two.")
+                              Range.findText("See one and" & vbCrLf & vbCrLf & "then" & vbCrLf & vbCrLf & "two")
                               Range.select()
                               Press(Main.bBookshelfAdd)
                           End Sub)
@@ -208,6 +210,7 @@ Public Class DocumentTests
             Dim Link As IHTMLElement = ProgramFixture.UI(Function() CType(Doc.Doc, IHTMLDocument3).getElementById("MelnoRexSubscribe"))
             Assert.NotNull(Link)
             Assert.Equal(ProgramFixture.UI(Function() Doc.Doc.links.Cast(Of IHTMLElement).Count(Function(Item) Item.getAttribute("href") Like "*stories/story*")), 3)
+            Assert.Contains("Local team wins final" & vbCrLf & "The home team won the final by two goals.", ProgramFixture.UI(Function() Doc.Doc.body.innerText))
             ProgramFixture.UI(Sub() Doc.wb.Navigate("MelnoRexSubscribe"))
             ProgramFixture.WaitFor(Function() IsFeedSubscribed(Feed))
         Finally
@@ -257,6 +260,37 @@ Public Class DocumentTests
             Assert.False(ProgramFixture.UI(Function() Box.Checked))
             PageLoaded(Purchase)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub PrintThenOKGoesOnWithNoPrinterInstalled()
+        Open("printed.htm", "<html><head><title>Printed</title></head><body><p>Paper.</p></body></html>")
+        Dim Dialog As Func(Of Form) = Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Text = "Print")
+        Dim Pressed As IAsyncResult = Main.BeginInvoke(Sub() Press(Main.bPrint))
+        ProgramFixture.WaitFor(Function() Dialog() IsNot Nothing)
+        ProgramFixture.UI(Sub() Shown(Of Button)(Dialog()).First(Function(B) B.Text = "OK").PerformClick())
+        Main.EndInvoke(Pressed)
+    End Sub
+
+    <Fact>
+    Public Sub TheTextSizeHoldsForAPageOpenedAfterIt()
+        Dim Size As Func(Of frmDocument, Single) = Function(Doc) ProgramFixture.UI(Function() Shown(Of RichTextBox)(Doc.wb)(0).Font.Size)
+        Dim Before = Open("size.htm", "<html><head><title>Size</title></head><body><p>Big.</p></body></html>")
+        Dim Normal As Single = Size(Before)
+        Press(Main.bFontLarger)
+        Dim After = Open("size.htm", "<html><head><title>Size</title></head><body><p>Big.</p></body></html>")
+        Dim Larger As Single = Size(After)
+        Press(Main.bFontSmaller)
+        Assert.True(Larger > Normal)
+    End Sub
+
+    <Fact>
+    Public Sub SkipSentenceCutsALongSentenceShort()
+        Open("skip.htm", "<html><head><title>Skip</title></head><body><p>" & String.Join(" ", Enumerable.Repeat("Long", 200)) & ". Short one.</p></body></html>")
+        Press(Main.bRead)
+        Threading.Thread.Sleep(500)
+        Press(Main.bSkipSentence)
+        ProgramFixture.WaitFor(Function() Not Main.Reading(), 2)
     End Sub
 
 End Class
