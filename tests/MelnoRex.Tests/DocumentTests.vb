@@ -260,6 +260,8 @@ Public Class DocumentTests
             Assert.False(ProgramFixture.UI(Function() Box.Checked))
             PageLoaded(Purchase)
         Next
+        ' Its hint closed, as its x does.
+        ProgramFixture.UI(Sub() Application.OpenForms.OfType(Of DevComponents.DotNetBar.Balloon).First().Hide())
     End Sub
 
     <Fact>
