@@ -64,8 +64,9 @@ namespace WebServer
                     status = "200 OK";
                     type = ContentType(Path.GetExtension(file));
                 }
+                // Mono reuses a proxy's connection unless Proxy-Connection says close.
                 byte[] head = Encoding.ASCII.GetBytes("HTTP/1.1 " + status + "\r\nContent-Type: " + type
-                    + "\r\nContent-Length: " + body.Length + "\r\nConnection: close\r\n\r\n");
+                    + "\r\nContent-Length: " + body.Length + "\r\nConnection: close\r\nProxy-Connection: close\r\n\r\n");
                 stream.Write(head, 0, head.Length);
                 if (request[0] != "HEAD")
                 {
