@@ -449,7 +449,7 @@ Partial Public Class frmMain
 
     Public Sub StopReading(ByVal Reason As String)
         If ReadWin Is Nothing Then
-            Curwin.StopReading(Reason)
+            If Curwin IsNot Nothing Then Curwin.StopReading(Reason)
         ElseIf ReadWin.Visible = False Then ' User closed the current window while it was being used to read
             Curwin.StopReading(Reason)
         Else

@@ -45,4 +45,28 @@ Public Class SidebarTests
         Assert.False(File.Exists(Path.Combine(FavoritesPath, "Renamed Favorite.url")))
     End Sub
 
+    <Fact>
+    Public Sub ARadioStationsListenWithNoPageOpenFillsTheShelfAndReadsIt()
+        Const Station As String = "http://www.feeds.example/feedscripts/usatoday.com news - top stories.fmr"
+        Dim Old As String = GetSetting("MelnoRex", "User", "Info")
+        CloseAll()
+        ' The user details the installer leaves, which the start reads.
+        SaveSetting("MelnoRex", "User", "Info", "Ann|Lee|||||||x|12345")
+        UserInfo = GetSetting("MelnoRex", "User", "Info")
+        Try
+            ProgramFixture.UI(Sub() Main.tvRadio.SelectedNode = Main.tvRadio.Nodes.Find("!@#$%" & Station, True)(0))
+            Press(Main.bRadioListen)
+            ProgramFixture.WaitFor(Function() Main.Reading() AndAlso Main.ReadWin.InitialURL = "http://www.feeds.example/stories/story1.htm")
+            Assert.Equal(3, ProgramFixture.UI(Function() Main.tvBookshelf.Nodes.Count))
+        Finally
+            SaveSetting("MelnoRex", "User", "Info", Old)
+            UserInfo = Old
+            CloseAll()
+            ProgramFixture.UI(Sub()
+                                  Main.tvBookshelf.Nodes.Clear()
+                                  Main.SaveBookshelf()
+                              End Sub)
+        End Try
+    End Sub
+
 End Class

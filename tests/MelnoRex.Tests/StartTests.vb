@@ -43,4 +43,14 @@ Public Class StartTests
         Assert.Equal("MelnoRex Free Version" & vbCrLf, Message)
     End Sub
 
+    <Fact>
+    Public Sub PauseAndBossSentWithNoPageOpenDoNothing()
+        Dim State As FormWindowState = ProgramFixture.UI(Function() Main.WindowState)
+        CloseAll()
+        Run("uDataInter1_DataReceived", Nothing, New AxDataInter.__uDataInter_DataReceivedEvent("pause"))
+        Run("uDataInter1_DataReceived", Nothing, New AxDataInter.__uDataInter_DataReceivedEvent("boss"))
+        Assert.Empty(Pages())
+        ProgramFixture.UI(Sub() Main.WindowState = State)
+    End Sub
+
 End Class
