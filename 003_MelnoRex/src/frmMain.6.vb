@@ -232,7 +232,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub CancelException()
-        ReadWin.StartReading()
+        StartReading()
     End Sub
 
     Private Sub CreateException()

@@ -66,4 +66,15 @@ Public Class RibbonTests
         ProgramFixture.UI(Sub() Clipboard.Clear())
     End Sub
 
+    <Fact>
+    Public Sub CancelInTheWordTestBeforeAnyReadingReadsTheOpenPage()
+        CloseAll()
+        ProgramFixture.UI(Sub() Main.CreateNewDocument(Story, True))
+        PageLoaded(Story)
+        ' Cancel in the "Test Word Pronunciation" box runs CancelException.
+        Run("CancelException")
+        ProgramFixture.WaitFor(Function() Main.Reading())
+        CloseAll()
+    End Sub
+
 End Class
