@@ -54,6 +54,7 @@ Partial Public Class frmMain
 
             For J = 0 To MdiChildren.Length - 1
 
+                If J >= MdiChildren.Length Then Exit For
                 wd2 = MdiChildren(J)
 
                 If I = J Then Continue For

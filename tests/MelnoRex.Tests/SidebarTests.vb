@@ -69,4 +69,15 @@ Public Class SidebarTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AGroupHoldingAPageTwiceLosesTheCopy()
+        CloseAll()
+        ProgramFixture.UI(Sub() Main.ExecScript("open " & Story & vbCrLf & "open " & Story & vbCrLf & "open http://www.feeds.example/stories/story3.htm"))
+        ProgramFixture.WaitFor(Function() Pages().All(Function(Doc) Doc.DocStatus = "complete"))
+        ' The duplicate windows' timer ticks once the pages have loaded.
+        Run("tmrDuplicateWindows_Tick", Nothing, EventArgs.Empty)
+        Assert.Equal(2, Pages().Length)
+        CloseAll()
+    End Sub
+
 End Class
