@@ -33,7 +33,7 @@ Partial Public Class frmMain
             ' a caller's variable is changed too.
             If DefaultType = 0 Then DefaultType = 1
             .FilterIndex = DefaultType
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         OpenFile(dlgBOpen.FileName)
         Exit Sub

@@ -77,4 +77,20 @@ Public Class RibbonTests
         CloseAll()
     End Sub
 
+    <Fact>
+    Public Sub CancelInTheOpenDialogOpensNothing()
+        Dim Page As String = IO.Path.Combine(IO.Path.GetTempPath(), "chosen.htm")
+        IO.File.WriteAllText(Page, "<html><body>Chosen before.</body></html>")
+        CloseAll()
+        ' The file chosen the time before.
+        ProgramFixture.UI(Sub() Main.dlgBOpen.FileName = Page)
+        Main.BeginInvoke(New Action(Sub() Press(Main.bOpen)))
+        Dim Dialog As Func(Of Form) = Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Text = "What file do you want to open?")
+        ProgramFixture.WaitFor(Function() Dialog() IsNot Nothing)
+        ProgramFixture.UI(Sub() Dialog().CancelButton.PerformClick())
+        ProgramFixture.WaitFor(Function() Dialog() Is Nothing)
+        Assert.Empty(Pages())
+        IO.File.Delete(Page)
+    End Sub
+
 End Class
