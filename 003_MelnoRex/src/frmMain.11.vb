@@ -619,6 +619,7 @@ Partial Public Class frmMain
         Dim Node As Integer
         Book = URL
         Book = Replace(Book, "file://", "file:///")
+        Book = Replace(Book, "file:////", "file:///")
         Book = Replace(Book, "\", "/")
         Book = Replace(Book, " ", "%20")
 

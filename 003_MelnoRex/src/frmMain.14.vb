@@ -57,6 +57,7 @@ Partial Public Class frmMain
         If doc.InitialURL <> doc.DocURL Then RemoveBook(doc.InitialURL)
         If NextPage.Length = 0 Then NextPage = GetBook(0)
         SetReadingCommands(False)
+        ReadWin = Nothing
         If NextPage.Length = 0 Then Exit Sub
         FindURL(NextDoc, NextPage)
         If NextDoc Is Nothing OrElse NextDoc Is doc Then NextDoc = CreateNewDocument(NextPage, True)

@@ -225,4 +225,21 @@ Public Class DocumentTests
         Assert.Equal("Springfield", ProgramFixture.UI(Function() CType(CType(Again.Doc, IHTMLDocument3).getElementById("city"), IHTMLInputElement).value))
     End Sub
 
+    <Fact>
+    Public Sub AFilePageReadToItsEndLeavesTheShelfAndStartReadingThenReadsTheNewTab()
+        Dim URL As String = "file://" & Path.Combine(Folder, "end.htm")
+        File.WriteAllText(Path.Combine(Folder, "end.htm"), "<html><head><title>End</title></head><body><p>Only this.</p></body></html>")
+        Dim Doc As frmDocument = ProgramFixture.UI(Function() Main.CreateNewDocument(URL, True))
+        ProgramFixture.WaitFor(Function() Doc.DocStatus = "complete")
+        ProgramFixture.UI(Sub()
+                              Main.AddToBookshelf("End", URL, True)
+                              Press(Main.bRead)
+                          End Sub)
+        ProgramFixture.WaitFor(Function() Main.tvBookshelf.Nodes.Count = 0 AndAlso Not Main.Reading())
+        Dim NewTab = Open("new.htm", "<html><head><title>New</title></head><body><p>A new tab.</p></body></html>")
+        Press(Main.bRead)
+        Assert.Same(NewTab, Main.ReadWin)
+        Press(Main.bClear)
+    End Sub
+
 End Class
