@@ -267,7 +267,7 @@ Public Class DocumentTests
     <Fact>
     Public Sub PrintThenOKGoesOnWithNoPrinterInstalled()
         Open("printed.htm", "<html><head><title>Printed</title></head><body><p>Paper.</p></body></html>")
-        Dim Dialog As Func(Of Form) = Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Text = "Print")
+        Dim Dialog As Func(Of Form) = Function() Window("Print")
         Dim Pressed As IAsyncResult = Main.BeginInvoke(Sub() Press(Main.bPrint))
         ProgramFixture.WaitFor(Function() Dialog() IsNot Nothing)
         ProgramFixture.UI(Sub() Shown(Of Button)(Dialog()).First(Function(B) B.Text = "OK").PerformClick())

@@ -154,7 +154,7 @@ Public Class RibbonTests
         ' The file chosen the time before.
         ProgramFixture.UI(Sub() Main.dlgBOpen.FileName = Page)
         Main.BeginInvoke(New Action(Sub() Press(Main.bOpen)))
-        Dim Dialog As Func(Of Form) = Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Text = "What file do you want to open?")
+        Dim Dialog As Func(Of Form) = Function() Window("What file do you want to open?")
         ProgramFixture.WaitFor(Function() Dialog() IsNot Nothing)
         ProgramFixture.UI(Sub() Dialog().CancelButton.PerformClick())
         ProgramFixture.WaitFor(Function() Dialog() Is Nothing)

@@ -94,8 +94,8 @@ Public Class StartTests
                               Shown(Of TextBox)(Page.wb)(0).Text = "not a key"
                               Page.wb.Navigate("MelnoRexRegister")
                           End Sub)
-        ProgramFixture.WaitFor(Function() Application.OpenForms.Cast(Of Form).Any(Function(F) F.Text = "Registration"))
-        Dim Box As Form = ProgramFixture.UI(Function() Application.OpenForms.Cast(Of Form).First(Function(F) F.Text = "Registration"))
+        ProgramFixture.WaitFor(Function() Window("Registration") IsNot Nothing)
+        Dim Box As Form = ProgramFixture.UI(Function() Window("Registration"))
         ' A message, not the box that asks for the registered user's name.
         Assert.Empty(ProgramFixture.UI(Function() Shown(Of TextBox)(Box)))
         ProgramFixture.UI(Sub() Box.Close())

@@ -62,6 +62,11 @@ Friend Module UserActions
         XCloseDisplay(Display)
     End Sub
 
+    ''' <summary>The open window titled Title (a dialog, a message box), or Nothing; on the program's thread.</summary>
+    Public Function Window(ByVal Title As String) As Form
+        Return Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Text = Title)
+    End Function
+
     ''' <summary>Stops reading and closes every page window.</summary>
     Public Sub CloseAll()
         ProgramFixture.UI(Sub()
