@@ -165,6 +165,7 @@ Partial Module Functions
     Public Declare Function sndPlaySound Lib "winmm.dll" Alias "sndPlaySoundA" (ByVal lpszSoundName As String, ByVal uFlags As Integer) As Integer
 
     Public Declare Auto Function SendMessage Lib "user32" Alias "SendMessage" (ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+    Public Declare Auto Function SendMessage Lib "user32" Alias "SendMessage" (ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As String) As Integer
 
     Private Declare Function FindFirstFile Lib "kernel32" Alias "FindFirstFileA" (ByVal lpFileName As String, ByRef lpFindFileData As WIN32_FIND_DATA) As Integer
     Private Declare Function FindClose Lib "kernel32" (ByVal hFindFile As Integer) As Integer
@@ -428,7 +429,7 @@ Partial Module Functions
         'remove any pipeline from the right side of the source
         If Right(Source, 1) = Pipeline Then Source = Left(Source, Len(Source) - 1)
         'remove any pipeline from the left side of the source
-        If AscW(Source) = Asc(Pipeline) Then Source = Right(Source, Len(Source) - 1)
+        If Len(Source) > 0 AndAlso AscW(Source) = Asc(Pipeline) Then Source = Right(Source, Len(Source) - 1)
     End Sub
 
     ''' <summary>
@@ -474,9 +475,9 @@ Partial Module Functions
         If List.ListIndex <> -1 Then
             With Textbox
                 iPos = .SelStart
-                .Text = List
+                .Text = List.Text
                 .SelStart = iPos
-                .SelLength = Len(Textbox) - iPos
+                .SelLength = Len(.Text) - iPos
             End With
         End If
     End Sub
@@ -922,6 +923,7 @@ Partial Module Functions
             End If
             ' Failures go to the console only. The caller gets no sign of them.
             objSubkey.SetValue(ValueName, Value)
+            objSubkey.Close()
             Console.WriteLine("Value:{0} for {1} is successfully written.", Value, ValueName)
         Catch ex As Exception
             Console.WriteLine("Error occurs in WriteRegistry" & ex.Message)
@@ -940,12 +942,13 @@ Partial Module Functions
         '*********************************************************************
         Try
             Dim objSubkey As Microsoft.Win32.RegistryKey
-            objSubkey = ParentKey.OpenSubKey(SubKey, True)
+            objSubkey = ParentKey.OpenSubKey(SubKey, False)
             'If SubKey is not exist then throw an exeption.
             If objSubkey Is Nothing Then
                 Throw New Exception("The registry key doesn't exist")
             End If
             Value = objSubkey.GetValue(ValueName)
+            objSubkey.Close()
             Console.WriteLine("Value:{0} for {1} is successfully retrieved.", Value, ValueName)
         Catch ex As Exception
             Console.WriteLine("Error occurs in ReadRegistry" & ex.Message)
@@ -1102,7 +1105,7 @@ Partial Module Functions
 
         ' these Are sentence objects that we don't want to read!!!
         ' searched from frmHTML.cheatset and from clsDocument.initobjects
-        LoadFilePipelineStringArray(BadSentenceObjects, "<select|<option<input", "|")
+        LoadFilePipelineStringArray(BadSentenceObjects, "<select|<option|<input", "|")
 
         ' these are all strings in a URL that denote that we should be going to the next
         ' page in a blog type of reading

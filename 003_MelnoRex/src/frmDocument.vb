@@ -343,7 +343,7 @@ Public Class frmDocument
         Sentence = 0
         If Doc Is Nothing Then Return False
         BodyRange = CType(Doc.body, IHTMLBodyElement).createTextRange()
-        Text = Replace(BodyRange.text, vbCr, " ")
+        Text = Replace(BodyRange.text, vbCr, " ") & "" ' Replace gives Nothing for an empty page
         EndAt = Text.Length
         For Each Marker In RangeInfo
             If Trim(Marker).Length > 0 Then

@@ -254,7 +254,7 @@ Partial Public Class frmMain
 		Say(Word & " contains " & NumPhonemes & " sounds.", 0)
         Say("Can you identify each of the sounds to build the word " & Word & "?", 0)
 		AllOneSentence = LoadFileToString(AppPath + "\phonics.htm", True) 'Load file with javascript necessary to build syntheszed phonemes
-        AllOneSentence = Replace(AllOneSentence, "yyy", Word, , , CompareMethod.Text) 'replace yyy by word in javascript
+        AllOneSentence = Replace(AllOneSentence, "yyy", Net.WebUtility.HtmlEncode(CStr(Word)), , , CompareMethod.Text) 'replace yyy by word in javascript
 		AllOneSentence = Replace(AllOneSentence, "xxx", q, , , CompareMethod.Text) 'replace xxx by buttons necessary to synthesize phonemes
         AllOneSentence = Replace(AllOneSentence, "zzz", CStr(Phonemes), , , CompareMethod.Text) 'replace zzz by actual phonemes
         SaveStringToFile(AllOneSentence, AppPath + "\phonicsx.htm", False)
@@ -417,6 +417,7 @@ Partial Public Class frmMain
 				End If
                 If InStr(sPath, IO.Path.DirectorySeparatorChar & "links", CompareMethod.Text) > 0 Then
                     LoadSubFolders(NewNode, sPath)
+                    NewNode.Tag = "loaded"
 					NewNode.Expand()
 				End If
 			Next

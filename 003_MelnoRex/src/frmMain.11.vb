@@ -71,7 +71,7 @@ Partial Public Class frmMain
 
     Public Sub SetTheme(ByVal NewTheme As Integer)
 
-        Select Case Theme
+        Select Case NewTheme
             Case 0
                 Ribbon.Office2007ColorTable = DevComponents.DotNetBar.Rendering.eOffice2007ColorScheme.VistaGlass
             Case 1
@@ -103,14 +103,15 @@ Partial Public Class frmMain
         If chkExcludeDomain.Checked Then
             ' Domains are stored lowercased, each behind a leading "|", and the file is rewritten
             ' after every change.
-            If InStr(1, BadDomains, BadDomain) = 0 Then BadDomains = BadDomains & "|" & BadDomain
+            If InStr(1, BadDomains & "|", "|" & BadDomain & "|") = 0 Then BadDomains = BadDomains & "|" & BadDomain
             Curwin.PrinterFriendlyURL = ""
         Else
-            ' Removal ignores case and leaves stray separators. Collapsing them turns
+            ' Removal ignores case and takes whole entries only. Collapsing the separators turns
             ' "|a.com|b.com" minus a.com into "|b.com".
-            BadDomains = Replace(BadDomains, BadDomain, "", 1, -1, CompareMethod.Text)
+            BadDomains = Replace(BadDomains & "|", "|" & BadDomain & "|", "|", 1, -1, CompareMethod.Text)
             BadDomains = Replace(BadDomains, vbCrLf, "|")
             BadDomains = Replace(BadDomains, "||", "|")
+            RemoveRightPipeline(BadDomains)
         End If
         Curwin.ExcludePrinterFriendly = chkExcludeDomain.Checked
         SaveStringToFile(BadDomains, AppPath & "\baddomains.txt", True)

@@ -323,9 +323,9 @@ Selected:
 
             ' The site list follows the combo that started the search, matched by its Name.
             SearchURL = SearchURLs(IIf(cbo.Name = "cboSearchString2", cboSearchSites2.SelectedIndex, cboSearchSites.SelectedIndex))
-            ' "xxx" takes the search text, "yyy" the current host and "zzz" the current URL, all
-            ' matched ignoring case.
-            SearchURL = Replace(SearchURL, "xxx", ReturnValue, , , CompareMethod.Text)
+            ' "xxx" takes the search text, escaped for a URL but for its "+" (a space), "yyy" the
+            ' current host and "zzz" the current URL, all matched ignoring case.
+            SearchURL = Replace(SearchURL, "xxx", Replace(Uri.EscapeDataString(ReturnValue), "%2B", "+"), , , CompareMethod.Text)
             SearchURL = Replace(SearchURL, "yyy", CurrentSite, , , CompareMethod.Text)
             SearchURL = Replace(SearchURL, "zzz", CurrentURL, , , CompareMethod.Text)
             NewSearchString = Replace(ReturnValue, "+", " ")
@@ -373,8 +373,9 @@ Selected:
     End Sub
 
     Private Sub bHighlight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bHighlight.Click
+        If Curwin Is Nothing Then Exit Sub
         If Not cboSearchString2.ControlText = "Type search text here..." Then
-            If Trim(cboSearchString2.ControlText.Length) <> 0 Then
+            If Trim(cboSearchString2.ControlText).Length <> 0 Then
                 Curwin.ColorWords(cboSearchString2.ControlText)
                 cboSearchString2.SelectedIndex = 0
             End If
@@ -439,8 +440,8 @@ Selected:
         ' form. "$5k" gives "$5,000".
         If InStr(1, Word, "$") Then
             'Spell out thousands and millions in full.
-            If InStr(1, Word, "k", CompareMethod.Text) Then Entry = Replace(Word, "k", ",000")
-            If InStr(1, Word, "m", CompareMethod.Text) Then Entry = Replace(Word, "m", ",000,000")
+            If InStr(1, Word, "k", CompareMethod.Text) Then Entry = Replace(Word, "k", ",000", , , CompareMethod.Text)
+            If InStr(1, Word, "m", CompareMethod.Text) Then Entry = Replace(Word, "m", ",000,000", , , CompareMethod.Text)
         End If
 
         If Entry.Length = 0 Then
@@ -451,10 +452,10 @@ Selected:
                 Entry = GetDictEntry2(strDictionary, Strings.Left(Word, Word.Length - Suffix.Length))
                 If Entry.Length > 0 Then Entry = Entry & Suffix
             End If
-            ' Mixed-case words get a hyphen before every capital after the first. "IBMs" first
-            ' becomes "IBM's" and then "I-B-M's". Word is ByRef, so the caller also sees the
-            ' apostrophe form.
-            If LCase(Word) <> Word AndAlso UCase(Word) <> Word Then
+            ' Mixed-case words with no entry yet get a hyphen before every capital after the first.
+            ' "IBMs" first becomes "IBM's" and then "I-B-M's". Word is ByRef, so the caller also
+            ' sees the apostrophe form.
+            If Entry.Length = 0 AndAlso LCase(Word) <> Word AndAlso UCase(Word) <> Word Then
                 If Word.Length > 2 Then
                     If Strings.Right(Word, 1) = "s" Then
                         'Turn a plural of capitals such as "IBMs" into "IBM's".

@@ -25,6 +25,7 @@ Partial Public Class frmMain
             If PhonicsWordCount > NumWords Then 'We need to get more text to train with
                 If Curwin.GetSentence("", False, False, True, False).Length = 0 Then
                     StopReading("LearnNextWord")
+                    Exit Sub
                 End If
             End If
 
@@ -55,7 +56,7 @@ Partial Public Class frmMain
                     ' Walks at most five words from the current one. The first word's phonetic
                     ' form becomes TrainPhonetic; a word with no dictionary entry falls back to
                     ' its cleaned spelling.
-                    For i = PhonicsWordCount To PhonicsWordCount + NumWords
+                    For i = PhonicsWordCount To NumWords
                         Phonetic = GetDictEntry(Words(i) & "")
                         If Phonetic.Length = 0 Then
                             Dim TmpStr As String
@@ -512,7 +513,7 @@ Partial Public Class frmMain
                 ' Side effect: when Curwin is unset it takes the active MDI child, even if doc is
                 ' Nothing.
                 Curwin = CurrentWin
-                IsCurWin = True
+                IsCurWin = doc IsNot Nothing AndAlso CurrentWin.Index = doc.Index
             End If
             If doc Is Nothing Then
                 IsCurWin = False

@@ -66,10 +66,10 @@ Partial Public Class frmMain
                 FeedHTML.Append(Chr(34))
                 FeedHTML.Append(" href=")
                 FeedHTML.Append(Chr(34))
-                FeedHTML.Append(ParentNode.Name)
+                FeedHTML.Append(Net.WebUtility.HtmlEncode(ParentNode.Name))
                 FeedHTML.Append(Chr(34))
                 FeedHTML.Append(">")
-                FeedHTML.Append(ParentNode.Text)
+                FeedHTML.Append(Net.WebUtility.HtmlEncode(ParentNode.Text))
                 FeedHTML.Append("</a></h3><blockquote>")
                 Count2 = 0
                 For i2 = 0 To ParentNode.Nodes.Count - 1
@@ -82,10 +82,10 @@ Partial Public Class frmMain
                         FeedHTML.Append(Chr(34))
                         FeedHTML.Append(" href=")
                         FeedHTML.Append(Chr(34))
-                        FeedHTML.Append(ChildNode.Name)
+                        FeedHTML.Append(Net.WebUtility.HtmlEncode(ChildNode.Name))
                         FeedHTML.Append(Chr(34))
                         FeedHTML.Append(">")
-                        FeedHTML.Append(ChildNode.Text)
+                        FeedHTML.Append(Net.WebUtility.HtmlEncode(ChildNode.Text))
                         FeedHTML.Append("</a></li>")
                     End If
                 Next
@@ -101,7 +101,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Function IsNewFeed(ByRef FeedURL As String) As Boolean
-        If InStr(1, RSSFeeds.ToString, FeedURL, 1) = 0 Then
+        If InStr(1, vbCrLf & RSSFeeds.ToString, vbCrLf & FeedURL & vbCrLf, 1) = 0 Then
             RSSFeeds.Append(FeedURL)
             RSSFeeds.Append(vbCrLf)
             IsNewFeed = True
@@ -226,7 +226,7 @@ Partial Public Class frmMain
         FeedTitle = Trim(GetToken(1, RSS, "<title>", "</title>"))
         If FeedTitle.Length = 0 Then FeedTitle = URL
 
-        H.Append("<title>" & FeedTitle & "</title>")
+        H.Append("<title>" & Net.WebUtility.HtmlEncode(FeedTitle) & "</title>")
 
         Run = "addfeedtobookshelf " & URL & vbCrLf & "readbookshelf 0"
         FeedTitle = CleanString(FeedTitle, Characters & " -")
@@ -247,14 +247,14 @@ Partial Public Class frmMain
                 FeedImageContainer = Trim(GetToken(1, FeedImageContainer, "<url>", "</url>"))
                 ' Now render the image (if any)
                 If FeedLink.Length > 0 Then
-                    H.Append("<a href=")
-                    H.Append(FeedLink)
-                    H.Append(">")
+                    H.Append("<a href=""")
+                    H.Append(Net.WebUtility.HtmlEncode(FeedLink))
+                    H.Append(""">")
                 End If
                 If FeedImageContainer.Length > 0 Then
-                    H.Append("<img src=")
-                    H.Append(FeedImageContainer)
-                    H.Append(">")
+                    H.Append("<img src=""")
+                    H.Append(Net.WebUtility.HtmlEncode(FeedImageContainer))
+                    H.Append(""">")
                 End If
                 If FeedLink.Length > 0 Then H.Append("</a><nbsp><nbsp><nbsp>")
             End If
@@ -267,9 +267,9 @@ Partial Public Class frmMain
             FeedLink = GetToken(1, RSS, "<link>", "</link>")
         End If
         If FeedLink.Length > 0 Then
-            H.Append("<a href=")
-            H.Append(FeedLink)
-            H.Append(">")
+            H.Append("<a href=""")
+            H.Append(Net.WebUtility.HtmlEncode(FeedLink))
+            H.Append(""">")
         End If
         H.Append(FeedTitle)
         If FeedLink.Length > 0 Then H.Append("</a>")
@@ -287,23 +287,23 @@ Partial Public Class frmMain
         FeedDescription = Trim(GetToken(1, RSS, "<description", "</description>"))
         If Strings.Left(FeedDescription, 1) = ">" Then FeedDescription = Strings.Right(FeedDescription, FeedDescription.Length - 1)
         If FeedDescription <> FeedTitle Then
-            H.Append("<a href=")
-            H.Append(FeedLink)
-            H.Append(">")
-            H.Append(FeedDescription)
+            H.Append("<a href=""")
+            H.Append(Net.WebUtility.HtmlEncode(FeedLink))
+            H.Append(""">")
+            H.Append(Net.WebUtility.HtmlEncode(FeedDescription))
             H.Append("</a></h2>")
             H.Append(vbCrLf)
         End If
 
         FeedCopyRight = GetToken(1, RSS, "<copyright>", "</copyright>")
-        If FeedCopyRight.Length > 0 Then Result &= "<p><i>" & FeedCopyRight & vbCrLf
+        If FeedCopyRight.Length > 0 Then Result &= "<p><i>" & Net.WebUtility.HtmlEncode(FeedCopyRight) & vbCrLf
 
 
         ' Get Pub date
         PubDate = GetToken(1, RSS, "<pubDate>", "</pubDate>")
         If PubDate.Length > 0 Then
             If FeedCopyRight.Length > 0 Then Result &= " | "
-            Result &= PubDate & "</i></p>" & vbCrLf
+            Result &= Net.WebUtility.HtmlEncode(PubDate) & "</i></p>" & vbCrLf
         End If
 
         H.Append("<blockquote><oi>")
@@ -343,7 +343,9 @@ Partial Public Class frmMain
                 If IsAtom = True Then GetAtomLink(Item, FeedLink)
                 If FeedLink.Length = 0 Then
                     FeedLink = GetToken(1, Item, "<guid", "</guid>")
-                    FeedLink = GetToken(1, Item, "<link>", "</link>")
+                    Dim Link As String = GetToken(1, Item, "<link>", "</link>")
+                    ' Without a link the guid is the link, less the rest of its opening tag.
+                    FeedLink = If(Link.Length > 0, Link, Mid(FeedLink, InStr(FeedLink, ">") + 1))
                     FeedLink = Replace(FeedLink, " - ", "", , , vbBinaryCompare)
                     FeedLink = Trim(FeedLink)
                 End If
@@ -355,10 +357,10 @@ Partial Public Class frmMain
                 End If
                 If Category.Length > 0 Then FeedTitle = Category & ": " & FeedTitle
 
-                H.Append("<li><a href=")
-                H.Append(FeedLink)
-                H.Append("><b>")
-                H.Append(FeedTitle)
+                H.Append("<li><a href=""")
+                H.Append(Net.WebUtility.HtmlEncode(FeedLink))
+                H.Append("""><b>")
+                H.Append(Net.WebUtility.HtmlEncode(FeedTitle))
                 H.Append("</b></a><br><blockquote>")
 
                 FeedTitle = Replace(FeedTitle, "|", "", , , vbBinaryCompare)
@@ -377,24 +379,24 @@ Partial Public Class frmMain
 
                 ' Show Description, Pub Date, Author, Link Icon
                 If FeedDescription.Length > 0 Then
-                    H.Append(FeedDescription)
+                    H.Append(Net.WebUtility.HtmlEncode(FeedDescription))
                     H.Append(vbCrLf)
                 End If
                 If Author.Length > 0 Then
                     H.Append("<br>by ")
-                    H.Append(Author)
+                    H.Append(Net.WebUtility.HtmlEncode(Author))
                 End If
 
                 If PubDate.Length > 0 Then
                     If FeedDescription.Length > 0 Then H.Append("<br>")
-                    H.Append(PubDate)
+                    H.Append(Net.WebUtility.HtmlEncode(PubDate))
                 End If
 
                 If EnClosureURL.Length > 0 Then
                     EnClosureURL = Replace(EnClosureURL, Chr(34), "", , , vbBinaryCompare)
-                    H.Append("<br><br><a href=")
-                    H.Append(EnClosureURL)
-                    H.Append(".mp3>Podcast</a>")
+                    H.Append("<br><br><a href=""")
+                    H.Append(Net.WebUtility.HtmlEncode(EnClosureURL))
+                    H.Append(".mp3"">Podcast</a>")
                     H.Append(vbCrLf)
                 End If
                 H.Append("<br><nbsp></blockquote></li>")

@@ -279,8 +279,9 @@ ErrHandler:
         For i = 0 To UBound(A)
             If A(i).Length > 0 Then
                 Dim B = Split(A(i), vbTab)
-                ' Lines with an empty ID or data field are skipped. Their slots, and those of
-                ' empty lines, stay Nothing.
+                If UBound(B) < 2 Then GoTo skip
+                ' Lines with a missing or empty ID or data field are skipped. Their slots, and
+                ' those of empty lines, stay Nothing.
                 For iii As Integer = 1 To 2
                     If B(iii) = "" Then GoTo skip
                 Next
@@ -409,7 +410,7 @@ skip:
         Dim DesktopPath As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
         ' A missing desktop folder means no shortcut is written.
         If Directory.Exists(DesktopPath) Then
-            [Name] = DesktopPath & "\" & [Name] & ".url"
+            [Name] = DesktopPath & "\" & CleanString([Name], Characters & " -") & ".url"
             CreateHyperlink([Name], URL)
         End If
     End Sub

@@ -966,7 +966,7 @@ Partial Class frmMain
         Me.rbReadOptions.HorizontalItemAlignment = DevComponents.DotNetBar.eHorizontalItemsAlignment.Center
         Me.rbReadOptions.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.ItemContainer34})
         Me.rbReadOptions.LicenseKey = "F962CEC7-CD8F-4911-A9E9-CAB39962FC1F"
-        Me.rbReadOptions.Location = New System.Drawing.Point(3, 0)
+        Me.rbReadOptions.Location = New System.Drawing.Point(343, 0)
         Me.rbReadOptions.Name = "rbReadOptions"
         Me.rbReadOptions.Size = New System.Drawing.Size(106, 67)
         Me.rbReadOptions.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
@@ -1487,7 +1487,7 @@ Partial Class frmMain
         Me.rtiWeb.ImagePaddingHorizontal = 8
         Me.rtiWeb.Name = "rtiWeb"
         Me.rtiWeb.Panel = Me.RibbonPanel1
-        Me.rtiWeb.Shortcuts.Add(CType(327762, DevComponents.DotNetBar.eShortcut))
+        Me.rtiWeb.Shortcuts.Add(CType(327752, DevComponents.DotNetBar.eShortcut))
         Me.rtiWeb.Text = "Home"
         '
         'rtiSearch

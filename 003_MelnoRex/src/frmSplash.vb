@@ -29,7 +29,7 @@ Friend Class frmSplash
         pt.Y = CInt((CurScreen.Bounds.Height - Me.Size.Height) / 2)
         Me.Location = pt
         'set new screen position
-        If Not CurScreen Is Screen.PrimaryScreen And Screen.AllScreens.Length > 1 Then
+        If Not CurScreen.Primary And Screen.AllScreens.Length > 1 Then
             'If not primary screen and >1 monitors set, Set new screen
             Me.Left = Me.Left + Screen.PrimaryScreen.Bounds.Width
         End If

@@ -103,8 +103,12 @@ Public Class DocumentTests
         Assert.Equal("Big", Selected(Doc))
         ProgramFixture.UI(Sub()
                               Main.StopReading("test")
-                              Main.cboMode.SelectedIndex = 0
                           End Sub)
+        ' A page with no sentence stops the learning.
+        Open("empty.htm", "<html><head><title>Empty</title></head><body></body></html>")
+        ProgramFixture.UI(Sub() Main.LearnNextWord())
+        Assert.False(ProgramFixture.UI(Function() Main.Reading()))
+        ProgramFixture.UI(Sub() Main.cboMode.SelectedIndex = 0)
         ' Leaving the learning mode gives the character's menu its commands back.
         Assert.False(ProgramFixture.UI(Function() Main.Agent.Commands("Skip").Visible))
         Press(Main.cboMode)
@@ -155,6 +159,9 @@ Public Class DocumentTests
                                                       Return Marks.Trim
                                                   End Function)
         Assert.Equal("RED fish blue fish RED boat", Colours)
+        ' With no page open there is nothing to colour.
+        CloseAll()
+        Press(Main.bHighlight)
     End Sub
 
     <Fact>

@@ -31,6 +31,10 @@ Public Class RibbonTests
                                           Box.Select(Box.Text.IndexOf("colonel"), 7)
                                           Return Box.SelectionColor <> Box.ForeColor
                                       End Function))
+        ' The text goes into the URL escaped.
+        ProgramFixture.UI(Sub() Main.cboSearchString2.Text = "fish & chips")
+        Press(Main.bSearchGo2)
+        PageLoaded("http://www.merriam-webster.com/dictionary/fish%20%26%20chips")
         CloseAll()
         ProgramFixture.UI(Sub()
                               Main.cboSearchTypes.SelectedItem = "Web"
@@ -38,6 +42,8 @@ Public Class RibbonTests
                               Main.cboSearchString.Items.Remove("colonel")
                               Main.cboSearchString2.Items.Remove("This domain")
                               Main.cboSearchString2.Items.Remove("colonel")
+                              Main.cboSearchString.Items.Remove("fish & chips")
+                              Main.cboSearchString2.Items.Remove("fish & chips")
                           End Sub)
         Assert.True(Main.cboSearchString.Enabled)
     End Sub

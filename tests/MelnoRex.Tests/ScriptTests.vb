@@ -67,6 +67,9 @@ Public Class ScriptTests
         ProgramFixture.UI(Sub() Main.wbPhonics.Document.title = "MelnoRexPhonics closephonics")
         Assert.False(Main.WasReadingBeforePhonics)
         Assert.Equal("MelnoRex Phonics", ProgramFixture.UI(Function() Main.wbPhonics.LocationName))
+        ' The word is put on the page as text.
+        Run("LearnWord", "AT&T", "")
+        Assert.Contains("<h2>AT&amp;T</h2>", File.ReadAllText(Path.Combine(AppPath, "phonicsx.htm")))
         File.Delete(Path.Combine(AppPath, "phonicsx.htm"))
     End Sub
 
