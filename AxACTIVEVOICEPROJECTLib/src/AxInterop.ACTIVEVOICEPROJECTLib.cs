@@ -367,32 +367,27 @@ namespace AxACTIVEVOICEPROJECTLib
         /// </summary>
         public virtual void ClickIn(int x, int y)
         {
-            _DirectSSEvents_ClickInEvent e = new _DirectSSEvents_ClickInEvent(x, y);
-            parent.RaiseOnClickIn(parent, e);
+            parent.RaiseOnClickIn(parent, new _DirectSSEvents_ClickInEvent(x, y));
         }
             
         public virtual void ClickOut(int x, int y)
         {
-            _DirectSSEvents_ClickOutEvent e = new _DirectSSEvents_ClickOutEvent(x, y);
-            parent.RaiseOnClickOut(parent, e);
+            parent.RaiseOnClickOut(parent, new _DirectSSEvents_ClickOutEvent(x, y));
         }
             
         public virtual void AudioStart(int hi, int lo)
         {
-            _DirectSSEvents_AudioStartEvent e = new _DirectSSEvents_AudioStartEvent(hi, lo);
-            parent.RaiseOnAudioStart(parent, e);
+            parent.RaiseOnAudioStart(parent, new _DirectSSEvents_AudioStartEvent(hi, lo));
         }
             
         public virtual void AudioStop(int hi, int lo)
         {
-            _DirectSSEvents_AudioStopEvent e = new _DirectSSEvents_AudioStopEvent(hi, lo);
-            parent.RaiseOnAudioStop(parent, e);
+            parent.RaiseOnAudioStop(parent, new _DirectSSEvents_AudioStopEvent(hi, lo));
         }
             
         public virtual void AttribChanged(int which_attribute)
         {
-            _DirectSSEvents_AttribChangedEvent e = new _DirectSSEvents_AttribChangedEvent(which_attribute);
-            parent.RaiseOnAttribChanged(parent, e);
+            parent.RaiseOnAttribChanged(parent, new _DirectSSEvents_AttribChangedEvent(which_attribute));
         }
             
         public virtual void Visual(int timehi, int timelo, short phoneme, short enginePhoneme, int hints, short mouthHeight, short bMouthWidth, short bMouthUpturn, short bJawOpen, short teethUpperVisible, short teethLowerVisible, short tonguePosn, short lipTension)
@@ -400,38 +395,32 @@ namespace AxACTIVEVOICEPROJECTLib
             // All eleven arguments after the first two ints and the hints int are shorts, so two
             // swapped shorts still compile. Keep this order the same as in the constructor and in
             // the interface method.
-            _DirectSSEvents_VisualEvent e = new _DirectSSEvents_VisualEvent(timehi, timelo, phoneme, enginePhoneme, hints, mouthHeight, bMouthWidth, bMouthUpturn, bJawOpen, teethUpperVisible, teethLowerVisible, tonguePosn, lipTension);
-            parent.RaiseOnVisual(parent, e);
+            parent.RaiseOnVisual(parent, new _DirectSSEvents_VisualEvent(timehi, timelo, phoneme, enginePhoneme, hints, mouthHeight, bMouthWidth, bMouthUpturn, bJawOpen, teethUpperVisible, teethLowerVisible, tonguePosn, lipTension));
         }
             
         public virtual void WordPosition(int hi, int lo, int byteoffset)
         {
-            _DirectSSEvents_WordPositionEvent e = new _DirectSSEvents_WordPositionEvent(hi, lo, byteoffset);
-            parent.RaiseOnWordPosition(parent, e);
+            parent.RaiseOnWordPosition(parent, new _DirectSSEvents_WordPositionEvent(hi, lo, byteoffset));
         }
             
         public virtual void BookMark(int hi, int lo, int markNum)
         {
-            _DirectSSEvents_BookMarkEvent e = new _DirectSSEvents_BookMarkEvent(hi, lo, markNum);
-            parent.RaiseOnBookMark(parent, e);
+            parent.RaiseOnBookMark(parent, new _DirectSSEvents_BookMarkEvent(hi, lo, markNum));
         }
             
         public virtual void TextDataStarted(int hi, int lo)
         {
-            _DirectSSEvents_TextDataStartedEvent e = new _DirectSSEvents_TextDataStartedEvent(hi, lo);
-            parent.RaiseOnTextDataStarted(parent, e);
+            parent.RaiseOnTextDataStarted(parent, new _DirectSSEvents_TextDataStartedEvent(hi, lo));
         }
             
         public virtual void TextDataDone(int hi, int lo, int flags)
         {
-            _DirectSSEvents_TextDataDoneEvent e = new _DirectSSEvents_TextDataDoneEvent(hi, lo, flags);
-            parent.RaiseOnTextDataDone(parent, e);
+            parent.RaiseOnTextDataDone(parent, new _DirectSSEvents_TextDataDoneEvent(hi, lo, flags));
         }
             
         public virtual void ActiveVoiceStartup(int init, int init2)
         {
-            _DirectSSEvents_ActiveVoiceStartupEvent e = new _DirectSSEvents_ActiveVoiceStartupEvent(init, init2);
-            parent.RaiseOnActiveVoiceStartup(parent, e);
+            parent.RaiseOnActiveVoiceStartup(parent, new _DirectSSEvents_ActiveVoiceStartupEvent(init, init2));
         }
             
         /// <summary>
@@ -440,14 +429,12 @@ namespace AxACTIVEVOICEPROJECTLib
         public virtual void Debugging()
         {
             // This notification carries no data, so a fresh empty EventArgs is passed.
-            System.EventArgs e = new System.EventArgs();
-            parent.RaiseOnDebugging(parent, e);
+            parent.RaiseOnDebugging(parent, new System.EventArgs());
         }
             
         public virtual void Error(uint warning, string details, string message)
         {
-            _DirectSSEvents_ErrorEvent e = new _DirectSSEvents_ErrorEvent(warning, details, message);
-            parent.RaiseOnError(parent, e);
+            parent.RaiseOnError(parent, new _DirectSSEvents_ErrorEvent(warning, details, message));
         }
             
         /// <summary>
@@ -456,16 +443,14 @@ namespace AxACTIVEVOICEPROJECTLib
         /// </summary>
         public virtual void warning(uint warning, string details, string message)
         {
-            _DirectSSEvents_warningEvent e = new _DirectSSEvents_warningEvent(warning, details, message);
-            parent.RaiseOnwarning(parent, e);
+            parent.RaiseOnwarning(parent, new _DirectSSEvents_warningEvent(warning, details, message));
         }
             
         public virtual void VisualFuture(int milliseconds, int timehi, int timelo, short phoneme, short enginePhoneme, int hints, short mouthHeight, short bMouthWidth, short bMouthUpturn, short bJawOpen, short teethUpperVisible, short teethLowerVisible, short tonguePosn, short lipTension)
         {
             // Same rule as Visual: milliseconds comes first, then the arguments in the same order
             // as Visual. The compiler cannot catch two shorts swapped by position.
-            _DirectSSEvents_VisualFutureEvent e = new _DirectSSEvents_VisualFutureEvent(milliseconds, timehi, timelo, phoneme, enginePhoneme, hints, mouthHeight, bMouthWidth, bMouthUpturn, bJawOpen, teethUpperVisible, teethLowerVisible, tonguePosn, lipTension);
-            parent.RaiseOnVisualFuture(parent, e);
+            parent.RaiseOnVisualFuture(parent, new _DirectSSEvents_VisualFutureEvent(milliseconds, timehi, timelo, phoneme, enginePhoneme, hints, mouthHeight, bMouthWidth, bMouthUpturn, bJawOpen, teethUpperVisible, teethLowerVisible, tonguePosn, lipTension));
         }
     }
 }
