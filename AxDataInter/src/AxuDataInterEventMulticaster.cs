@@ -35,14 +35,12 @@ namespace AxDataInter {
 		
 		public virtual void ReceptorConnected()
 		{
-			System.EventArgs e = new System.EventArgs();
-			parent.RaiseOnReceptorConnected(parent, e);
+			parent.RaiseOnReceptorConnected(parent, new System.EventArgs());
 		}
 		
 		public virtual void ReceptorDisconnected()
 		{
-			System.EventArgs e = new System.EventArgs();
-			parent.RaiseOnReceptorDisconnected(parent, e);
+			parent.RaiseOnReceptorDisconnected(parent, new System.EventArgs());
 		}
 	}
 }
