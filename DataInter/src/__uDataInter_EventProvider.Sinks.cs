@@ -8,16 +8,10 @@ namespace DataInter {
         private System.Runtime.InteropServices.ComTypes.IConnectionPoint
               m_ConnectionPoint;
         private void Init() {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint cp;
-            // Identifies the event interface whose connection point is requested. It is built from
-            // 16 bytes in Guid's byte-array layout.
-            System.Guid _uuid = new System.Guid(new byte[] {
-                195, 172, 228, 68, 1, 191, 157, 72, 131, 196, 195, 250, 64,
-                204, 135, 20});
+            // Identifies the event interface whose connection point is requested.
+            System.Guid _uuid = typeof(__uDataInter).GUID;
             m_ConnectionPointContainer.
-              FindConnectionPoint(ref _uuid, out cp);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)
-                cp;
+              FindConnectionPoint(ref _uuid, out m_ConnectionPoint);
             // One list holds sinks for all three event kinds, so the connection is released only
             // when none remain.
             m_aEventSinkHelpers = new System.Collections.ArrayList();

@@ -30,11 +30,11 @@ namespace DataInter
         /// The string is passed by reference, so a handler may replace it before control returns to
         /// the component.
         /// </summary>
-        public void DataReceived(ref string a)
+        public void DataReceived(ref string Data)
         {
             if (this.m_DataReceivedDelegate != null)
             {
-                this.m_DataReceivedDelegate(ref a);
+                this.m_DataReceivedDelegate(ref Data);
             }
         }
 
