@@ -12,46 +12,46 @@ namespace MSHTML
 		/// field, if one is attached. Because the class is marked ClassInterfaceType.None, COM sees
 		/// only the event interface it implements, with no extra class interface.
 		/// </summary>
-		public void onselect(IHTMLEventObj a)
+		public void onselect(IHTMLEventObj pEvtObj)
 		{
 			if (m_onselectDelegate != null)
-				m_onselectDelegate(a);
+				m_onselectDelegate(pEvtObj);
 		}
 		
 		/// <summary>
 		/// Events that return bool answer false when no handler is attached. Events that return
 		/// void do nothing in that case.
 		/// </summary>
-		public bool onhelp(IHTMLEventObj a)
+		public bool onhelp(IHTMLEventObj pEvtObj)
 		{
 			// The check and the call read the field separately. A handler removed from another
 			// thread between the two reads would not be caught by this check.
 			if (m_onhelpDelegate != null)
-				return ((bool)(m_onhelpDelegate(a)));
+				return m_onhelpDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public bool onclick(IHTMLEventObj a)
+		public bool onclick(IHTMLEventObj pEvtObj)
 		{
 			if (m_onclickDelegate != null)
-				return ((bool)(m_onclickDelegate(a)));
+				return m_onclickDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public bool ondblclick(IHTMLEventObj a)
+		public bool ondblclick(IHTMLEventObj pEvtObj)
 		{
 			if (m_ondblclickDelegate != null)
-				return ((bool)(m_ondblclickDelegate(a)));
+				return m_ondblclickDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public bool onkeypress(IHTMLEventObj a)
+		public bool onkeypress(IHTMLEventObj pEvtObj)
 		{
 			if (m_onkeypressDelegate != null)
-				return ((bool)(m_onkeypressDelegate(a)));
+				return m_onkeypressDelegate(pEvtObj);
 			else 
 				return false;
 		}
@@ -59,74 +59,74 @@ namespace MSHTML
 		/// <summary>
 		/// Key down and key up return nothing. Only key press passes a bool back.
 		/// </summary>
-		public void onkeydown(IHTMLEventObj a)
+		public void onkeydown(IHTMLEventObj pEvtObj)
 		{
 			if (m_onkeydownDelegate != null)
-				m_onkeydownDelegate(a);
+				m_onkeydownDelegate(pEvtObj);
 		}
 		
-		public void onkeyup(IHTMLEventObj a)
+		public void onkeyup(IHTMLEventObj pEvtObj)
 		{
 			if (m_onkeyupDelegate != null)
-				m_onkeyupDelegate(a);
+				m_onkeyupDelegate(pEvtObj);
 		}
 		
-		public void onmouseout(IHTMLEventObj a)
+		public void onmouseout(IHTMLEventObj pEvtObj)
 		{
 			if (m_onmouseoutDelegate != null)
-				m_onmouseoutDelegate(a);
+				m_onmouseoutDelegate(pEvtObj);
 		}
 		
-		public void onmouseover(IHTMLEventObj a)
+		public void onmouseover(IHTMLEventObj pEvtObj)
 		{
 			if (m_onmouseoverDelegate != null)
-				m_onmouseoverDelegate(a);
+				m_onmouseoverDelegate(pEvtObj);
 		}
 		
-		public void onmousemove(IHTMLEventObj a)
+		public void onmousemove(IHTMLEventObj pEvtObj)
 		{
 			if (m_onmousemoveDelegate != null)
-				m_onmousemoveDelegate(a);
+				m_onmousemoveDelegate(pEvtObj);
 		}
 		
-		public void onmousedown(IHTMLEventObj a)
+		public void onmousedown(IHTMLEventObj pEvtObj)
 		{
 			if (m_onmousedownDelegate != null)
-				m_onmousedownDelegate(a);
+				m_onmousedownDelegate(pEvtObj);
 		}
 		
-		public void onmouseup(IHTMLEventObj a)
+		public void onmouseup(IHTMLEventObj pEvtObj)
 		{
 			if (m_onmouseupDelegate != null)
-				m_onmouseupDelegate(a);
+				m_onmouseupDelegate(pEvtObj);
 		}
 		
 		/// <summary>
 		/// With no handler attached, this answers false, the same as every other bool event. Any
 		/// code that attaches or detaches handlers should expect that default.
 		/// </summary>
-		public bool onselectstart(IHTMLEventObj a)
+		public bool onselectstart(IHTMLEventObj pEvtObj)
 		{
 			if (m_onselectstartDelegate != null)
-				return ((bool)(m_onselectstartDelegate(a)));
+				return m_onselectstartDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public void onfilterchange(IHTMLEventObj a)
+		public void onfilterchange(IHTMLEventObj pEvtObj)
 		{
 			if (m_onfilterchangeDelegate != null)
-				m_onfilterchangeDelegate(a);
+				m_onfilterchangeDelegate(pEvtObj);
 		}
 		
 		/// <summary>
 		/// As with the other drag and drop events that return bool, a missing handler gives false,
 		/// not a pass-through of the default.
 		/// </summary>
-		public bool ondragstart(IHTMLEventObj a)
+		public bool ondragstart(IHTMLEventObj pEvtObj)
 		{
 			if (m_ondragstartDelegate != null)
-				return ((bool)(m_ondragstartDelegate(a)));
+				return m_ondragstartDelegate(pEvtObj);
 			else 
 				return false;
 		}
@@ -135,24 +135,24 @@ namespace MSHTML
 		/// The update events split the same way: before-update and error-update return the
 		/// handler's bool, and after-update returns nothing.
 		/// </summary>
-		public bool onbeforeupdate(IHTMLEventObj a)
+		public bool onbeforeupdate(IHTMLEventObj pEvtObj)
 		{
 			if (m_onbeforeupdateDelegate != null)
-				return ((bool)(m_onbeforeupdateDelegate(a)));
+				return m_onbeforeupdateDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public void onafterupdate(IHTMLEventObj a)
+		public void onafterupdate(IHTMLEventObj pEvtObj)
 		{
 			if (m_onafterupdateDelegate != null)
-				m_onafterupdateDelegate(a);
+				m_onafterupdateDelegate(pEvtObj);
 		}
 		
-		public bool onerrorupdate(IHTMLEventObj a)
+		public bool onerrorupdate(IHTMLEventObj pEvtObj)
 		{
 			if (m_onerrorupdateDelegate != null)
-				return ((bool)(m_onerrorupdateDelegate(a)));
+				return m_onerrorupdateDelegate(pEvtObj);
 			else 
 				return false;
 		}
@@ -161,118 +161,118 @@ namespace MSHTML
 		/// Row exit returns the handler's bool, or false when there is none. Row enter returns
 		/// nothing.
 		/// </summary>
-		public bool onrowexit(IHTMLEventObj a)
+		public bool onrowexit(IHTMLEventObj pEvtObj)
 		{
 			if (m_onrowexitDelegate != null)
-				return ((bool)(m_onrowexitDelegate(a)));
+				return m_onrowexitDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public void onrowenter(IHTMLEventObj a)
+		public void onrowenter(IHTMLEventObj pEvtObj)
 		{
 			if (m_onrowenterDelegate != null)
-				m_onrowenterDelegate(a);
+				m_onrowenterDelegate(pEvtObj);
 		}
 		
-		public void ondatasetchanged(IHTMLEventObj a)
+		public void ondatasetchanged(IHTMLEventObj pEvtObj)
 		{
 			if (m_ondatasetchangedDelegate != null)
-				m_ondatasetchangedDelegate(a);
+				m_ondatasetchangedDelegate(pEvtObj);
 		}
 		
-		public void ondataavailable(IHTMLEventObj a)
+		public void ondataavailable(IHTMLEventObj pEvtObj)
 		{
 			if (m_ondataavailableDelegate != null)
-				m_ondataavailableDelegate(a);
+				m_ondataavailableDelegate(pEvtObj);
 		}
 		
-		public void ondatasetcomplete(IHTMLEventObj a)
+		public void ondatasetcomplete(IHTMLEventObj pEvtObj)
 		{
 			if (m_ondatasetcompleteDelegate != null)
-				m_ondatasetcompleteDelegate(a);
+				m_ondatasetcompleteDelegate(pEvtObj);
 		}
 		
-		public void onlosecapture(IHTMLEventObj a)
+		public void onlosecapture(IHTMLEventObj pEvtObj)
 		{
 			if (m_onlosecaptureDelegate != null)
-				m_onlosecaptureDelegate(a);
+				m_onlosecaptureDelegate(pEvtObj);
 		}
 		
-		public void onpropertychange(IHTMLEventObj a)
+		public void onpropertychange(IHTMLEventObj pEvtObj)
 		{
 			if (m_onpropertychangeDelegate != null)
-				m_onpropertychangeDelegate(a);
+				m_onpropertychangeDelegate(pEvtObj);
 		}
 		
-		public void onscroll(IHTMLEventObj a)
+		public void onscroll(IHTMLEventObj pEvtObj)
 		{
 			if (m_onscrollDelegate != null)
-				m_onscrollDelegate(a);
+				m_onscrollDelegate(pEvtObj);
 		}
 		
-		public void onfocus(IHTMLEventObj a)
+		public void onfocus(IHTMLEventObj pEvtObj)
 		{
 			if (m_onfocusDelegate != null)
-				m_onfocusDelegate(a);
+				m_onfocusDelegate(pEvtObj);
 		}
 		
-		public void onblur(IHTMLEventObj a)
+		public void onblur(IHTMLEventObj pEvtObj)
 		{
 			if (m_onblurDelegate != null)
-				m_onblurDelegate(a);
+				m_onblurDelegate(pEvtObj);
 		}
 		
-		public void onresize(IHTMLEventObj a)
+		public void onresize(IHTMLEventObj pEvtObj)
 		{
 			if (m_onresizeDelegate != null)
-				m_onresizeDelegate(a);
+				m_onresizeDelegate(pEvtObj);
 		}
 		
-		public bool ondrag(IHTMLEventObj a)
+		public bool ondrag(IHTMLEventObj pEvtObj)
 		{
 			if (m_ondragDelegate != null)
-				return ((bool)(m_ondragDelegate(a)));
+				return m_ondragDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public void ondragend(IHTMLEventObj a)
+		public void ondragend(IHTMLEventObj pEvtObj)
 		{
 			if (m_ondragendDelegate != null)
-				m_ondragendDelegate(a);
+				m_ondragendDelegate(pEvtObj);
 		}
 		
-		public bool ondragenter(IHTMLEventObj a)
+		public bool ondragenter(IHTMLEventObj pEvtObj)
 		{
 			if (m_ondragenterDelegate != null)
-				return ((bool)(m_ondragenterDelegate(a)));
+				return m_ondragenterDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public bool ondragover(IHTMLEventObj a)
+		public bool ondragover(IHTMLEventObj pEvtObj)
 		{
 			if (m_ondragoverDelegate != null)
-				return ((bool)(m_ondragoverDelegate(a)));
+				return m_ondragoverDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public void ondragleave(IHTMLEventObj a)
+		public void ondragleave(IHTMLEventObj pEvtObj)
 		{
 			if (m_ondragleaveDelegate != null)
-				m_ondragleaveDelegate(a);
+				m_ondragleaveDelegate(pEvtObj);
 		}
 		
 		/// <summary>
 		/// The drop result comes only from the handler. There is no fallback beyond false when none
 		/// is attached.
 		/// </summary>
-		public bool ondrop(IHTMLEventObj a)
+		public bool ondrop(IHTMLEventObj pEvtObj)
 		{
 			if (m_ondropDelegate != null)
-				return ((bool)(m_ondropDelegate(a)));
+				return m_ondropDelegate(pEvtObj);
 			else 
 				return false;
 		}
@@ -281,50 +281,50 @@ namespace MSHTML
 		/// The before-clipboard events (cut, copy, paste) follow the same rule. The handler's
 		/// answer is returned unchanged, and false is returned when there is none.
 		/// </summary>
-		public bool onbeforecut(IHTMLEventObj a)
+		public bool onbeforecut(IHTMLEventObj pEvtObj)
 		{
 			if (m_onbeforecutDelegate != null)
-				return ((bool)(m_onbeforecutDelegate(a)));
+				return m_onbeforecutDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public bool oncut(IHTMLEventObj a)
+		public bool oncut(IHTMLEventObj pEvtObj)
 		{
 			if (m_oncutDelegate != null)
-				return ((bool)(m_oncutDelegate(a)));
+				return m_oncutDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public bool onbeforecopy(IHTMLEventObj a)
+		public bool onbeforecopy(IHTMLEventObj pEvtObj)
 		{
 			if (m_onbeforecopyDelegate != null)
-				return ((bool)(m_onbeforecopyDelegate(a)));
+				return m_onbeforecopyDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public bool oncopy(IHTMLEventObj a)
+		public bool oncopy(IHTMLEventObj pEvtObj)
 		{
 			if (m_oncopyDelegate != null)
-				return ((bool)(m_oncopyDelegate(a)));
+				return m_oncopyDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public bool onbeforepaste(IHTMLEventObj a)
+		public bool onbeforepaste(IHTMLEventObj pEvtObj)
 		{
 			if (m_onbeforepasteDelegate != null)
-				return ((bool)(m_onbeforepasteDelegate(a)));
+				return m_onbeforepasteDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public bool onpaste(IHTMLEventObj a)
+		public bool onpaste(IHTMLEventObj pEvtObj)
 		{
 			if (m_onpasteDelegate != null)
-				return ((bool)(m_onpasteDelegate(a)));
+				return m_onpasteDelegate(pEvtObj);
 			else 
 				return false;
 		}
@@ -333,168 +333,168 @@ namespace MSHTML
 		/// The context menu answer also comes only from the handler, or is false when none is
 		/// attached.
 		/// </summary>
-		public bool oncontextmenu(IHTMLEventObj a)
+		public bool oncontextmenu(IHTMLEventObj pEvtObj)
 		{
 			if (m_oncontextmenuDelegate != null)
-				return ((bool)(m_oncontextmenuDelegate(a)));
+				return m_oncontextmenuDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public void onrowsdelete(IHTMLEventObj a)
+		public void onrowsdelete(IHTMLEventObj pEvtObj)
 		{
 			if (m_onrowsdeleteDelegate != null)
-				m_onrowsdeleteDelegate(a);
+				m_onrowsdeleteDelegate(pEvtObj);
 		}
 		
-		public void onrowsinserted(IHTMLEventObj a)
+		public void onrowsinserted(IHTMLEventObj pEvtObj)
 		{
 			if (m_onrowsinsertedDelegate != null)
-				m_onrowsinsertedDelegate(a);
+				m_onrowsinsertedDelegate(pEvtObj);
 		}
 		
-		public void oncellchange(IHTMLEventObj a)
+		public void oncellchange(IHTMLEventObj pEvtObj)
 		{
 			if (m_oncellchangeDelegate != null)
-				m_oncellchangeDelegate(a);
+				m_oncellchangeDelegate(pEvtObj);
 		}
 		
-		public void onreadystatechange(IHTMLEventObj a)
+		public void onreadystatechange(IHTMLEventObj pEvtObj)
 		{
 			if (m_onreadystatechangeDelegate != null)
-				m_onreadystatechangeDelegate(a);
+				m_onreadystatechangeDelegate(pEvtObj);
 		}
 		
-		public void onlayoutcomplete(IHTMLEventObj a)
+		public void onlayoutcomplete(IHTMLEventObj pEvtObj)
 		{
 			if (m_onlayoutcompleteDelegate != null)
-				m_onlayoutcompleteDelegate(a);
+				m_onlayoutcompleteDelegate(pEvtObj);
 		}
 		
-		public void onpage(IHTMLEventObj a)
+		public void onpage(IHTMLEventObj pEvtObj)
 		{
 			if (m_onpageDelegate != null)
-				m_onpageDelegate(a);
+				m_onpageDelegate(pEvtObj);
 		}
 		
-		public void onmouseenter(IHTMLEventObj a)
+		public void onmouseenter(IHTMLEventObj pEvtObj)
 		{
 			if (m_onmouseenterDelegate != null)
-				m_onmouseenterDelegate(a);
+				m_onmouseenterDelegate(pEvtObj);
 		}
 		
-		public void onmouseleave(IHTMLEventObj a)
+		public void onmouseleave(IHTMLEventObj pEvtObj)
 		{
 			if (m_onmouseleaveDelegate != null)
-				m_onmouseleaveDelegate(a);
+				m_onmouseleaveDelegate(pEvtObj);
 		}
 		
-		public void onactivate(IHTMLEventObj a)
+		public void onactivate(IHTMLEventObj pEvtObj)
 		{
 			if (m_onactivateDelegate != null)
-				m_onactivateDelegate(a);
+				m_onactivateDelegate(pEvtObj);
 		}
 		
-		public void ondeactivate(IHTMLEventObj a)
+		public void ondeactivate(IHTMLEventObj pEvtObj)
 		{
 			if (m_ondeactivateDelegate != null)
-				m_ondeactivateDelegate(a);
+				m_ondeactivateDelegate(pEvtObj);
 		}
 		
 		/// <summary>
 		/// The before-activate and before-deactivate events return the handler's bool, or false
 		/// when no handler is attached.
 		/// </summary>
-		public bool onbeforedeactivate(IHTMLEventObj a)
+		public bool onbeforedeactivate(IHTMLEventObj pEvtObj)
 		{
 			if (m_onbeforedeactivateDelegate != null)
-				return ((bool)(m_onbeforedeactivateDelegate(a)));
+				return m_onbeforedeactivateDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public bool onbeforeactivate(IHTMLEventObj a)
+		public bool onbeforeactivate(IHTMLEventObj pEvtObj)
 		{
 			if (m_onbeforeactivateDelegate != null)
-				return ((bool)(m_onbeforeactivateDelegate(a)));
+				return m_onbeforeactivateDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public void onfocusin(IHTMLEventObj a)
+		public void onfocusin(IHTMLEventObj pEvtObj)
 		{
 			if (m_onfocusinDelegate != null)
-				m_onfocusinDelegate(a);
+				m_onfocusinDelegate(pEvtObj);
 		}
 		
-		public void onfocusout(IHTMLEventObj a)
+		public void onfocusout(IHTMLEventObj pEvtObj)
 		{
 			if (m_onfocusoutDelegate != null)
-				m_onfocusoutDelegate(a);
+				m_onfocusoutDelegate(pEvtObj);
 		}
 		
-		public void onmove(IHTMLEventObj a)
+		public void onmove(IHTMLEventObj pEvtObj)
 		{
 			if (m_onmoveDelegate != null)
-				m_onmoveDelegate(a);
+				m_onmoveDelegate(pEvtObj);
 		}
 		
 		/// <summary>
 		/// Control select, move start and resize start return bool. Their matching end events
 		/// return nothing.
 		/// </summary>
-		public bool oncontrolselect(IHTMLEventObj a)
+		public bool oncontrolselect(IHTMLEventObj pEvtObj)
 		{
 			if (m_oncontrolselectDelegate != null)
-				return ((bool)(m_oncontrolselectDelegate(a)));
+				return m_oncontrolselectDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public bool onmovestart(IHTMLEventObj a)
+		public bool onmovestart(IHTMLEventObj pEvtObj)
 		{
 			if (m_onmovestartDelegate != null)
-				return ((bool)(m_onmovestartDelegate(a)));
+				return m_onmovestartDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public void onmoveend(IHTMLEventObj a)
+		public void onmoveend(IHTMLEventObj pEvtObj)
 		{
 			if (m_onmoveendDelegate != null)
-				m_onmoveendDelegate(a);
+				m_onmoveendDelegate(pEvtObj);
 		}
 		
-		public bool onresizestart(IHTMLEventObj a)
+		public bool onresizestart(IHTMLEventObj pEvtObj)
 		{
 			if (m_onresizestartDelegate != null)
-				return ((bool)(m_onresizestartDelegate(a)));
+				return m_onresizestartDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public void onresizeend(IHTMLEventObj a)
+		public void onresizeend(IHTMLEventObj pEvtObj)
 		{
 			if (m_onresizeendDelegate != null)
-				m_onresizeendDelegate(a);
+				m_onresizeendDelegate(pEvtObj);
 		}
 		
 		/// <summary>
 		/// The wheel event is one of the events that returns bool. It returns false when no handler
 		/// is attached.
 		/// </summary>
-		public bool onmousewheel(IHTMLEventObj a)
+		public bool onmousewheel(IHTMLEventObj pEvtObj)
 		{
 			if (m_onmousewheelDelegate != null)
-				return ((bool)(m_onmousewheelDelegate(a)));
+				return m_onmousewheelDelegate(pEvtObj);
 			else 
 				return false;
 		}
 		
-		public void onchange(IHTMLEventObj a)
+		public void onchange(IHTMLEventObj pEvtObj)
 		{
 			if (m_onchangeDelegate != null)
-				m_onchangeDelegate(a);
+				m_onchangeDelegate(pEvtObj);
 		}
 		
 		/// <summary>
