@@ -11,6 +11,6 @@ trap 'kill $server $program 2>/dev/null; rm -f "$log"' EXIT
 trap 'exit 1' INT TERM
 until line=$(head -n 1 "$log") && [ -n "$line" ]; do sleep 0.1; done
 export http_proxy=http://127.0.0.1:${line##*:} MONO_IOMAP=all DISPLAY=${DISPLAY:-:99}
-mono "$here/003_MelnoRex/src/$bin/MelnoRex.exe" "$@" &
+mono "$here/MelnoRex/src/$bin/MelnoRex.exe" "$@" &
 program=$!
 wait $program
