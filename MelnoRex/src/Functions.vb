@@ -262,16 +262,16 @@ Partial Module Functions
     Public Function CleanString(ByRef Before, ByRef CharType) As String
 
         Dim i As Integer
-        Dim Era As String
+        Dim Cleaned As String
         Dim C As String
-        Era = ""
+        Cleaned = ""
         For i = 1 To Len(Before)
             C = Mid(Before, i, 1)
             If IsCharacter(C, CharType) Then
-                Era = Era & C
+                Cleaned = Cleaned & C
             End If
         Next i
-        CleanString = Era
+        CleanString = Cleaned
     End Function
 
     Public Function CleanStringAny(ByRef Before As String, ByRef CharType As String) As Boolean
@@ -293,25 +293,25 @@ Partial Module Functions
     ''' </summary>
     Public Function GetToken(ByRef Start As Integer, ByRef Source As String, ByRef LeftBracket As String, ByRef RightBracket As String) As String
 
-        Dim iLeft, iRight, Center As Object
-        Dim Old As String
-        Old = ""
+        Dim iLeft, iRight, Before As Object
+        Dim Token As String
+        Token = ""
         If Start < Len(Source) Then
             iLeft = InStr(Start, Source, LeftBracket, CompareMethod.Text)
-            Center = ""
+            Before = ""
             If iLeft > 0 Then
                 iRight = InStr(iLeft + Len(LeftBracket), Source, RightBracket, CompareMethod.Text)
                 If iRight > 0 Then
-                    Old = Mid(Source, iLeft + Len(LeftBracket), iRight - iLeft - Len(LeftBracket))
+                    Token = Mid(Source, iLeft + Len(LeftBracket), iRight - iLeft - Len(LeftBracket))
                     Start = iLeft
                     If iLeft > 1 Then
-                        Center = Left(Source, iLeft - 1)
+                        Before = Left(Source, iLeft - 1)
                     End If
                     ' iRight is reused here to hold the text after the closing bracket. It is no
                     ' longer a position.
                     iRight = Right(Source, Len(Source) - iRight - Len(RightBracket) + 1)
-                    Source = Center & iRight
-                    GetToken = Old
+                    Source = Before & iRight
+                    GetToken = Token
                     Exit Function
                 End If
             End If
@@ -320,7 +320,7 @@ Partial Module Functions
             ' and "" is returned.
             Start = Len(Source)
         End If
-        GetToken = Old
+        GetToken = Token
     End Function
 
     ''' <summary>
@@ -371,23 +371,23 @@ Partial Module Functions
 
         Dim iPos As Object
         Dim IsNumericAbbreviation, IsTitle As Object
-        Dim Next_Renamed As String
+        Dim NextChar As String
 
         iPos = InStrRev(WordText, ".", -1, CompareMethod.Binary)
         If iPos > 0 Then
             If iPos < Len(WordText) Then
-                Next_Renamed = Mid(WordText, iPos + 1, 1)
+                NextChar = Mid(WordText, iPos + 1, 1)
             Else
-                Next_Renamed = ""
+                NextChar = ""
             End If
-            ' The length test is needed because InStr would match an empty Next_Renamed.
-            IsNumericAbbreviation = (InStr(1, Numbers, Next_Renamed, CompareMethod.Binary) <> 0) And (Len(Next_Renamed) <> 0)
+            ' The length test is needed because InStr would match an empty NextChar.
+            IsNumericAbbreviation = (InStr(1, Numbers, NextChar, CompareMethod.Binary) <> 0) And (Len(NextChar) <> 0)
             ' Abbreviations must start and end with "|" so that its first and last entries can
             ' match. The lookup ignores case.
             iPos = InStr(1, Abbreviations, "|" & Trim(WordText) & "|", CompareMethod.Text)
             ' And binds tighter than Or, so the last clause applies even to numeric words. The
             ' numeric test is checked first below, so such words still return 1.
-            IsTitle = (Not IsNumericAbbreviation) And ((iPos > 0) Or (Len(Trim(WordText)) <= 2)) Or ((Len(Next_Renamed) > 0) And (InStr(1, Characters, Next_Renamed, CompareMethod.Text) <> 0))
+            IsTitle = (Not IsNumericAbbreviation) And ((iPos > 0) Or (Len(Trim(WordText)) <= 2)) Or ((Len(NextChar) > 0) And (InStr(1, Characters, NextChar, CompareMethod.Text) <> 0))
             If IsNumericAbbreviation Then
                 IsAbbreviation = 1
             ElseIf IsTitle Then
@@ -487,8 +487,8 @@ Partial Module Functions
     ''' gives {1, 2, 0}. Arrays are reference types, so inputArray is sorted in place either way.
     ''' Without ReturnIndex the result is Nothing. Errors are swallowed and also return Nothing.
     ''' </summary>
-    Public Function cBubbleSort(ByRef inputArray As Object, Optional ByRef ReturnIndex As Boolean = False) As Integer()
-        Dim outerFlag, innerFlag As Int32
+    Public Function BubbleSort(ByRef inputArray As Object, Optional ByRef ReturnIndex As Boolean = False) As Integer()
+        Dim Outer, Inner As Int32
         Dim indexArray() As Int32
         Dim sortedArray As Object
         Try
@@ -499,30 +499,30 @@ Partial Module Functions
                 ' array.
                 sortedArray = inputArray
                 ' Initialise array with corresponding values
-                For outerFlag = ArrayBase To ArrayTop
-                    indexArray(outerFlag) = outerFlag
+                For Outer = ArrayBase To ArrayTop
+                    indexArray(Outer) = Outer
                 Next
-                For outerFlag = ArrayTop To ArrayBase Step -1
-                    For innerFlag = ArrayBase + 1 To outerFlag
-                        If sortedArray(innerFlag - 1) > sortedArray(outerFlag) Then
-                            Swap(sortedArray(innerFlag - 1), sortedArray(outerFlag))
-                            Swap(indexArray(innerFlag - 1), indexArray(outerFlag))
+                For Outer = ArrayTop To ArrayBase Step -1
+                    For Inner = ArrayBase + 1 To Outer
+                        If sortedArray(Inner - 1) > sortedArray(Outer) Then
+                            Swap(sortedArray(Inner - 1), sortedArray(Outer))
+                            Swap(indexArray(Inner - 1), indexArray(Outer))
                         End If
 
                     Next
                 Next
                 ' return sorted index
-                cBubbleSort = Support.CopyArray(indexArray)
+                BubbleSort = Support.CopyArray(indexArray)
                 Exit Function
             End If
-            ' Each outer pass moves the largest remaining item to position outerFlag.
-            For outerFlag = ArrayTop To ArrayBase Step -1
-                For innerFlag = ArrayBase + 1 To outerFlag
+            ' Each outer pass moves the largest remaining item to position Outer.
+            For Outer = ArrayTop To ArrayBase Step -1
+                For Inner = ArrayBase + 1 To Outer
 
-                    If inputArray(innerFlag - 1) > inputArray(outerFlag) Then
-                        Swap(inputArray(innerFlag - 1), inputArray(outerFlag))
+                    If inputArray(Inner - 1) > inputArray(Outer) Then
+                        Swap(inputArray(Inner - 1), inputArray(Outer))
                         If ReturnIndex Then
-                            Swap(indexArray(innerFlag - 1), indexArray(outerFlag))
+                            Swap(indexArray(Inner - 1), indexArray(Outer))
                         End If
                     End If
                 Next
@@ -988,7 +988,7 @@ Partial Module Functions
     ''' item. Leading, trailing or doubled separators also give empty items. The Short counter
     ''' limits the array to 32767 items.
     ''' </summary>
-    Private Sub LoadFilePipelineStringArray(ByRef Many() As String, ByRef Source As String, ByRef Separator As String)
+    Private Sub SplitToArray(ByRef Many() As String, ByRef Source As String, ByRef Separator As String)
         '----------------------------------------------------------------------------------
         'Purpose: flattens the temporary array into the real array
         '----------------------------------------------------------------------------------
@@ -1035,7 +1035,7 @@ Partial Module Functions
         '----------------------------------------------------------------------------------
         Dim pipes() As String
         IncludesAny = ""
-        LoadFilePipelineStringArray(pipes, Many, Pipeline)
+        SplitToArray(pipes, Many, Pipeline)
         If (Source Is Nothing OrElse Source.Length = 0) Then Exit Function
 
         IncludesAny = IncludesAnyArray(Source, pipes)
@@ -1078,7 +1078,7 @@ Partial Module Functions
 
         ' this array set is all strings that Might Be Contained in the URL of a page
         ' called in IsFeedButton()
-        LoadFilePipelineStringArray(FeedAnchors, "feeds|index_rss|rss feed", "|")
+        SplitToArray(FeedAnchors, "feeds|index_rss|rss feed", "|")
 
         ' this array contains all the domains that need longer times between page loads
         ' used in calculating the time between pageloads
@@ -1089,51 +1089,51 @@ Partial Module Functions
 
         ' this is the list of urls that will be surounded by question marks in the Readers Names
         ' searches IsQuestionURL
-        LoadFilePipelineStringArray(QuestionURLs, "nytimes|wsj|barrons|usatoday", "|")
+        SplitToArray(QuestionURLs, "nytimes|wsj|barrons|usatoday", "|")
 
         ' special commands for launching Windows Apps
         ' called from only clsmsie
-        LoadFilePipelineStringArray(EmbedFileCommands, "openembed|readembed", "|")
+        SplitToArray(EmbedFileCommands, "openembed|readembed", "|")
 
         ' this is a list of the error pages that the browser can show
         ' used only by clsMsie
-        LoadFilePipelineStringArray(DocError, "about:blank|http:///|system32\shdoclc.dll/dnserror.htm", "|")
+        SplitToArray(DocError, "about:blank|http:///|system32\shdoclc.dll/dnserror.htm", "|")
 
         ' this is a list of blank tables that we need to throw away
         ' searched in frmHTML.document_onReadyStateChanged only
-        LoadFilePipelineStringArray(BadTableHTML, "ebanner|contextuallinks|advlinks|splinksinner", "|")
+        SplitToArray(BadTableHTML, "ebanner|contextuallinks|advlinks|splinksinner", "|")
 
         ' these Are sentence objects that we don't want to read!!!
         ' searched from frmHTML.cheatset and from clsDocument.initobjects
-        LoadFilePipelineStringArray(BadSentenceObjects, "<select|<option|<input", "|")
+        SplitToArray(BadSentenceObjects, "<select|<option|<input", "|")
 
         ' these are all strings in a URL that denote that we should be going to the next
         ' page in a blog type of reading
-        LoadFilePipelineStringArray(SentenceForwardRSS, "baltimoresun|abcnews|usatoday", "|")
+        SplitToArray(SentenceForwardRSS, "baltimoresun|abcnews|usatoday", "|")
 
         ' Real RSS files
         ' called from frmHTML.GetContent 
-        LoadFilePipelineStringArray(RealRSS, "<rss version=|rdf:rdf|<rss xmlns|/atom/|an rss feed powered by feedburner", "|")
+        SplitToArray(RealRSS, "<rss version=|rdf:rdf|<rss xmlns|/atom/|an rss feed powered by feedburner", "|")
 
         ' Good RSS files
         ' called from frmHTML.kickoffRSSread
-        LoadFilePipelineStringArray(GoodRSS, "rss|xml|rdf|feeds.feedburner", "|")
+        SplitToArray(GoodRSS, "rss|xml|rdf|feeds.feedburner", "|")
 
         ' Bad RSS files
         ' called from frmHTML.kickoffRSSread
-        LoadFilePipelineStringArray(BadRSS, ".htm|add.my.yahoo|subscribe|webid|google|mailto|logout|hotbot|interaktonline|register|login|sponsor|storyid|readers|aggregators|addtomymsn", "|")
+        SplitToArray(BadRSS, ".htm|add.my.yahoo|subscribe|webid|google|mailto|logout|hotbot|interaktonline|register|login|sponsor|storyid|readers|aggregators|addtomymsn", "|")
 
         ' Computer terms for a story being > 1 page
         ' called from frmHTML.Document_commandstatechange
-        LoadFilePipelineStringArray(AnchorNext, ">>|next|part ii", "|")
+        SplitToArray(AnchorNext, ">>|next|part ii", "|")
 
-        LoadFilePipelineStringArray(HRefBad, "pqarchiver|pictopia|youtube|familyfriendly.blogs.oregonlive|window.open|openwin('|advert|mailto|@|printad|bookad|cover|printers|.pdf|.cgi|javascript|edition|reprint|sprint|print2webcorp|subscript|adx_click|services.wsj.com|copyright|iprint|doubleclick|sales|amazon|subscribe|affiliate|customcoupon|office|paper|/ads/", "|")
+        SplitToArray(HRefBad, "pqarchiver|pictopia|youtube|familyfriendly.blogs.oregonlive|window.open|openwin('|advert|mailto|@|printad|bookad|cover|printers|.pdf|.cgi|javascript|edition|reprint|sprint|print2webcorp|subscript|adx_click|services.wsj.com|copyright|iprint|doubleclick|sales|amazon|subscribe|affiliate|customcoupon|office|paper|/ads/", "|")
 
-        LoadFilePipelineStringArray(HRefGood, "print|friendly", "|")
+        SplitToArray(HRefGood, "print|friendly", "|")
 
-        LoadFilePipelineStringArray(AnchorBad, "comments|edition|sprint|reprint|monster|dragon", "|")
+        SplitToArray(AnchorBad, "comments|edition|sprint|reprint|monster|dragon", "|")
 
-        LoadFilePipelineStringArray(AnchorGood, "print|friendly|full review", "|")
+        SplitToArray(AnchorGood, "print|friendly|full review", "|")
 
         Dim Source As String
         Source = LoadFileToString(AppPath & "\blank.txt", True)
@@ -1144,7 +1144,7 @@ Partial Module Functions
             Source = Replace(Source, vbCrLf & vbCrLf, vbCrLf)
         Loop
 
-        LoadFilePipelineStringArray(BlankText, Source, vbCrLf)
+        SplitToArray(BlankText, Source, vbCrLf)
 
 
         Source = LoadFileToString(AppPath & "\range.txt", False)
@@ -1153,30 +1153,30 @@ Partial Module Functions
         Source = Replace(Source, "##year##", Year(Now), 1, -1, CompareMethod.Text)
         Source = Replace(Source, "##169##", Chr(169), 1, -1, CompareMethod.Text)
         Source = Replace(Source, Chr(9), vbCrLf)
-        LoadFilePipelineStringArray(RangeInfo, Source, vbCrLf)
+        SplitToArray(RangeInfo, Source, vbCrLf)
 
         ' Bad documents
-        LoadFilePipelineStringArray(BadDocs, "res://|shdoclc|syntax.htm", "|")
+        SplitToArray(BadDocs, "res://|shdoclc|syntax.htm", "|")
 
-        LoadFilePipelineStringArray(Suffix, "'s|ness|ing|ly", "|")
+        SplitToArray(Suffix, "'s|ness|ing|ly", "|")
 
         Source = LoadFileToString(AppPath & "\BlockedAds.TXT", False)
-        LoadFilePipelineStringArray(BlockedAds, Replace(Source, vbCrLf, ""), "|")
+        SplitToArray(BlockedAds, Replace(Source, vbCrLf, ""), "|")
 
         Source = LoadFileToString(AppPath & "\TextAds.TXT", True)
-        LoadFilePipelineStringArray(TextAds, Source, "|")
+        SplitToArray(TextAds, Source, "|")
 
         Source = LoadFileToString(AppPath & "\BlockedAdExceptions.TXT", True)
-        LoadFilePipelineStringArray(BlockedAdExceptions, Source, "|")
+        SplitToArray(BlockedAdExceptions, Source, "|")
 
         ' Lowered here because IncludesAnyArray compares only against a lowered Source.
-        LoadFilePipelineStringArray(NoSave, LCase("search|keyword|mm|dd|yy|Same as pick-up|Enter city, point of interest or airport...|Enter your name|Enter the url|City, State, ZIP Code or ICAO|Enter city or US zip|[ Your Destination or Travel Interest ]|Enter City|E-mail|Name|Zip/Postal|City|Enter City|Enter ZIP/City|[Use current map view]|Enter destination|Enter Zip|enter e-mail|Zip/Postal|your password|Enter ZIP/City|Enter Last Name|Loading|Find a tech job|City or suburb|When do you want to travel?|Going to|Car Class|Pick up location|Destination City|Going to|Departing from"), "|")
+        SplitToArray(NoSave, LCase("search|keyword|mm|dd|yy|Same as pick-up|Enter city, point of interest or airport...|Enter your name|Enter the url|City, State, ZIP Code or ICAO|Enter city or US zip|[ Your Destination or Travel Interest ]|Enter City|E-mail|Name|Zip/Postal|City|Enter City|Enter ZIP/City|[Use current map view]|Enter destination|Enter Zip|enter e-mail|Zip/Postal|your password|Enter ZIP/City|Enter Last Name|Loading|Find a tech job|City or suburb|When do you want to travel?|Going to|Car Class|Pick up location|Destination City|Going to|Departing from"), "|")
 
         NoFavIcon = LoadFileToString(AppPath & "\NoFavIcon.txt", True)
 
         'preset the known bad titles, so they can be deleted from Favorites, and otherwise removed from reading
         ' Used only in ClsmsiE
-        LoadFilePipelineStringArray(BadTitles, "invalid syntax error|about:blank|http:///|blank|no page to display|cannot find server|new offer!|http://www.economist.com/finance/displaystory.cfm?story_id=4065603|simg.zedo", "|")
+        SplitToArray(BadTitles, "invalid syntax error|about:blank|http:///|blank|no page to display|cannot find server|new offer!|http://www.economist.com/finance/displaystory.cfm?story_id=4065603|simg.zedo", "|")
 
     End Sub
 
@@ -1425,7 +1425,7 @@ Partial Module Functions
         GetRandomNumber = CShort(Int(Low + (Rnd() * (High - Low))))
     End Function
 
-    Public Function GetConditionalFolder(ByRef Folder As String, ByRef Default_Renamed As String) As String
+    Public Function GetConditionalFolder(ByRef Folder As String, ByRef DefaultFolder As String) As String
         '----------------------------------------------------------------------------------
         'Purpose:    Accepts two directory paths, returning the second if the first
         '   does not exists
@@ -1433,7 +1433,7 @@ Partial Module Functions
         If System.IO.Directory.Exists(Folder) Then
             GetConditionalFolder = Folder
         Else
-            GetConditionalFolder = Default_Renamed
+            GetConditionalFolder = DefaultFolder
         End If
     End Function
 

@@ -34,14 +34,14 @@ Partial Public Class frmMain
 	Public Sub InsertDictionaryEntry(ByVal Word As Object, ByRef Misspelling As Object)
 		Dim strEntry As String
 		Word = VB.LCase(VB.Trim(Word))
-		strEntry = GetDictEntry2(strDictionary, Word)
+		strEntry = FindDictionaryEntry(strDictionary, Word)
 		If strEntry.Length > 0 Then
 			strDictionary = VB.Replace(strDictionary, vbCrLf & Word & "=" & strEntry & vbCrLf, vbCrLf & Word & "=" & Misspelling & vbCrLf, , , VB.CompareMethod.Binary)
 		Else
 			strDictionary = Word & "=" & Misspelling & vbCrLf & strDictionary
 		End If
 		
-		strEntry = GetDictEntry2(strCustomDictionary, Word)
+		strEntry = FindDictionaryEntry(strCustomDictionary, Word)
 		
 		If Not (VB.Left(strCustomDictionary, 2) = vbCrLf) Then strCustomDictionary = vbCrLf & strCustomDictionary
 		strCustomDictionary = VB.Replace(strCustomDictionary, vbCrLf & vbCrLf, vbCrLf, , , VB.CompareMethod.Binary)
@@ -58,21 +58,21 @@ Partial Public Class frmMain
 		strDictionary = VB.Replace(strDictionary, vbCrLf & vbCrLf, vbCrLf, , , VB.CompareMethod.Binary)
 	End Sub
 	
-	Private Function GetDictEntry2(ByRef Dict As String, ByVal Word As String) As String
+	Private Function FindDictionaryEntry(ByRef Dict As String, ByVal Word As String) As String
 		Dim iStart As Integer
-		Dim iNewLines As Integer
+		Dim LineEnd As Integer
 		Word = vbCrLf & Word.ToLower() & "="
 		iStart = InStr(Dict, Word)
-		iNewLines = iStart + Len(Word)
+		LineEnd = iStart + Len(Word)
 		If iStart <= 0 Then
-			GetDictEntry2 = ""
+			FindDictionaryEntry = ""
 		Else
-			iStart = iNewLines
-			iNewLines = InStr(iNewLines, Dict, vbCrLf)
-			If iNewLines <= iStart Then
-				GetDictEntry2 = ""
+			iStart = LineEnd
+			LineEnd = InStr(LineEnd, Dict, vbCrLf)
+			If LineEnd <= iStart Then
+				FindDictionaryEntry = ""
 			Else
-				GetDictEntry2 = Mid(Dict, iStart, iNewLines - iStart)
+				FindDictionaryEntry = Mid(Dict, iStart, LineEnd - iStart)
 			End If
 		End If
 	End Function
@@ -103,7 +103,7 @@ Partial Public Class frmMain
 	Private Sub wbAd_DocumentComplete(ByVal sender As System.Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_DocumentCompleteEvent) Handles wbAd.DocumentComplete
 		Dim strURL As String
 		
-		Dim ValueChanged As Boolean
+		Dim AdLoaded As Boolean
 		strURL = e.uRL.ToString()
 		If Registered Then
 			wbAd.Visible = False
@@ -112,15 +112,15 @@ Partial Public Class frmMain
 		AdCount = AdCount + 1
 		If Not wbAd.Document Is Nothing Then
 			If InStr(1, wbAd.Document.body.innerText, "cannot be displayed", CompareMethod.Text) <> 0 Then
-				ValueChanged = False
+				AdLoaded = False
 			Else
-				ValueChanged = True
+				AdLoaded = True
 			End If
 		Else
-			ValueChanged = False
+			AdLoaded = False
 			Exit Sub
 		End If
-		If ValueChanged Then
+		If AdLoaded Then
 			If Not Loading Then
 				
 				Dim NewSize As Drawing.Size
@@ -181,33 +181,33 @@ Partial Public Class frmMain
 		End If
 	End Sub
 	
-	Public Sub FindURL(ByRef x As frmDocument, ByVal URL As String)
+	Public Sub FindURL(ByRef Found As frmDocument, ByVal URL As String)
 		
-		Dim FoundURL As String
+		Dim Difference As String
 		Dim CheckURL As String
 		Dim i As Integer : CheckURL = ""
-		FoundURL = ""
+		Difference = ""
 		
 		FixWebText(URL)
 		URL = CleanString(URL, Characters)
 		For i = 0 To Me.MdiChildren.Length - 1
-			x = Me.MdiChildren(i)
-			If x.wb.LocationURL <> "" Then
-				CheckURL = x.wb.LocationURL
+			Found = Me.MdiChildren(i)
+			If Found.wb.LocationURL <> "" Then
+				CheckURL = Found.wb.LocationURL
 				
 				FixWebText(CheckURL)
 				CheckURL = CleanString(CheckURL, Characters)
 				
 				If (InStr(CheckURL, URL, CompareMethod.Text) > 0) Or (InStr(URL, CheckURL, CompareMethod.Text) > 0) Then
 					
-					FoundURL = ""
+					Difference = ""
 					If Len(CheckURL) > Len(URL) Then
-						FoundURL = Replace(CheckURL, URL, "", , , CompareMethod.Text)
+						Difference = Replace(CheckURL, URL, "", , , CompareMethod.Text)
 					ElseIf Len(URL) > Len(CheckURL) Then 
-						FoundURL = Replace(URL, CheckURL, "", , , CompareMethod.Text)
+						Difference = Replace(URL, CheckURL, "", , , CompareMethod.Text)
 					End If
 					
-					If (InStr(FoundURL, "page", CompareMethod.Text) > 0 Or InStr(FoundURL, "pg", CompareMethod.Text) > 0) And Len(FoundURL) < 15 Then
+					If (InStr(Difference, "page", CompareMethod.Text) > 0 Or InStr(Difference, "pg", CompareMethod.Text) > 0) And Len(Difference) < 15 Then
 						CheckURL = CheckURL
 					Else
 						Exit Sub
@@ -216,7 +216,7 @@ Partial Public Class frmMain
 				End If
 			End If
 		Next 
-		x = Nothing
+		Found = Nothing
 	End Sub
 	
 	Private Sub cboRSS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboRSS.Click
@@ -259,7 +259,7 @@ Partial Public Class frmMain
 		strResult = ""
 		
 		strSkip = LCase("time/archive|Crossword of the Pacific|Airfare Rates|STUDENT STOCK PICKERS|Corky's Editorial Cartoon|Dilbert|Wall Street Journal Sunday|Hotel Occupancy|TV & Radio|scoreboard|Weather|Corrections|Island Images|Obituaries|Corky’s Hawaii")
-		Call LoadFilePipelineStringArray(Skip, strSkip, "|")
+		Call SplitToArray(Skip, strSkip, "|")
 		strResult = DownloadToString(URL)
 		
 		If strResult.Length = 0 Then Exit Function
@@ -279,7 +279,7 @@ Partial Public Class frmMain
 			AddFeedToBookshelf = True
 		End If
 	End Function
-	Private Sub LoadFilePipelineStringArray(ByRef Many() As String, ByRef Source As String, Optional ByRef Separator As String = "|")
+	Private Sub SplitToArray(ByRef Many() As String, ByRef Source As String, Optional ByRef Separator As String = "|")
 		Dim S As Object
 		Dim i As Short
 		S = Split(Source, Separator)

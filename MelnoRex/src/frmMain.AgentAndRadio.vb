@@ -12,7 +12,7 @@ Partial Public Class frmMain
 
         'Export all books on the bookshelf
 
-        Dim CreateReadWindow As Boolean
+        Dim AlreadyOpen As Boolean
         Dim x As Integer
         Dim doc As frmDocument
         Dim URL As String
@@ -24,17 +24,17 @@ Partial Public Class frmMain
             If URL IsNot Nothing AndAlso URL <> "" Then
                 FindURL(doc, URL)
                 If doc Is Nothing Then
-                    CreateReadWindow = False
+                    AlreadyOpen = False
                     doc = CreateNewDocument(URL, True)
                 Else
-                    CreateReadWindow = True
+                    AlreadyOpen = True
                 End If
                 If doc IsNot Nothing Then
                     ' An already-open window gets AutoMP3 = 1 and its timer started. A newly
                     ' created document gets 2.
-                    doc.AutoMP3 = IIf(CreateReadWindow, 1, 2)
+                    doc.AutoMP3 = IIf(AlreadyOpen, 1, 2)
                     doc.AutoFriendly = True
-                    If CreateReadWindow Then doc.tmrDoc.Enabled = True
+                    If AlreadyOpen Then doc.tmrDoc.Enabled = True
                 End If
             End If
         Next
@@ -619,24 +619,24 @@ Partial Public Class frmMain
         If NodeCount = 0 Then Exit Sub
 
         'Remove the bookmark if the document is closed
-        Dim Node As Integer
+        Dim NodeIndex As Integer
         Book = URL
         Book = Replace(Book, "file://", "file:///")
         Book = Replace(Book, "file:////", "file:///")
         Book = Replace(Book, "\", "/")
         Book = Replace(Book, " ", "%20")
 
-        Node = 0
+        NodeIndex = 0
         Do
-            NodeURL = tvBookshelf.Nodes.Item(Node).Name
+            NodeURL = tvBookshelf.Nodes.Item(NodeIndex).Name
             ' A match in either direction, ignoring case, removes the node. The index only
             ' advances when nothing was removed, because removal shifts the later nodes down.
             If InStr(NodeURL, Book, CompareMethod.Text) > 0 Or InStr(Book, NodeURL, CompareMethod.Text) > 0 Then
-                tvBookshelf.Nodes.Item(Node).Remove()
+                tvBookshelf.Nodes.Item(NodeIndex).Remove()
             Else
-                Node = Node + 1
+                NodeIndex = NodeIndex + 1
             End If
-        Loop Until Node = tvBookshelf.Nodes.Count
+        Loop Until NodeIndex = tvBookshelf.Nodes.Count
         If NodeCount <> tvBookshelf.Nodes.Count Then SaveBookshelf()
         AddToUnloadedPageList(URL)
 

@@ -3,12 +3,12 @@ Partial Public Class frmMain
 
     Private Sub EnumFeed(ByRef Filename As String)
         If IO.File.Exists(Filename) Then
-            Dim Key As Short
-            Dim O As TreeNode
+            Dim FeedIndex As Short
+            Dim FeedNode As TreeNode
             Dim FeedXML As String = LoadFileToString(Filename, False)
             Kill(Filename)
             If FeedXML.Length > 0 Then
-                Key = Val(GetToken(1, Filename, "enumfeed", ".txt"))
+                FeedIndex = Val(GetToken(1, Filename, "enumfeed", ".txt"))
 
                 ' Does the xml need fixing?
                 FixWebText(FeedXML)
@@ -19,16 +19,16 @@ Partial Public Class frmMain
                 If Title.Length > 0 Then
                     ' Now time to add the Title to the feed tree, only if is new feed.
                     If FeedXML.Length > 0 Then
-                        If IsNewFeed(FeedURLs(Key)) Then
-                            If Not NodeExists(tvRSS, FeedURLs(Key)) Then
-                                O = tvRSS.Nodes.Add(FeedURLs(Key), Title)
-                                O.ImageIndex = 1
-                                O.SelectedImageIndex = 1
-                                O = Nothing
+                        If IsNewFeed(FeedURLs(FeedIndex)) Then
+                            If Not NodeExists(tvRSS, FeedURLs(FeedIndex)) Then
+                                FeedNode = tvRSS.Nodes.Add(FeedURLs(FeedIndex), Title)
+                                FeedNode.ImageIndex = 1
+                                FeedNode.SelectedImageIndex = 1
+                                FeedNode = Nothing
                             End If
                         End If
                     End If
-                    GetHeadlines(FeedURLs(Key), FeedXML)
+                    GetHeadlines(FeedURLs(FeedIndex), FeedXML)
                 End If
             End If
         End If
@@ -39,18 +39,18 @@ Partial Public Class frmMain
         Dim ParentNode As TreeNode
         Dim ChildNode As TreeNode
         Dim FeedHTML As System.Text.StringBuilder
-        Dim F As frmDocument
+        Dim HomeWindow As frmDocument
         Dim i As Integer = 0
 
-        Dim Count2 As Integer = 0
+        Dim HeadlineCount As Integer = 0
 
         FeedHTML = New System.Text.StringBuilder
 
         If tvRSS.Nodes.Count = 0 Then Exit Sub
 
-        FindURL(F, "/home.htm")
-        If F Is Nothing Then FindURL(F, "http://www.headlines.example/home.htm")
-        If F Is Nothing Then Exit Sub
+        FindURL(HomeWindow, "/home.htm")
+        If HomeWindow Is Nothing Then FindURL(HomeWindow, "http://www.headlines.example/home.htm")
+        If HomeWindow Is Nothing Then Exit Sub
 
         FeedHTML.Append("RSS Headlines from your subscribed feeds<br><small><i>&nbsp;&nbsp;")
         FeedHTML.Append("&nbsp;&nbsp; (Click on the Feed's title to view more than the latest ")
@@ -59,7 +59,7 @@ Partial Public Class frmMain
         For i = 0 To tvRSS.Nodes.Count - 1
             ParentNode = tvRSS.Nodes(i)
             If ParentNode.Nodes.Count > 0 Then
-                Count2 = 0
+                HeadlineCount = 0
                 FeedHTML.Append("</blockquote><h3><a target=")
                 FeedHTML.Append(Chr(34))
                 FeedHTML.Append("_blank")
@@ -71,10 +71,10 @@ Partial Public Class frmMain
                 FeedHTML.Append(">")
                 FeedHTML.Append(Net.WebUtility.HtmlEncode(ParentNode.Text))
                 FeedHTML.Append("</a></h3><blockquote>")
-                Count2 = 0
+                HeadlineCount = 0
                 For i2 = 0 To ParentNode.Nodes.Count - 1
-                    Count2 += 1
-                    If Count2 <= 5 Then
+                    HeadlineCount += 1
+                    If HeadlineCount <= 5 Then
                         ChildNode = ParentNode.Nodes(i2)
                         FeedHTML.Append("<li><a target=")
                         FeedHTML.Append(Chr(34))
@@ -97,7 +97,7 @@ Partial Public Class frmMain
         ParentNode = Nothing
         ChildNode = Nothing
 
-        F.wb.Document.All("divRSS").innerHTML = FeedHTML.ToString
+        HomeWindow.wb.Document.All("divRSS").innerHTML = FeedHTML.ToString
     End Sub
 
     Private Function IsNewFeed(ByRef FeedURL As String) As Boolean
@@ -111,14 +111,14 @@ Partial Public Class frmMain
     End Function
 
     Private Sub FixWebText(ByRef Source As String)
-        Dim W1, W2
-        Dim W3 As Short
+        Dim Entities, Replacements
+        Dim EntityIndex As Short
         Dim Temp, Token As String
-        W1 = New Object() {"&apos;", "&amp;", "&quot;", "&lt;", "&gt;", "%20", "&#x2019;"}
-        W2 = New Object() {"'", "&", """", "", "", " ", "'"}
+        Entities = New Object() {"&apos;", "&amp;", "&quot;", "&lt;", "&gt;", "%20", "&#x2019;"}
+        Replacements = New Object() {"'", "&", """", "", "", " ", "'"}
 
-        For W3 = 0 To UBound(W1)
-            If InStr(Source, W1(W3), CompareMethod.Text) > 0 Then Source = Replace(Source, W1(W3), W2(W3), , , 1)
+        For EntityIndex = 0 To UBound(Entities)
+            If InStr(Source, Entities(EntityIndex), CompareMethod.Text) > 0 Then Source = Replace(Source, Entities(EntityIndex), Replacements(EntityIndex), , , 1)
         Next
 
         Temp = Source
@@ -453,32 +453,32 @@ Partial Public Class frmMain
 
     Private Function EnumFeeds() As Short
         Dim i As Integer
-        Dim set_s_I As Integer
+        Dim LastFeedIndex As Integer
         If SubscribedFeeds.Length = 0 Then Exit Function
-        Dim I_s As Object
+        Dim FeedList As Object
         Dim Feed
 
         i = 0
-        set_s_I = -1
+        LastFeedIndex = -1
 
         SubscribedFeeds = Replace(SubscribedFeeds, Chr(34), "", , , vbBinaryCompare)
         SubscribedFeeds = Replace(SubscribedFeeds, vbCrLf & vbCrLf, vbCrLf, , , vbBinaryCompare)
 
-        I_s = Split(Replace(SubscribedFeeds, Chr(34), "", , , vbBinaryCompare), vbCrLf)
+        FeedList = Split(Replace(SubscribedFeeds, Chr(34), "", , , vbBinaryCompare), vbCrLf)
 
-        ReDim FeedURLs(UBound(I_s))
+        ReDim FeedURLs(UBound(FeedList))
 
-        For Each Feed In I_s
+        For Each Feed In FeedList
             If Unloading Then Exit Function
             If Feed.Length > 0 Then
 
-                set_s_I += 1
-                GetFile(Feed & "", TempFolder & "\enumfeed" & set_s_I & ".txt")
-                FeedURLs(set_s_I) = Feed
+                LastFeedIndex += 1
+                GetFile(Feed & "", TempFolder & "\enumfeed" & LastFeedIndex & ".txt")
+                FeedURLs(LastFeedIndex) = Feed
             End If
 
         Next
-        EnumFeeds = set_s_I
+        EnumFeeds = LastFeedIndex
     End Function
 
     Private Sub tvRSS_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvRSS.DoubleClick

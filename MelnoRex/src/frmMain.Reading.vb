@@ -11,7 +11,7 @@ Partial Public Class frmMain
         Dim found As Boolean
         Dim i As Integer
         Dim strWord As String
-        Dim i_range As MSHTML.IHTMLTxtRange
+        Dim WordRange As MSHTML.IHTMLTxtRange
         found = False
 
         EnableAgentCommands(True)
@@ -30,20 +30,20 @@ Partial Public Class frmMain
             End If
 
             If CleanStringAny(Words(PhonicsWordCount), Characters) Then
-                If Curwin.GetSelection(i_range) Then
+                If Curwin.GetSelection(WordRange) Then
                     TrainWord = Words(PhonicsWordCount)
                     ' Searches forward from the selection, so the match lands on the next
                     ' occurrence rather than an earlier one.
-                    found = i_range.findText(TrainWord, 1073741823, 0)
+                    found = WordRange.findText(TrainWord, 1073741823, 0)
                 End If
             End If
 
             If Not found Then
-                i_range = Nothing
+                WordRange = Nothing
                 'Need to move to the next word
             Else
                 SetReadingButtons(True)
-                i_range.select() 'selection is never visible unless we have the focus
+                WordRange.select() 'selection is never visible unless we have the focus
 
                 'Let the end user know we are going to learn a new word
                 With Agent.Commands.Command("Learn")
@@ -89,21 +89,21 @@ Partial Public Class frmMain
                     Agent.Think("Say """ & TrainWord & """")
                     Agent.Listen(True)
                 End If
-                i_range.scrollIntoView(True)
-                trSelect(ReadWin, i_range)
-                i_range = Nothing
+                WordRange.scrollIntoView(True)
+                trSelect(ReadWin, WordRange)
+                WordRange = Nothing
                 Exit Sub
             End If
         End While ' loop back up and get the next word
 
-        i_range = Nothing
+        WordRange = Nothing
 
     End Sub
 
     Private Sub tmrNextDoc_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tmrNextDoc.Tick
-        Dim UpdateRequired As String
+        Dim Remainder As String
         Dim Window As frmDocument
-        UpdateRequired = ""
+        Remainder = ""
         If tmrNextDoc.Tag Is Nothing Then
             tmrNextDoc.Enabled = False
             Exit Sub
@@ -119,14 +119,14 @@ Partial Public Class frmMain
 
             FindURL(Window, strPage)
             If Window Is Nothing Then
-                UpdateRequired = "nothing"
+                Remainder = "nothing"
             Else
                 ' Removes the open window's URL from the requested page. An empty result means
                 ' that page is already loaded, so no preload is needed; "nothing" forces one when
                 ' no window matched.
-                UpdateRequired = Replace(strPage, Window.DocURL, "", 1, -1, CompareMethod.Text)
+                Remainder = Replace(strPage, Window.DocURL, "", 1, -1, CompareMethod.Text)
             End If
-            If Len(UpdateRequired) > 0 Then
+            If Len(Remainder) > 0 Then
 
                 If AnnouncePreload Then
                     Hint("Preloading Next Page", "MelnoRex is preloading the next page on your bookshelf and will read it when this page is finished.")
@@ -151,18 +151,18 @@ Partial Public Class frmMain
         Learning = cboMode.SelectedIndex > 0
     End Function
 
-    Public Function UpdateBookshelf(ByRef OldURL As String, ByRef NewURLX As String) As Boolean
+    Public Function UpdateBookshelf(ByRef OldURL As String, ByRef ReplacementURL As String) As Boolean
         OldURL = Replace(OldURL, "file://file://", "file://", 1, -1, CompareMethod.Text)
         UpdateBookshelf = False
 
-        If OldURL Is Nothing Or NewURLX Is Nothing Then
-        ElseIf OldURL.Length = 0 Or NewURLX.Length = 0 Then
+        If OldURL Is Nothing Or ReplacementURL Is Nothing Then
+        ElseIf OldURL.Length = 0 Or ReplacementURL.Length = 0 Then
         Else
 
             If Not (ReadWin Is Nothing) Then
                 If ReadWin.NextURL.Length > 0 Then
                     If SimilarURL(ReadWin.NextURL, OldURL) Then
-                        ReadWin.NextURL = NewURLX
+                        ReadWin.NextURL = ReplacementURL
                     End If
                 End If
             End If
@@ -173,7 +173,7 @@ Partial Public Class frmMain
                 ' contains OldURL, or is contained in it, is renamed. More than one node can
                 ' match.
                 If InStr(tvBookshelf.Nodes(l).Name, OldURL, CompareMethod.Text) > 0 Or InStr(OldURL, tvBookshelf.Nodes(l).Name, CompareMethod.Text) > 0 Then
-                    tvBookshelf.Nodes(l).Name = NewURLX
+                    tvBookshelf.Nodes(l).Name = ReplacementURL
                     UpdateBookshelf = True
                 End If
             Next
@@ -181,7 +181,7 @@ Partial Public Class frmMain
             If UpdateBookshelf Then
                 SaveBookshelf()
                 If OldURL = MelnoRex.NewURL Then
-                    MelnoRex.NewURL = NewURLX
+                    MelnoRex.NewURL = ReplacementURL
                 End If
             End If
         End If
@@ -198,12 +198,12 @@ Partial Public Class frmMain
     ''' Word and Exception are ByRef and are rewritten here (periods, trimming, cleaning), so
     ''' callers such as ReadWord see their TrainWord and TrainPhonetic changed.
     ''' </summary>
-    Private Sub BuildAgentMap(ByRef Word As String, ByRef Exception As String, ByRef Format_Renamed As String, ByRef saAgentMap As String)
+    Private Sub BuildAgentMap(ByRef Word As String, ByRef Exception As String, ByRef SpeechFormat As String, ByRef AgentMap As String)
 
         Dim c As String
         ' For XML or SAPI output, periods in abbreviations are replaced by spaces in both the word
         ' and its pronunciation.
-        If Format_Renamed = "xml" Or cboVoices.SelectedIndex > 0 Then 'Dealing with CAPS and periods
+        If SpeechFormat = "xml" Or cboVoices.SelectedIndex > 0 Then 'Dealing with CAPS and periods
             c = Word & ""
             If IsAbbreviation(c) = 2 Then Word = Replace(Word, ".", " ")
             c = Exception & ""
@@ -213,20 +213,20 @@ Partial Public Class frmMain
         ' A mapping is emitted only when the pronunciation differs from the word; otherwise the
         ' word is passed through as plain text.
         If Not Exception.Length = 0 And Not (Exception = Word) And Not IsATT() Then
-            If Format_Renamed = "xml" Or cboVoices.SelectedIndex > 0 Then
-                saAgentMap = saAgentMap & "<P DISP=""" & Replace(Word, "-", " ") & " " & """ PRON=""" & Replace(Exception, "-", " ") & """>" & Replace(Exception, "-", " ") & " </P>"
+            If SpeechFormat = "xml" Or cboVoices.SelectedIndex > 0 Then
+                AgentMap = AgentMap & "<P DISP=""" & Replace(Word, "-", " ") & " " & """ PRON=""" & Replace(Exception, "-", " ") & """>" & Replace(Exception, "-", " ") & " </P>"
             Else
                 ' Agent \Map tag: the first string is spoken and the second is shown in the
                 ' balloon.
-                saAgentMap = saAgentMap & "\Map=""" & Exception & " ""="""
+                AgentMap = AgentMap & "\Map=""" & Exception & " ""="""
                 Word = CleanString(Trim(Word), Characters)
-                saAgentMap = saAgentMap & Word & " ""\ "
+                AgentMap = AgentMap & Word & " ""\ "
             End If
         Else
-            If Format_Renamed = "xml" Or cboVoices.SelectedIndex > 0 Then
-                saAgentMap = saAgentMap & Replace(Word, "-", " ") & " "
+            If SpeechFormat = "xml" Or cboVoices.SelectedIndex > 0 Then
+                AgentMap = AgentMap & Replace(Word, "-", " ") & " "
             Else
-                saAgentMap = saAgentMap & Word & " "
+                AgentMap = AgentMap & Word & " "
             End If
         End If
 
@@ -290,21 +290,21 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub LoadAgent(ByVal NewChar As String)
-        NewChar = "soda"
+    Private Sub LoadAgent(ByVal CharacterName As String)
+        CharacterName = "soda"
         AgentControl.Connected = True
-        If AgentName = NewChar Then Exit Sub
+        If AgentName = CharacterName Then Exit Sub
         If AgentName.Length > 0 Then UnloadAgent()
 
-        NewChar = Replace(NewChar, ".acs", "", 1, 1, CompareMethod.Text)
+        CharacterName = Replace(CharacterName, ".acs", "", 1, 1, CompareMethod.Text)
 
-        AgentControl.Characters.Load(NewChar, AgentPath & NewChar & ".acs")
-        Agent = AgentControl.Characters.Item(NewChar)
+        AgentControl.Characters.Load(CharacterName, AgentPath & CharacterName & ".acs")
+        Agent = AgentControl.Characters.Item(CharacterName)
         AgentHeight = Agent.Height
         AgentWidth = Agent.Width
         ' Height divided by width, e.g. 160 / 128 = 1.25.
         AgentAspectRatio = AgentHeight / AgentWidth
-        AgentName = NewChar
+        AgentName = CharacterName
         ShowAgent()
         ' &H409 is the US English locale.
         Agent.LanguageID = &H409S
@@ -316,9 +316,9 @@ Partial Public Class frmMain
         End If
 
         With Agent.Commands
-            .Caption = NewChar & " Commands"
+            .Caption = CharacterName & " Commands"
             .Visible = True
-            .Voice = NewChar & " Commands"
+            .Voice = CharacterName & " Commands"
 
             ' "Learn" is added with no caption or voice grammar; LearnNextWord fills these in for
             ' each word.
@@ -346,60 +346,60 @@ Partial Public Class frmMain
         SetBalloonSize()
     End Sub
 
-    Private Sub AddItemToFmtCB()
+    Private Sub AddVoiceFormats()
 
-        AddFmts("SAFT8kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT8kHz8BitMono)
-        AddFmts("SAFT8kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT8kHz8BitStereo)
-        AddFmts("SAFT8kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT8kHz16BitMono)
-        AddFmts("SAFT8kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT8kHz16BitStereo)
-        AddFmts("SAFT11kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT11kHz8BitMono)
-        AddFmts("SAFT11kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT11kHz8BitStereo)
+        AddVoiceFormat("SAFT8kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT8kHz8BitMono)
+        AddVoiceFormat("SAFT8kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT8kHz8BitStereo)
+        AddVoiceFormat("SAFT8kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT8kHz16BitMono)
+        AddVoiceFormat("SAFT8kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT8kHz16BitStereo)
+        AddVoiceFormat("SAFT11kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT11kHz8BitMono)
+        AddVoiceFormat("SAFT11kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT11kHz8BitStereo)
 
-        AddFmts("SAFT11kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT11kHz16BitMono)
-        AddFmts("SAFT11kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT11kHz16BitStereo)
-        AddFmts("SAFT12kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT12kHz8BitMono)
-        AddFmts("SAFT12kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT12kHz8BitStereo)
-        AddFmts("SAFT12kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT12kHz16BitMono)
-        AddFmts("SAFT12kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT12kHz16BitStereo)
-        AddFmts("SAFT16kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT16kHz8BitMono)
-        AddFmts("SAFT16kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT16kHz8BitStereo)
-        AddFmts("SAFT16kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT16kHz16BitMono)
-        AddFmts("SAFT16kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT16kHz16BitStereo)
-        AddFmts("SAFT22kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT22kHz8BitMono)
-        AddFmts("SAFT22kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT22kHz8BitStereo)
-        AddFmts("SAFT22kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT22kHz16BitMono)
-        AddFmts("SAFT22kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT22kHz16BitStereo)
-        AddFmts("SAFT24kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT24kHz8BitMono)
-        AddFmts("SAFT24kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT24kHz8BitStereo)
-        AddFmts("SAFT24kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT24kHz16BitMono)
-        AddFmts("SAFT24kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT24kHz16BitStereo)
-        AddFmts("SAFT32kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT32kHz8BitMono)
-        AddFmts("SAFT32kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT32kHz8BitStereo)
-        AddFmts("SAFT32kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT32kHz16BitMono)
-        AddFmts("SAFT32kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT32kHz16BitStereo)
-        AddFmts("SAFT44kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT44kHz8BitMono)
-        AddFmts("SAFT44kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT44kHz8BitStereo)
-        AddFmts("SAFT44kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT44kHz16BitMono)
-        AddFmts("SAFT44kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT44kHz16BitStereo)
-        AddFmts("SAFT48kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT48kHz8BitMono)
-        AddFmts("SAFT48kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT48kHz8BitStereo)
-        AddFmts("SAFT48kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT48kHz16BitMono)
-        AddFmts("SAFT48kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT48kHz16BitStereo)
+        AddVoiceFormat("SAFT11kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT11kHz16BitMono)
+        AddVoiceFormat("SAFT11kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT11kHz16BitStereo)
+        AddVoiceFormat("SAFT12kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT12kHz8BitMono)
+        AddVoiceFormat("SAFT12kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT12kHz8BitStereo)
+        AddVoiceFormat("SAFT12kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT12kHz16BitMono)
+        AddVoiceFormat("SAFT12kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT12kHz16BitStereo)
+        AddVoiceFormat("SAFT16kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT16kHz8BitMono)
+        AddVoiceFormat("SAFT16kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT16kHz8BitStereo)
+        AddVoiceFormat("SAFT16kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT16kHz16BitMono)
+        AddVoiceFormat("SAFT16kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT16kHz16BitStereo)
+        AddVoiceFormat("SAFT22kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT22kHz8BitMono)
+        AddVoiceFormat("SAFT22kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT22kHz8BitStereo)
+        AddVoiceFormat("SAFT22kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT22kHz16BitMono)
+        AddVoiceFormat("SAFT22kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT22kHz16BitStereo)
+        AddVoiceFormat("SAFT24kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT24kHz8BitMono)
+        AddVoiceFormat("SAFT24kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT24kHz8BitStereo)
+        AddVoiceFormat("SAFT24kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT24kHz16BitMono)
+        AddVoiceFormat("SAFT24kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT24kHz16BitStereo)
+        AddVoiceFormat("SAFT32kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT32kHz8BitMono)
+        AddVoiceFormat("SAFT32kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT32kHz8BitStereo)
+        AddVoiceFormat("SAFT32kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT32kHz16BitMono)
+        AddVoiceFormat("SAFT32kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT32kHz16BitStereo)
+        AddVoiceFormat("SAFT44kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT44kHz8BitMono)
+        AddVoiceFormat("SAFT44kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT44kHz8BitStereo)
+        AddVoiceFormat("SAFT44kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT44kHz16BitMono)
+        AddVoiceFormat("SAFT44kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT44kHz16BitStereo)
+        AddVoiceFormat("SAFT48kHz8BitMono", SpeechLib.SpeechAudioFormatType.SAFT48kHz8BitMono)
+        AddVoiceFormat("SAFT48kHz8BitStereo", SpeechLib.SpeechAudioFormatType.SAFT48kHz8BitStereo)
+        AddVoiceFormat("SAFT48kHz16BitMono", SpeechLib.SpeechAudioFormatType.SAFT48kHz16BitMono)
+        AddVoiceFormat("SAFT48kHz16BitStereo", SpeechLib.SpeechAudioFormatType.SAFT48kHz16BitStereo)
 
     End Sub
 
-    Private Sub AddFmts(ByRef NewName As String, ByVal fmt As SpeechLib.SpeechAudioFormatType)
+    Private Sub AddVoiceFormat(ByRef NewName As String, ByVal fmt As SpeechLib.SpeechAudioFormatType)
         Dim cbindex As Integer
         cbindex = cboFormat.Items.Add(fmt.ToString)
         ' VoiceFormats is indexed by combo position, so it must already be large enough for every
-        ' item in cboFormat; AddItemToFmtCB alone adds 36.
+        ' item in cboFormat; AddVoiceFormats alone adds 36.
         VoiceFormats(cbindex) = fmt
     End Sub
 
     Private Sub LoadDictionary()
 
         Dim strDictionaryFilename As String
-        Dim nodes
+        Dim Fields
         Dim l As Integer
 
         strDictionaryFilename = AppPath & "\CustDict.txt"
@@ -418,12 +418,12 @@ Partial Public Class frmMain
             ' Legacy pipe format is word|phonetic|word|phonetic. Each pair is appended as a
             ' "word=phonetic" line, e.g. "cat|kat|dog|dawg" adds vbCrLf & "cat=kat" & vbCrLf &
             ' "dog=dawg". An empty field moves on by one so the pairs stay aligned.
-            nodes = Split(strCustomDictionary, "|")
+            Fields = Split(strCustomDictionary, "|")
             l = 0
-            ' Stopping before UBound keeps nodes(l + 1) inside the array.
-            Do While l < UBound(nodes)
-                If Not (nodes(l) = "") Then
-                    strCustomDictionary = strCustomDictionary & vbCrLf & nodes(l) & "=" & nodes(l + 1)
+            ' Stopping before UBound keeps Fields(l + 1) inside the array.
+            Do While l < UBound(Fields)
+                If Not (Fields(l) = "") Then
+                    strCustomDictionary = strCustomDictionary & vbCrLf & Fields(l) & "=" & Fields(l + 1)
                     l = l + 2
                 Else
                     l = l + 1

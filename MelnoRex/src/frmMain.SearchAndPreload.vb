@@ -8,7 +8,7 @@ Partial Public Class frmMain
 #End Region
 
     'List contains pipelined list sorted by contents.
-    Friend Sub SortList(ByRef Unsorted As String, ByRef Threshhold As Short, ByRef MaxWords As Short, ByRef Result As String)
+    Friend Sub SortList(ByRef Unsorted As String, ByRef Threshold As Short, ByRef MaxWords As Short, ByRef Result As String)
 
         ' Unsorted is rewritten to the kept entries, highest count first, each wrapped as
         ' "|word=count|", and Result gets the words separated by spaces. Example:
@@ -16,12 +16,12 @@ Partial Public Class frmMain
         ' cat ".
         Dim Words() As String 'List of all words
         Dim Counts() As Long 'List of counts for each word
-        Dim Records As Object
+        Dim Pair As Object
         Dim MaxCount As Long
 
         Dim i, iMax As Integer
         Dim j As Long
-        Dim k As Object
+        Dim Entries As Object
         Dim s As String 'Unsorted List
         Dim NumAdded As Short
 
@@ -36,19 +36,19 @@ Partial Public Class frmMain
         RemoveLeftPipeline(s) 'change from |a|b|c| to a|b|c
         RemoveRightPipeline(s)
 
-        k = Split(s, "|")
-        iMax = UBound(k)
+        Entries = Split(s, "|")
+        iMax = UBound(Entries)
         ReDim Words(iMax)
         ReDim Counts(iMax)
 
         For i = 0 To iMax
-            Records = Split(k(i), "=") 'Word=Count
+            Pair = Split(Entries(i), "=") 'Word=Count
             ' Empty items, or items without "=", leave a blank word with count 0. A count that is
             ' not numeric throws on conversion to Long.
-            If k(i).Length > 0 Then
-                If UBound(Records) > 0 Then
-                    Words(i) = Records(0) 'Word
-                    Counts(i) = Records(1) 'Count
+            If Entries(i).Length > 0 Then
+                If UBound(Pair) > 0 Then
+                    Words(i) = Pair(0) 'Word
+                    Counts(i) = Pair(1) 'Count
                     'in case they didn't write this correctly.
                     If Counts(i) > MaxCount Then MaxCount = Counts(i)
                 End If
@@ -63,7 +63,7 @@ Partial Public Class frmMain
 
         i = j
         While i >= 0
-            If Counts(i) >= Threshhold Then
+            If Counts(i) >= Threshold Then
                 NewList.Append("|")
                 NewList.Append(Words(i))
                 NewList.Append("=")
@@ -134,35 +134,35 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Public Function GetUrl(ByVal mPath As String) As String
+    Public Function GetUrl(ByVal ShortcutPath As String) As String
         Dim fs As FileStream
-        Dim str As String = ""
+        Dim Url As String = ""
         Dim sr As StreamReader
-        Dim L As ListBox
-        Dim D As String
+        Dim Lines As ListBox
+        Dim TextLine As String
         Try
             ' The URL is the text after "URL=" on the second line. Any failure, such as a missing
             ' file or fewer than two lines, returns "".
-            fs = New FileStream(mPath, FileMode.Open)
+            fs = New FileStream(ShortcutPath, FileMode.Open)
             sr = New StreamReader(fs)
-            L = New ListBox
-            L.Items.Clear()
+            Lines = New ListBox
+            Lines.Items.Clear()
             Do
-                D = sr.ReadLine()
-                If D Is Nothing Then Exit Do
-                L.Items.Add(D)
+                TextLine = sr.ReadLine()
+                If TextLine Is Nothing Then Exit Do
+                Lines.Items.Add(TextLine)
             Loop While True
-            Dim myUrlArray() As String = Split(CType(L.Items.Item(1), String), "URL=", , CompareMethod.Text)
-            str = myUrlArray(1)
+            Dim myUrlArray() As String = Split(CType(Lines.Items.Item(1), String), "URL=", , CompareMethod.Text)
+            Url = myUrlArray(1)
         Catch ex As Exception
         Finally
             fs = Nothing
             If sr IsNot Nothing Then sr.Close()
-            L = Nothing
+            Lines = Nothing
         End Try
-        Return str
+        Return Url
     End Function
-    Private Sub SetSearchString(ByRef Default_Renamed As String)
+    Private Sub SetSearchString(ByRef DefaultText As String)
         ' Set the search criteria.
         If cboSearchSites.SelectedIndex < 0 Then
             cboSearchString.Text = "Type search text here..."
@@ -177,28 +177,28 @@ Partial Public Class frmMain
             ElseIf InStr(1, URLTemplate, "zzz", CompareMethod.Text) Then
                 cboSearchString.Text = "This URL"
                 cboSearchString.Enabled = False
-            ElseIf Default_Renamed.Length > 0 Then
-                cboSearchString.Text = Default_Renamed
+            ElseIf DefaultText.Length > 0 Then
+                cboSearchString.Text = DefaultText
             Else
                 cboSearchString.Text = "Type search text here..."
             End If
         End If
     End Sub
 
-    Private Sub RibbonTabItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtiSearch.Click
+    Private Sub rtiSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtiSearch.Click
         DeselectCombos()
     End Sub
 
-    Private Sub RibbonTabItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtiWeb.Click
+    Private Sub rtiWeb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtiWeb.Click
         DeselectCombos()
     End Sub
 
 
-    Private Sub RibbonTabItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtiRead.Click
+    Private Sub rtiRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtiRead.Click
         DeselectCombos()
     End Sub
 
-    Private Sub RibbonTabItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtiTools.Click
+    Private Sub rtiTools_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtiTools.Click
         DeselectCombos()
     End Sub
 
@@ -427,7 +427,7 @@ Selected:
 
         'We use this for dictionary lookup so it matches what's in the dictionary.
         Entry = ""
-        Entry = GetDictEntry2(strDictionary, NewWord)
+        Entry = FindDictionaryEntry(strDictionary, NewWord)
 
         'Word does not appear in dictionary; NewWord contains excluding special non-speaking characters
         If Entry.Length = 0 Then 'Why didn't we find it?
@@ -449,7 +449,7 @@ Selected:
             ' stem has an entry.
             Suffix = GetSuffix(Word)
             If Suffix.Length > 0 Then
-                Entry = GetDictEntry2(strDictionary, Strings.Left(Word, Word.Length - Suffix.Length))
+                Entry = FindDictionaryEntry(strDictionary, Strings.Left(Word, Word.Length - Suffix.Length))
                 If Entry.Length > 0 Then Entry = Entry & Suffix
             End If
             ' Mixed-case words with no entry yet get a hyphen before every capital after the first.
@@ -504,10 +504,10 @@ Selected:
 
     Public Function IsATT() As Boolean
         ' A voice must be selected. Only a first word of "ATT" or "LH" returns True.
-        Dim Voice As String = cboVoices.SelectedItem.ToString
-        Voice = GetToken(1, Voice, "", " ")
-        If Voice Is Nothing Then Voice = ""
-        Select Case Voice
+        Dim VoiceVendor As String = cboVoices.SelectedItem.ToString
+        VoiceVendor = GetToken(1, VoiceVendor, "", " ")
+        If VoiceVendor Is Nothing Then VoiceVendor = ""
+        Select Case VoiceVendor
             Case "ATT", "LH"
                 Return True
             Case Else
@@ -532,16 +532,16 @@ Selected:
         ' An index past the end returns "".
         GetBook = If(tvBookshelf.Nodes.Count > Index, tvBookshelf.Nodes(Index).Name, "")
     End Function
-    Public Sub Preload(ByRef CurrentPageURL As String, ByRef URL2 As String)
+    Public Sub Preload(ByRef CurrentPageURL As String, ByRef RequestedURL As String)
         Dim TargetUrl As String = ""
         Dim NextDoc As Integer
         Dim Target As frmDocument
         Dim Remainder As String = ""
-        ' Priority goes to the reading window's next URL, then the bookshelf when URL2 is empty,
-        ' then URL2. ReadWin must be set.
+        ' Priority goes to the reading window's next URL, then the bookshelf when RequestedURL is empty,
+        ' then RequestedURL. ReadWin must be set.
         If ReadWin.NextURL.Length > 0 Then
             TargetUrl = ReadWin.NextURL
-        ElseIf URL2.Length = 0 Then
+        ElseIf RequestedURL.Length = 0 Then
             ' The loop runs one past the last node. When every book matches the current or initial
             ' page, GetBook returns "" and nothing is preloaded.
             For NextDoc = 0 To tvBookshelf.Nodes.Count
@@ -551,7 +551,7 @@ Selected:
                 End If
             Next NextDoc
         Else
-            TargetUrl = URL2
+            TargetUrl = RequestedURL
         End If
         If TargetUrl.Length > 0 Then
             'Is the Target already being displayed?
@@ -596,35 +596,34 @@ Selected:
     End Sub
 
     Public Function FindNonCharacter(ByRef Source As String, ByRef Forward As Boolean, ByRef Chars As String) As Short
-        Dim x As Short
+        Dim CharCount As Short
         Dim i As Short
 
-        Dim S As Object
-        Dim C As Object
+        Dim CurChar As Object
         ' Forward returns the count of word characters before the first other character, and
         ' backward the count after the last one. "ab cd" gives 2 both ways. A string with no other
         ' character gives its length, and an empty one gives 0.
         If Forward = True Then
             For i = 1 To Source.Length
-                C = Mid(Source, i, 1)
-                If Not IsCharacter(C, Chars) Then
-                    x = i - 1
-                    Return x
+                CurChar = Mid(Source, i, 1)
+                If Not IsCharacter(CurChar, Chars) Then
+                    CharCount = i - 1
+                    Return CharCount
                 End If
             Next
-            x = Source.Length 'we have a one-word phrase
+            CharCount = Source.Length 'we have a one-word phrase
 
         Else
             For i = Source.Length To 1 Step -1
-                S = Mid(Source, i, 1)
-                If Not IsCharacter(S, Chars) Then
-                    x = Source.Length - i
-                    Return x
+                CurChar = Mid(Source, i, 1)
+                If Not IsCharacter(CurChar, Chars) Then
+                    CharCount = Source.Length - i
+                    Return CharCount
                 End If
             Next
-            x = Source.Length 'we have a one-word phrase
+            CharCount = Source.Length 'we have a one-word phrase
         End If
-        Return x
+        Return CharCount
     End Function
 
 End Class

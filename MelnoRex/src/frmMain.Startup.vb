@@ -60,7 +60,7 @@ Partial Public Class frmMain
         AddHandler cboSearchTypes.ComboBoxEx.SelectedValueChanged, AddressOf cboSearchTypes_SelectedValueChanged
 
         Voice = New SpeechLib.SpVoice
-        AddItemToFmtCB()
+        AddVoiceFormats()
         LoadAgent("")
         cboVoices.Items.Add(AgentName & " (character)")
         Dim Tokens = Voice.GetVoices()

@@ -7,35 +7,35 @@ Partial Public Class frmMain
 	Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
 	Private Sub SetupFiles()
-		Dim setup3 As String 'File delimited by pipes and CrLfs (other, date) that we will use to see if we need to download any files
-		Dim setup1 'Actual date of file on disk 
-		Dim setup2 'The array as variant
+		Dim setupText As String 'File delimited by pipes and CrLfs (other, date) that we will use to see if we need to download any files
+		Dim setupFileDate 'Actual date of file on disk 
+		Dim setupLines 'The array as variant
 		Dim setupLine 'Line of the array that is being looked at
 		Dim setupFields 'Fields of the line as variant
-		Dim setup4 As String 'Path of the file that is being looked at
+		Dim setupFilePath As String 'Path of the file that is being looked at
 		Dim Downloading As Boolean 'True if we are currently downloading
 
-		setup3 = ""
-		setup4 = AppPath + "\setup3.txt" 'Path to setup 3
-		setup3 = DownloadToString("http://www.updates.example/setup3.txt")
-		If setup3.Length > 0 Then SaveStringToFile(setup3, setup4, False)
+		setupText = ""
+		setupFilePath = AppPath + "\setup3.txt" 'Path to setup 3
+		setupText = DownloadToString("http://www.updates.example/setup3.txt")
+		If setupText.Length > 0 Then SaveStringToFile(setupText, setupFilePath, False)
 		FilesUpdated = 0
-		If Not File.Exists(setup4) Then Exit Sub
-		setup3 = LoadFileToString(setup4, True)
-		setup2 = Split(setup3, vbCrLf)
-		For Each setupLine In setup2
+		If Not File.Exists(setupFilePath) Then Exit Sub
+		setupText = LoadFileToString(setupFilePath, True)
+		setupLines = Split(setupText, vbCrLf)
+		For Each setupLine In setupLines
 			setupFields = Split(setupLine, "|")
 			If setupLine.Length > 0 Then
-				setup4 = AppPath & "\" & setupFields(0)
-				If Not IsInsideAppPath(setup4) Then Continue For
-				If File.Exists(setup4) Then
-					setup1 = FileDateTime(setup4)
+				setupFilePath = AppPath & "\" & setupFields(0)
+				If Not IsInsideAppPath(setupFilePath) Then Continue For
+				If File.Exists(setupFilePath) Then
+					setupFileDate = FileDateTime(setupFilePath)
 				Else
-					setup1 = DateTime.FromOADate(0)
+					setupFileDate = DateTime.FromOADate(0)
 				End If
-				If CDate(setup1) < CDate(setupFields(1)) Then  'If this file on the disk is older than the one on the server then...
+				If CDate(setupFileDate) < CDate(setupFields(1)) Then  'If this file on the disk is older than the one on the server then...
 					Downloading = True
-                    GetFile("http://www.updates.example/" & LCase(setupFields(0)), setup4)
+                    GetFile("http://www.updates.example/" & LCase(setupFields(0)), setupFilePath)
                 End If
 			End If
 		Next
@@ -101,10 +101,10 @@ Partial Public Class frmMain
 	Public Function GetSubjects(ByVal Source As String, ByVal AddToDatabase As Boolean) As String
 
 		'Strip html characters out of input and then loop through them and create unique, sorted list
-		Dim Ss As String = "" 'separator
-		Dim SS1 As String = ""
-		Dim SS2 As String = ""
-		Dim stringbuilder1 As New StringBuilder
+		Dim Separator As String = "" 'separator
+		Dim SubjectList As String = ""
+		Dim Subject As String = ""
+		Dim CapitalWords As New StringBuilder
 		Dim subjects 'The array as variant
 		Dim SubjectWord 'Word of the array that is being looked at
 
@@ -120,22 +120,22 @@ Partial Public Class frmMain
 		subjects = Split(Source + " ", " ")
 		For Each SubjectWord In subjects
 			If Not InStr(1, "ABCDEFGHIJKLMNOPQRSTUVWXYZ", Strings.Left(SubjectWord, 1)) = 0 And SubjectWord.Length > 1 Then 'THE FIRST CHARACTER IS CAPITAL
-				stringbuilder1.Append(Ss)
-				stringbuilder1.Append(LCase(SubjectWord))
-				Ss = "+"
+				CapitalWords.Append(Separator)
+				CapitalWords.Append(LCase(SubjectWord))
+				Separator = "+"
 			ElseIf SubjectWord.Length > 0 Then 'THE FIRST CHARACTER IS NOT CAPITAL
-				Ss = " "
+				Separator = " "
 			End If
 		Next
-		subjects = Split(stringbuilder1.ToString, " ")
+		subjects = Split(CapitalWords.ToString, " ")
 		For Each SubjectWord In subjects
-			SS2 = CStr(SubjectWord)
-			If Not IsCommon(SS2) Then
-				SS2 = LCase(Replace(SS2, "'", ""))
-				AddToSortedList(SS1, SS2)
+			Subject = CStr(SubjectWord)
+			If Not IsCommon(Subject) Then
+				Subject = LCase(Replace(Subject, "'", ""))
+				AddToSortedList(SubjectList, Subject)
 			End If
 		Next
-		GetSubjects = SS1
+		GetSubjects = SubjectList
 	End Function
 	Private Sub WriteSubjects()
 
@@ -172,92 +172,92 @@ Partial Public Class frmMain
 
 		'Load the screen with buttons for each of the phonemes in the word
         Dim X As Integer
-        Dim temp As String = ""
+        Dim Phonetic As String = ""
         Dim Phonemes 'Phonemes of the word as variant
-        Dim stringbuilder1 As New System.Text.StringBuilder
-        Dim AllOneSentence As String
-		Dim q As String = ""
+        Dim SelectList As New System.Text.StringBuilder
+        Dim Html As String
+		Dim PhonemeLists As String = ""
 
         'Load list box with the phonemes
-        stringbuilder1.Append("<SELECT id='lstPhonemes' name='lstPhonemes' onchange=SayPhoneme(lstPhonemes.value) size=1>")
-		stringbuilder1.Append("<OPTION value='A'>A</OPTION>")
-		stringbuilder1.Append("<OPTION value='a'>a</OPTION>")
-		stringbuilder1.Append("<OPTION value='o'>ah</OPTION>")
-		stringbuilder1.Append("<OPTION value='k'>AI</OPTION>")
-		stringbuilder1.Append("<OPTION value='r'>AR</OPTION>")
-		stringbuilder1.Append("<OPTION value='w'>AW</OPTION>")
-		stringbuilder1.Append("<OPTION value='B'>B</OPTION>")
-		stringbuilder1.Append("<OPTION value='C'>CH</OPTION>")
-		stringbuilder1.Append("<OPTION value='D'>D</OPTION>")
-		stringbuilder1.Append("<OPTION value='E'>Ea</OPTION>")
-		stringbuilder1.Append("<OPTION value='e'>eA</OPTION>")
-		stringbuilder1.Append("<OPTION value='4'>EAR</OPTION>")
-		stringbuilder1.Append("<OPTION value='|'>EZ</OPTION>")
-		stringbuilder1.Append("<OPTION value='F'>F</OPTION>")
-		stringbuilder1.Append("<OPTION value='G'>G</OPTION>")
-		stringbuilder1.Append("<OPTION value='d'>h</OPTION>")
-		stringbuilder1.Append("<OPTION value='H'>H</OPTION>")
-		stringbuilder1.Append("<OPTION value='I'>I</OPTION>")
-		stringbuilder1.Append("<OPTION value='i'>i</OPTION>")
-		stringbuilder1.Append("<OPTION value='5'>IRE</OPTION>")
-		stringbuilder1.Append("<OPTION value='J'>J</OPTION>")
-		stringbuilder1.Append("<OPTION value='K'>K</OPTION>")
-		stringbuilder1.Append("<OPTION value='l'>l</OPTION>")
-		stringbuilder1.Append("<OPTION value='L'>L</OPTION>")
-		stringbuilder1.Append("<OPTION value='M'>M</OPTION>")
-		stringbuilder1.Append("<OPTION value='N'>N</OPTION>")
-		stringbuilder1.Append("<OPTION value='~'>NG</OPTION>")
-		stringbuilder1.Append("<OPTION value='O'>O</OPTION>")
-		stringbuilder1.Append("<OPTION value='b'>OO</OPTION>")
-		stringbuilder1.Append("<OPTION value='g'>OR</OPTION>")
-		stringbuilder1.Append("<OPTION value='f'>OW</OPTION>")
-		stringbuilder1.Append("<OPTION value='y'>OY</OPTION>")
-		stringbuilder1.Append("<OPTION value='P'>P</OPTION>")
-		stringbuilder1.Append("<OPTION value='R'>R</OPTION>")
-		stringbuilder1.Append("<OPTION value='S'>S</OPTION>")
-		stringbuilder1.Append("<OPTION value='z'>s</OPTION>")
-		stringbuilder1.Append("<OPTION value='s'>SH</OPTION>")
-		stringbuilder1.Append("<OPTION value='T'>T</OPTION>")
-		stringbuilder1.Append("<OPTION value='t'>t</OPTION>")
-		stringbuilder1.Append("<OPTION value='X'>TH</OPTION>")
-		stringbuilder1.Append("<OPTION value='x'>th</OPTION>")
-		stringbuilder1.Append("<OPTION value='q'>tt</OPTION>")
-		stringbuilder1.Append("<OPTION value='U'>U</OPTION>")
-		stringbuilder1.Append("<OPTION value='u'>u</OPTION>")
-		stringbuilder1.Append("<OPTION value='v'>uh</OPTION>")
-		stringbuilder1.Append("<OPTION value='@'>Uh</OPTION>")
-		stringbuilder1.Append("<OPTION value='l'>uL</OPTION>")
-		stringbuilder1.Append("<OPTION value='n'>un</OPTION>")
-		stringbuilder1.Append("<OPTION value='c'>UR</OPTION>")
-		stringbuilder1.Append("<OPTION value='3'>ur</OPTION>")
-		stringbuilder1.Append("<OPTION value='V'>V</OPTION>")
-		stringbuilder1.Append("<OPTION value='W'>W</OPTION>")
-		stringbuilder1.Append("<OPTION value='Y'>Y</OPTION>")
-		stringbuilder1.Append("<OPTION value='Z'>Z</OPTION>")
-        stringbuilder1.Append("</SELECT>")
-        stringbuilder1.Append(vbCrLf)
+        SelectList.Append("<SELECT id='lstPhonemes' name='lstPhonemes' onchange=SayPhoneme(lstPhonemes.value) size=1>")
+		SelectList.Append("<OPTION value='A'>A</OPTION>")
+		SelectList.Append("<OPTION value='a'>a</OPTION>")
+		SelectList.Append("<OPTION value='o'>ah</OPTION>")
+		SelectList.Append("<OPTION value='k'>AI</OPTION>")
+		SelectList.Append("<OPTION value='r'>AR</OPTION>")
+		SelectList.Append("<OPTION value='w'>AW</OPTION>")
+		SelectList.Append("<OPTION value='B'>B</OPTION>")
+		SelectList.Append("<OPTION value='C'>CH</OPTION>")
+		SelectList.Append("<OPTION value='D'>D</OPTION>")
+		SelectList.Append("<OPTION value='E'>Ea</OPTION>")
+		SelectList.Append("<OPTION value='e'>eA</OPTION>")
+		SelectList.Append("<OPTION value='4'>EAR</OPTION>")
+		SelectList.Append("<OPTION value='|'>EZ</OPTION>")
+		SelectList.Append("<OPTION value='F'>F</OPTION>")
+		SelectList.Append("<OPTION value='G'>G</OPTION>")
+		SelectList.Append("<OPTION value='d'>h</OPTION>")
+		SelectList.Append("<OPTION value='H'>H</OPTION>")
+		SelectList.Append("<OPTION value='I'>I</OPTION>")
+		SelectList.Append("<OPTION value='i'>i</OPTION>")
+		SelectList.Append("<OPTION value='5'>IRE</OPTION>")
+		SelectList.Append("<OPTION value='J'>J</OPTION>")
+		SelectList.Append("<OPTION value='K'>K</OPTION>")
+		SelectList.Append("<OPTION value='l'>l</OPTION>")
+		SelectList.Append("<OPTION value='L'>L</OPTION>")
+		SelectList.Append("<OPTION value='M'>M</OPTION>")
+		SelectList.Append("<OPTION value='N'>N</OPTION>")
+		SelectList.Append("<OPTION value='~'>NG</OPTION>")
+		SelectList.Append("<OPTION value='O'>O</OPTION>")
+		SelectList.Append("<OPTION value='b'>OO</OPTION>")
+		SelectList.Append("<OPTION value='g'>OR</OPTION>")
+		SelectList.Append("<OPTION value='f'>OW</OPTION>")
+		SelectList.Append("<OPTION value='y'>OY</OPTION>")
+		SelectList.Append("<OPTION value='P'>P</OPTION>")
+		SelectList.Append("<OPTION value='R'>R</OPTION>")
+		SelectList.Append("<OPTION value='S'>S</OPTION>")
+		SelectList.Append("<OPTION value='z'>s</OPTION>")
+		SelectList.Append("<OPTION value='s'>SH</OPTION>")
+		SelectList.Append("<OPTION value='T'>T</OPTION>")
+		SelectList.Append("<OPTION value='t'>t</OPTION>")
+		SelectList.Append("<OPTION value='X'>TH</OPTION>")
+		SelectList.Append("<OPTION value='x'>th</OPTION>")
+		SelectList.Append("<OPTION value='q'>tt</OPTION>")
+		SelectList.Append("<OPTION value='U'>U</OPTION>")
+		SelectList.Append("<OPTION value='u'>u</OPTION>")
+		SelectList.Append("<OPTION value='v'>uh</OPTION>")
+		SelectList.Append("<OPTION value='@'>Uh</OPTION>")
+		SelectList.Append("<OPTION value='l'>uL</OPTION>")
+		SelectList.Append("<OPTION value='n'>un</OPTION>")
+		SelectList.Append("<OPTION value='c'>UR</OPTION>")
+		SelectList.Append("<OPTION value='3'>ur</OPTION>")
+		SelectList.Append("<OPTION value='V'>V</OPTION>")
+		SelectList.Append("<OPTION value='W'>W</OPTION>")
+		SelectList.Append("<OPTION value='Y'>Y</OPTION>")
+		SelectList.Append("<OPTION value='Z'>Z</OPTION>")
+        SelectList.Append("</SELECT>")
+        SelectList.Append(vbCrLf)
 		If Misspelling.Length = 0 Then Misspelling = Word
-		temp = Misspelling
+		Phonetic = Misspelling
 		Phonemes = ""
-		If temp.Length > 0 Then
+		If Phonetic.Length > 0 Then
 			NumPhonemes = 0
-			For X = 1 To temp.Length
-				If InStr(1, "AaokrwBCDEe4|FGdHIi5JKjLMN~ObgfyPRSzsTtXxqUuv@lnc3VWYZ", Mid(temp, X, 1)) Then
-					Phonemes = Phonemes & Mid(temp, X, 1)
+			For X = 1 To Phonetic.Length
+				If InStr(1, "AaokrwBCDEe4|FGdHIi5JKjLMN~ObgfyPRSzsTtXxqUuv@lnc3VWYZ", Mid(Phonetic, X, 1)) Then
+					Phonemes = Phonemes & Mid(Phonetic, X, 1)
 					NumPhonemes = NumPhonemes + 1
-					AllOneSentence = Replace(stringbuilder1.ToString, "lstPhonemes", "lstPhonemes" & NumPhonemes)
-					q = q & Replace(AllOneSentence, "xxx", NumPhonemes)
-                    q = q & "<INPUT name=btnPhonemes" & CStr(NumPhonemes) & " onclick=Hint(" & CStr(NumPhonemes) & ") TYPE=Button Value=Hint><br>" & vbCrLf
+					Html = Replace(SelectList.ToString, "lstPhonemes", "lstPhonemes" & NumPhonemes)
+					PhonemeLists = PhonemeLists & Replace(Html, "xxx", NumPhonemes)
+                    PhonemeLists = PhonemeLists & "<INPUT name=btnPhonemes" & CStr(NumPhonemes) & " onclick=Hint(" & CStr(NumPhonemes) & ") TYPE=Button Value=Hint><br>" & vbCrLf
                 End If
 			Next
 		End If
 		Say(Word & " contains " & NumPhonemes & " sounds.", 0)
         Say("Can you identify each of the sounds to build the word " & Word & "?", 0)
-		AllOneSentence = LoadFileToString(AppPath + "\phonics.htm", True) 'Load file with javascript necessary to build syntheszed phonemes
-        AllOneSentence = Replace(AllOneSentence, "yyy", Net.WebUtility.HtmlEncode(CStr(Word)), , , CompareMethod.Text) 'replace yyy by word in javascript
-		AllOneSentence = Replace(AllOneSentence, "xxx", q, , , CompareMethod.Text) 'replace xxx by buttons necessary to synthesize phonemes
-        AllOneSentence = Replace(AllOneSentence, "zzz", CStr(Phonemes), , , CompareMethod.Text) 'replace zzz by actual phonemes
-        SaveStringToFile(AllOneSentence, AppPath + "\phonicsx.htm", False)
+		Html = LoadFileToString(AppPath + "\phonics.htm", True) 'Load file with javascript necessary to build syntheszed phonemes
+        Html = Replace(Html, "yyy", Net.WebUtility.HtmlEncode(CStr(Word)), , , CompareMethod.Text) 'replace yyy by word in javascript
+		Html = Replace(Html, "xxx", PhonemeLists, , , CompareMethod.Text) 'replace xxx by buttons necessary to synthesize phonemes
+        Html = Replace(Html, "zzz", CStr(Phonemes), , , CompareMethod.Text) 'replace zzz by actual phonemes
+        SaveStringToFile(Html, AppPath + "\phonicsx.htm", False)
 
 
         wbPhonics.Navigate(AppPath + "\phonicsx.htm")
@@ -266,16 +266,16 @@ Partial Public Class frmMain
     Private Sub bPhonics_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bPhonics.Click
         ShowSidebar()
         Dim Word As String 'Word that was looked up
-        Dim Dictionary As String 'The dictionary definition of the word
-		Dim ss As MSHTML.IHTMLTxtRange
+        Dim Phonetic As String 'The dictionary definition of the word
+		Dim Selection As MSHTML.IHTMLTxtRange
 
-		If Curwin.GetSelection(ss) Then
-			If Not ss Is Nothing Then
-				If Not ss.text Is Nothing Then
-    				If Not ss.text = "" Then
-    					Word = ss.text
-                        Dictionary = GetDictEntry(Word)
-                        LearnWord(Word, Dictionary)
+		If Curwin.GetSelection(Selection) Then
+			If Not Selection Is Nothing Then
+				If Not Selection.text Is Nothing Then
+    				If Not Selection.text = "" Then
+    					Word = Selection.text
+                        Phonetic = GetDictEntry(Word)
+                        LearnWord(Word, Phonetic)
     				End If
     			End If
     		End If
@@ -476,7 +476,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub bRegister_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bRegister.Click
+    Private Sub bRegister_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bRegister.Click
         CreateNewDocument(AppPath + "\register.htm", True)
     End Sub
 
