@@ -1137,7 +1137,7 @@ Partial Module Functions
 
         Dim Source As String
         Source = LoadFileToString(AppPath & "\blank.txt", True)
-        Source = Replace(Source, Chr(9), vbCrLf)
+        Source = Replace(Source, vbTab, vbCrLf)
         ' Collapses blank lines so that they add no empty items. A leading or trailing CRLF still
         ' adds one.
         Do While (InStr(1, Source, vbCrLf & vbCrLf) <> 0)
@@ -1152,7 +1152,7 @@ Partial Module Functions
         ' Tabs then split items like line breaks.
         Source = Replace(Source, "##year##", Year(Now), 1, -1, CompareMethod.Text)
         Source = Replace(Source, "##169##", Chr(169), 1, -1, CompareMethod.Text)
-        Source = Replace(Source, Chr(9), vbCrLf)
+        Source = Replace(Source, vbTab, vbCrLf)
         SplitToArray(RangeInfo, Source, vbCrLf)
 
         ' Bad documents
@@ -1350,13 +1350,10 @@ Partial Module Functions
         '   all found in Chars
         '----------------------------------------------------------------------------------
         Dim i As Short
-        Dim Char_Renamed, ChrSet As Object
         FindNonCharacter = 0
         If Forward Then
             For i = 1 To Source.Length
-                Char_Renamed = Mid(Source, i, 1)
-                ChrSet = Chars
-                If Not (IsCharacter(Char_Renamed, ChrSet)) Then
+                If Not (IsCharacter(Mid(Source, i, 1), Chars)) Then
                     FindNonCharacter = i - 1
                     Exit Function
                 End If
@@ -1364,9 +1361,7 @@ Partial Module Functions
             FindNonCharacter = Source.Length
         Else
             For i = Source.Length To 1 Step -1
-                ChrSet = Mid(Source, i, 1)
-                Char_Renamed = Chars
-                If Not (IsCharacter(ChrSet, Char_Renamed)) Then
+                If Not (IsCharacter(Mid(Source, i, 1), Chars)) Then
                     FindNonCharacter = Source.Length - i
                     Exit Function
                 End If

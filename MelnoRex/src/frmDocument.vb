@@ -122,9 +122,9 @@ Public Class frmDocument
 
     ''' <summary>Applies cboFontSize's size (Smallest to Largest) to the page.</summary>
     Public Sub SetFontSize()
-        Dim Size As Object = frmMain.cboFontSize.SelectedIndex
-        If Size < 0 Then Exit Sub
-        wb.ExecWB(SHDocVw.OLECMDID.OLECMDID_ZOOM, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DONTPROMPTUSER, Size, Nothing)
+        Dim ZoomLevel As Object = frmMain.cboFontSize.SelectedIndex
+        If ZoomLevel < 0 Then Exit Sub
+        wb.ExecWB(SHDocVw.OLECMDID.OLECMDID_ZOOM, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DONTPROMPTUSER, ZoomLevel, Nothing)
     End Sub
 
     Private Sub wb_BeforeNavigate2(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_BeforeNavigate2Event) Handles wb.BeforeNavigate2
@@ -471,14 +471,14 @@ Public Class frmDocument
         End If
         Dim Range As IHTMLTxtRange = SentenceRange(Sentence)
         If SelectIt Then Range.select()
-        Dim Found() As String = Split(Trim(Range.text), " ")
+        Dim SentenceWords() As String = Split(Trim(Range.text), " ")
         ' Room for the look-ahead of LearnNextWord past the last word.
-        Dim List(Found.Length * 2 + 6) As String
-        For i As Integer = 0 To List.Length - 1
-            List(i) = If(i >= 1 And i <= Found.Length, Found(i - 1), "")
+        Dim PaddedWords(SentenceWords.Length * 2 + 6) As String
+        For i As Integer = 0 To PaddedWords.Length - 1
+            PaddedWords(i) = If(i >= 1 And i <= SentenceWords.Length, SentenceWords(i - 1), "")
         Next
-        frmMain.Words = List
-        NumWords = Found.Length
+        frmMain.Words = PaddedWords
+        NumWords = SentenceWords.Length
         frmMain.PhonicsWordCount = 1
         Return Range.text
     End Function

@@ -10,24 +10,24 @@ Partial Public Class frmMain
 	Inherits DevComponents.DotNetBar.Office2007RibbonForm
 	
 	Public Sub OpenRDF(ByRef URL As String)
-		Dim strFile2 As String
+		Dim LocalFile As String
 		Dim ThisDoc As frmDocument
-		Dim URLText As String : URLText = "" : strFile2 = ""
+		Dim URLText As String : URLText = "" : LocalFile = ""
 		
 		URLText = DownloadToString(URL)
 		
-		strFile2 = CleanString(URL, Characters)
-		strFile2 = VB.Replace(strFile2, "xml", "", 1, -1, VB.CompareMethod.Text)
-		strFile2 = VB.Replace(strFile2, "com", "", 1, -1, VB.CompareMethod.Text)
-		strFile2 = VB.Replace(strFile2, "www", "", 1, -1, VB.CompareMethod.Text)
-		strFile2 = VB.Replace(strFile2, "feed", "", 1, -1, VB.CompareMethod.Text)
-		strFile2 = VB.Replace(strFile2, "rdf", "", 1, -1, VB.CompareMethod.Text)
-		strFile2 = VB.Replace(strFile2, "rss", "", 1, -1, VB.CompareMethod.Text)
-		strFile2 = VB.Replace(strFile2, "http", "", 1, -1, VB.CompareMethod.Text)
-		strFile2 = AppPath & "\rdf\" & strFile2 & ".xml"
+		LocalFile = CleanString(URL, Characters)
+		LocalFile = VB.Replace(LocalFile, "xml", "", 1, -1, VB.CompareMethod.Text)
+		LocalFile = VB.Replace(LocalFile, "com", "", 1, -1, VB.CompareMethod.Text)
+		LocalFile = VB.Replace(LocalFile, "www", "", 1, -1, VB.CompareMethod.Text)
+		LocalFile = VB.Replace(LocalFile, "feed", "", 1, -1, VB.CompareMethod.Text)
+		LocalFile = VB.Replace(LocalFile, "rdf", "", 1, -1, VB.CompareMethod.Text)
+		LocalFile = VB.Replace(LocalFile, "rss", "", 1, -1, VB.CompareMethod.Text)
+		LocalFile = VB.Replace(LocalFile, "http", "", 1, -1, VB.CompareMethod.Text)
+		LocalFile = AppPath & "\rdf\" & LocalFile & ".xml"
 		
-		SaveStringToFile(URLText, strFile2, False)
-		ThisDoc = CreateNewDocument(strFile2, True)
+		SaveStringToFile(URLText, LocalFile, False)
+		ThisDoc = CreateNewDocument(LocalFile, True)
 		ThisDoc.InitialURL = URL
 	End Sub
 	
@@ -251,8 +251,8 @@ Partial Public Class frmMain
 	
 	Private Function AddFeedToBookshelf(ByRef URL As String) As Boolean
 		Dim Skip() As String
-		Dim strBookPage As String
-		Dim strPages As Object
+		Dim LinkList As String
+		Dim LinkParts As Object
 		Dim strSkip As String
 		Dim i As Short
 		Dim strResult As String
@@ -263,29 +263,29 @@ Partial Public Class frmMain
 		strResult = DownloadToString(URL)
 		
 		If strResult.Length = 0 Then Exit Function
-		strResult = ConvertRSS2HTML(Nothing, strResult, strResult, URL, strBookPage)
-		If strBookPage Is Nothing Then Exit Function
-		If strBookPage.Length = 0 Then Exit Function
+		strResult = ConvertRSS2HTML(Nothing, strResult, strResult, URL, LinkList)
+		If LinkList Is Nothing Then Exit Function
+		If LinkList.Length = 0 Then Exit Function
 		
-		strPages = Split(strBookPage, "|")
+		LinkParts = Split(LinkList, "|")
 		
-		If UBound(strPages) > 0 Then
-			For i = 0 To UBound(strPages) - 1 Step 2
-				strResult = IncludesAnyArray(strPages(i) & "", Skip)
+		If UBound(LinkParts) > 0 Then
+			For i = 0 To UBound(LinkParts) - 1 Step 2
+				strResult = IncludesAnyArray(LinkParts(i) & "", Skip)
 				If strResult.Length = 0 Then
-					Call AddToBookshelf(strPages(i) & "", strPages(i + 1) & "", True)
+					Call AddToBookshelf(LinkParts(i) & "", LinkParts(i + 1) & "", True)
 				End If
 			Next 
 			AddFeedToBookshelf = True
 		End If
 	End Function
 	Private Sub SplitToArray(ByRef Many() As String, ByRef Source As String, Optional ByRef Separator As String = "|")
-		Dim S As Object
+		Dim Parts As Object
 		Dim i As Short
-		S = Split(Source, Separator)
-		ReDim Many(UBound(S))
-		For i = 0 To UBound(S)
-			Many(i) = CStr(S(i))
+		Parts = Split(Source, Separator)
+		ReDim Many(UBound(Parts))
+		For i = 0 To UBound(Parts)
+			Many(i) = CStr(Parts(i))
 		Next 
 	End Sub
 	Public Sub ReadWhenComplete(ByRef LoadingDoc As frmDocument)

@@ -207,14 +207,14 @@ Partial Public Class frmMain
 
     Public Sub EnableAgentCommands(ByRef Learning As Boolean)
 
-        Dim mycommands
+        Dim CommandNames
         Dim x As Short
-        mycommands = New Object() {"Learn", "Read", "Skip", "Train", "Definition", "Summary", "Minimize", "Quit"}
+        CommandNames = New Object() {"Learn", "Read", "Skip", "Train", "Definition", "Summary", "Minimize", "Quit"}
         ' The loop starts at index 2, so Learn and Read stay enabled and visible in learning mode
         ' while every other command is hidden.
-        For x = 2 To UBound(mycommands)
-            Agent.Commands(CStr(mycommands(x))).Enabled = Not Learning
-            Agent.Commands(CStr(mycommands(x))).Visible = Not Learning
+        For x = 2 To UBound(CommandNames)
+            Agent.Commands(CStr(CommandNames(x))).Enabled = Not Learning
+            Agent.Commands(CStr(CommandNames(x))).Visible = Not Learning
         Next
 
     End Sub
@@ -385,26 +385,26 @@ Partial Public Class frmMain
             If e.userInput.Name = "Learn" Then
 
                 'Find the index for PhonicsWordCount
-                Dim lst, lstArray, lstStart
+                Dim Grammar, GrammarWords, CountBefore
                 Dim y As Integer
                 Dim Index As Integer
 
                 ' The Learn command's voice grammar has the form "(word | word | ...)".
                 ' Lowercasing, stripping the parentheses and splitting on "|" leaves the candidate
                 ' words in order.
-                lst = Agent.Commands.Command("Learn").Voice.ToString.ToLower
-                lst = Replace(lst, ")", "")
-                lst = Replace(lst, "(", "")
-                lstArray = Split(lst, "|")
-                lstStart = PhonicsWordCount
-                Index = UBound(lstArray)
+                Grammar = Agent.Commands.Command("Learn").Voice.ToString.ToLower
+                Grammar = Replace(Grammar, ")", "")
+                Grammar = Replace(Grammar, "(", "")
+                GrammarWords = Split(Grammar, "|")
+                CountBefore = PhonicsWordCount
+                Index = UBound(GrammarWords)
 
                 'Find the id for the next word, highlighted in agent word balloon
                 Word = e.userInput.Voice.ToString.ToLower
                 ' "next word" leaves the count unchanged and moves straight on to LearnNextWord.
                 If Word <> "next word" Then
                     For y = 0 To Index
-                        If Word = Trim(lstArray(y)) Then
+                        If Word = Trim(GrammarWords(y)) Then
                             ' A match at position y advances the count by y - 1. For example, a
                             ' count of 10 with a match at y = 3 becomes 12, and words 11 and 12
                             ' are then highlighted.
@@ -412,7 +412,7 @@ Partial Public Class frmMain
                             Exit For
                         End If
                     Next
-                    For y = (lstStart + 1) To PhonicsWordCount
+                    For y = (CountBefore + 1) To PhonicsWordCount
                         ReadWin.SelectWord(Words(y), False)
                     Next
                 End If
@@ -458,8 +458,8 @@ Partial Public Class frmMain
             ' Each phoneme's position in this symbol list picks the digit at the same position in
             ' the weight string, so the two 54-character strings must stay aligned. For example,
             ' phonemes "Ak" score 3 + 2 = 5. Characters not in the list add nothing.
-            Position = InStr(1, "AaokrwBCDEe4|FGdHIi5JKjLMN~ObgfyPRSzsTtXxqUuv@lnc3VWYZ", Phoneme)
-            If Position > 0 Then Score = Score + Val(Mid("322355141326511112261111116235551114414444332555551144", Position, 1))
+            Position = InStr(1, Functions.Phonemes, Phoneme)
+            If Position > 0 Then Score = Score + Val(Mid(PhonemeValues, Position, 1))
         Next
         Return Score
 
@@ -469,26 +469,23 @@ Partial Public Class frmMain
 
         Dim Phoneme As String
         Dim p As Integer, Phonemes As String
-        Dim d As String
-        Dim s As New StringBuilder
+        Dim Result As New StringBuilder
 
         'Get the phonetic string from the dictionary
-        d = GetDictEntry(Word)
+        Phonemes = GetDictEntry(Word)
         ' If the dictionary has no entry, the word's own letters are filtered instead, so a word
         ' may still score from letters that match phoneme symbols.
-        If d.Length = 0 Then d = Word
-        Phonemes = d
+        If Phonemes.Length = 0 Then Phonemes = Word
 
         'Join all the phonemes into a string
         If Phonemes.Length > 0 Then
             For p = 1 To Phonemes.Length
                 Phoneme = Mid(Phonemes, p, 1)
-                ' This symbol list must stay identical to the one in GetWordScore. InStr returns 0
-                ' for any other character, which drops it.
-                If InStr(1, "AaokrwBCDEe4|FGdHIi5JKjLMN~ObgfyPRSzsTtXxqUuv@lnc3VWYZ", Phoneme) Then s.Append(Phoneme)
+                ' InStr returns 0 for any character that is not a phoneme symbol, which drops it.
+                If InStr(1, Functions.Phonemes, Phoneme) Then Result.Append(Phoneme)
             Next
         End If
-        Return s.ToString
+        Return Result.ToString
 
     End Function
 
@@ -500,16 +497,16 @@ Partial Public Class frmMain
 
     Private Sub EnumRadio()
 
-        Dim Name As String
-        Dim vLines, xLines, vRadio
+        Dim Heading As String
+        Dim RadioLines, RadioLine, Fields
         Dim Node As TreeNode
         Dim iUSA As Integer = 0
         Dim SelectIndex As Integer = -1
         Dim myFavStation As String = FavoriteStation.ToLower
-        Dim sKey As String = ""
+        Dim IconKey As String = ""
         Dim sFavIcon As String = ""
         Dim FavIcon As String = ""
-        Dim s As String = ""
+        Dim IconHost As String = ""
 
         'Read Radio.txt and RadioIcons.txt into memory.  Join every line of the icon list with | to simplify things later on.
         Radio = LoadFileToString(AppPath & "\Radio.txt", False)
@@ -521,39 +518,39 @@ Partial Public Class frmMain
         Radio = Replace(Radio, " 1", "")
 
         'Split each line
-        vLines = Split(Radio, vbCrLf)
+        RadioLines = Split(Radio, vbCrLf)
 
-        Name = "Radio"
+        Heading = "Radio"
         tvRadio.Nodes.Clear()
 
         'Add a new station to the Radio treeview
-        For Each xLines In vLines
-            If xLines.Length > 0 Then
-                vRadio = Split(xLines, "|")
+        For Each RadioLine In RadioLines
+            If RadioLine.Length > 0 Then
+                Fields = Split(RadioLine, "|")
 
                 ' A line without "|" is a region heading. Lines of the form "name|key" are
                 ' stations under the most recent heading, and they reuse that heading's icon.
-                If UBound(vRadio) = 0 Then
-                    Name = vRadio(0)
+                If UBound(Fields) = 0 Then
+                    Heading = Fields(0)
                     FavIcon = ""
-                    s = RadioIcons
+                    IconHost = RadioIcons
                     ' RadioIcons is one "|"-joined string, so the icon host is the token that
                     ' follows "heading|".
-                    s = GetToken(1, s, vRadio(0) & "|", "|")
-                    If s <> "" Then FavIcon = GetFavIcon("http://" & s, sKey)
+                    IconHost = GetToken(1, IconHost, Fields(0) & "|", "|")
+                    If IconHost <> "" Then FavIcon = GetFavIcon("http://" & IconHost, IconKey)
                 End If
 
                 'Add the root node
-                If NodeExists(tvRadio, Name) = False Then
-                    Node = tvRadio.Nodes.Add(Name, vRadio(0), 1)
+                If NodeExists(tvRadio, Heading) = False Then
+                    Node = tvRadio.Nodes.Add(Heading, Fields(0), 1)
                     If FavIcon = "" Then
                         Node.ImageIndex = 1
                         Node.SelectedImageIndex = 1
                     Else
-                        Node.ImageKey = sKey
-                        Node.SelectedImageKey = sKey
+                        Node.ImageKey = IconKey
+                        Node.SelectedImageKey = IconKey
                     End If
-                    If Name = "USA Today" Then
+                    If Heading = "USA Today" Then
                         iUSA = Node.Index
                         Node.Expand()
                     Else
@@ -562,20 +559,20 @@ Partial Public Class frmMain
                     Node = Nothing
 
                     'Add the child node
-                ElseIf NodeExists(tvRadio, "!@#$%" & vRadio(1)) = False Then
-                    Node = tvRadio.Nodes.Find(Name, True)(0).Nodes.Add("!@#$%" & vRadio(1), vRadio(0), 3)
+                ElseIf NodeExists(tvRadio, "!@#$%" & Fields(1)) = False Then
+                    Node = tvRadio.Nodes.Find(Heading, True)(0).Nodes.Add("!@#$%" & Fields(1), Fields(0), 3)
                     If FavIcon = "" Then
                         Node.ImageIndex = 3
                         Node.SelectedImageIndex = 3
                     Else
-                        Node.ImageKey = sKey
-                        Node.SelectedImageKey = sKey
+                        Node.ImageKey = IconKey
+                        Node.SelectedImageKey = IconKey
                     End If
                     Node = Nothing
 
                     ' Stations must stay aligned with cboRadio.Items, because cboRadio_Click
                     ' indexes Stations directly by SelectedIndex.
-                    cboRadio.Items.Add(Name & " - " & vRadio(0))
+                    cboRadio.Items.Add(Heading & " - " & Fields(0))
                     StationCount = StationCount + 1
                     If StationCount = 0 Then
                         ' The array grows with 10 spare slots so it is not resized on every
@@ -584,8 +581,8 @@ Partial Public Class frmMain
                     ElseIf StationCount > UBound(Stations) Then
                         ReDim Preserve Stations(StationCount + 10)
                     End If
-                    Stations(StationCount) = vRadio(1)
-                    If myFavStation = vRadio(1).ToString.ToLower Then SelectIndex = StationCount
+                    Stations(StationCount) = Fields(1)
+                    If myFavStation = Fields(1).ToString.ToLower Then SelectIndex = StationCount
                 End If
             End If
         Next

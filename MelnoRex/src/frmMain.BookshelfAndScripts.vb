@@ -119,9 +119,9 @@ Partial Public Class frmMain
     ''' happens when there is no such script.
     ''' </summary>
     Public Sub ExecScriptFile(ByVal Filename As String)
-        For Each Script As String In New String() {Filename, AppPath & "\" & Filename, AppPath & "\FeedScripts\" & Filename, AppPath & "\FeedScripts\" & Filename & ".fmr"}
-            If File.Exists(Script) Then
-                ExecScript(LoadFileToString(Script, False))
+        For Each ScriptPath As String In New String() {Filename, AppPath & "\" & Filename, AppPath & "\FeedScripts\" & Filename, AppPath & "\FeedScripts\" & Filename & ".fmr"}
+            If File.Exists(ScriptPath) Then
+                ExecScript(LoadFileToString(ScriptPath, False))
                 Exit Sub
             End If
         Next

@@ -101,7 +101,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Function IsNewFeed(ByRef FeedURL As String) As Boolean
-        If InStr(1, vbCrLf & RSSFeeds.ToString, vbCrLf & FeedURL & vbCrLf, 1) = 0 Then
+        If InStr(1, vbCrLf & RSSFeeds.ToString, vbCrLf & FeedURL & vbCrLf, CompareMethod.Text) = 0 Then
             RSSFeeds.Append(FeedURL)
             RSSFeeds.Append(vbCrLf)
             IsNewFeed = True
@@ -118,49 +118,49 @@ Partial Public Class frmMain
         Replacements = New Object() {"'", "&", """", "", "", " ", "'"}
 
         For EntityIndex = 0 To UBound(Entities)
-            If InStr(Source, Entities(EntityIndex), CompareMethod.Text) > 0 Then Source = Replace(Source, Entities(EntityIndex), Replacements(EntityIndex), , , 1)
+            If InStr(Source, Entities(EntityIndex), CompareMethod.Text) > 0 Then Source = Replace(Source, Entities(EntityIndex), Replacements(EntityIndex), , , CompareMethod.Text)
         Next
 
         Temp = Source
         Do
             Token = GetToken(1, Temp, "&#", ";")
-            Temp = Replace(Temp, "&#" & Token & ";", " ", , , 1)
+            Temp = Replace(Temp, "&#" & Token & ";", " ", , , CompareMethod.Text)
             If Val(Token) > 0 And Val(Token) < 256 Then
-                Source = Replace(Source, "&#" & Token & ";", Chr(Val(Token)), , , 1)
+                Source = Replace(Source, "&#" & Token & ";", Chr(Val(Token)), , , CompareMethod.Text)
             End If
         Loop Until Token.Length = 0
     End Sub
 
     Private Function RewriteAtom(ByRef RSS As String) As Boolean
-        If InStr(1, RSS, "/atom/", 1) Then
+        If InStr(1, RSS, "/atom/", CompareMethod.Text) Then
             RewriteAtom = True
-            RSS = Replace(RSS, " mode=" & Chr(34) & "escaped" & Chr(34), "", , , 1)
-            RSS = Replace(RSS, "feedburner:orig", "", , , 1)
-            RSS = Replace(RSS, " type=" & Chr(34) & "text/html" & Chr(34), "", , , 1)
-            RSS = Replace(RSS, " rel=" & Chr(34) & "alternate" & Chr(34), "", , , 1)
-            RSS = Replace(RSS, "<name>", "", , , 1)
-            RSS = Replace(RSS, "</name>", "", , , 1)
-            RSS = Replace(RSS, "<entry", "<item", , , 1)
-            RSS = Replace(RSS, "</entry>", "</item>", , , 1)
-            RSS = Replace(RSS, "issued>", "pubDate>", , , 1)
-            RSS = Replace(RSS, "<tagline", "<description", , , 1)
-            RSS = Replace(RSS, "tagline>", "description>", , , 1)
-            RSS = Replace(RSS, "<content", "<description", , , 1)
-            RSS = Replace(RSS, "content>", "description>", , , 1)
-            RSS = Replace(RSS, "feed>", "rss>", , , 1)
+            RSS = Replace(RSS, " mode=" & Chr(34) & "escaped" & Chr(34), "", , , CompareMethod.Text)
+            RSS = Replace(RSS, "feedburner:orig", "", , , CompareMethod.Text)
+            RSS = Replace(RSS, " type=" & Chr(34) & "text/html" & Chr(34), "", , , CompareMethod.Text)
+            RSS = Replace(RSS, " rel=" & Chr(34) & "alternate" & Chr(34), "", , , CompareMethod.Text)
+            RSS = Replace(RSS, "<name>", "", , , CompareMethod.Text)
+            RSS = Replace(RSS, "</name>", "", , , CompareMethod.Text)
+            RSS = Replace(RSS, "<entry", "<item", , , CompareMethod.Text)
+            RSS = Replace(RSS, "</entry>", "</item>", , , CompareMethod.Text)
+            RSS = Replace(RSS, "issued>", "pubDate>", , , CompareMethod.Text)
+            RSS = Replace(RSS, "<tagline", "<description", , , CompareMethod.Text)
+            RSS = Replace(RSS, "tagline>", "description>", , , CompareMethod.Text)
+            RSS = Replace(RSS, "<content", "<description", , , CompareMethod.Text)
+            RSS = Replace(RSS, "content>", "description>", , , CompareMethod.Text)
+            RSS = Replace(RSS, "feed>", "rss>", , , CompareMethod.Text)
         End If
 
 
-        If InStr(1, RSS, "<itunes", 1) Then
-            RSS = Replace(RSS, "<itunes:", "<", , , 1)
-            RSS = Replace(RSS, "</itunes:", "</", , , 1)
+        If InStr(1, RSS, "<itunes", CompareMethod.Text) Then
+            RSS = Replace(RSS, "<itunes:", "<", , , CompareMethod.Text)
+            RSS = Replace(RSS, "</itunes:", "</", , , CompareMethod.Text)
         End If
-        RSS = Replace(RSS, "<![CDATA[", "", , , 1)
+        RSS = Replace(RSS, "<![CDATA[", "", , , CompareMethod.Text)
         RSS = Replace(RSS, "]]>", "", , , vbBinaryCompare)
-        If InStr(1, RSS, "dc:", 1) Then
-            RSS = Replace(RSS, "dc:subject", "category", , , 1)
-            RSS = Replace(RSS, "dc:creator", "author", , , 1)
-            RSS = Replace(RSS, "dc:date", "pubDate", , , 1)
+        If InStr(1, RSS, "dc:", CompareMethod.Text) Then
+            RSS = Replace(RSS, "dc:subject", "category", , , CompareMethod.Text)
+            RSS = Replace(RSS, "dc:creator", "author", , , CompareMethod.Text)
+            RSS = Replace(RSS, "dc:date", "pubDate", , , CompareMethod.Text)
         End If
         RSS = Replace(RSS, "> - ", ">", , , vbBinaryCompare)
 
@@ -214,7 +214,7 @@ Partial Public Class frmMain
         If IsRSSXML(RSS) = False Then Exit Function
 
         If InStr(RSS, "powered by FeedBurner", CompareMethod.Text) > 0 Then Exit Function
-        If InStr(1, URL, "www.feedsfarm.com", 1) > 0 Then Exit Function
+        If InStr(1, URL, "www.feedsfarm.com", CompareMethod.Text) > 0 Then Exit Function
         Dim IsAtom As Boolean = RewriteAtom(RSS)
 
         Items = GetToken(1, RSS, "<item", "</rss>")
@@ -404,7 +404,7 @@ Partial Public Class frmMain
             End If
         Loop Until Item.Length = 0
         RemoveLeftPipeline(LinkList)
-        LinkList = Replace(LinkList, "&amp;", "&", , , 1)
+        LinkList = Replace(LinkList, "&amp;", "&", , , CompareMethod.Text)
 
         H.Append("</blockquote></oi>" & Result & vbCrLf & "</body></html>")
         ConvertRSS2HTML = "{" & Name & "}" & H.ToString
@@ -413,7 +413,7 @@ Partial Public Class frmMain
     Private Sub GetAtomLink(ByRef RSS As String, ByRef Result As String)
         Dim Item As String
         Item = GetToken(1, RSS, "<link", "/>")
-        Item = Replace(Item, "href=", "", , , 1)
+        Item = Replace(Item, "href=", "", , , CompareMethod.Text)
         Item = Replace(Item, Chr(34), "", , , vbBinaryCompare)
         Item = Trim(Item)
         Result = Item
@@ -500,8 +500,8 @@ Partial Public Class frmMain
 
         If Curwin Is Nothing Then Exit Sub
 
-        If InStr(1, Curwin.wb.LocationURL, "xml", 1) <> 0 Or _
-            InStr(1, Curwin.wb.LocationURL, "rss", 1) <> 0 Then
+        If InStr(1, Curwin.wb.LocationURL, "xml", CompareMethod.Text) <> 0 Or _
+            InStr(1, Curwin.wb.LocationURL, "rss", CompareMethod.Text) <> 0 Then
             URL = Curwin.wb.LocationURL
         End If
         URL = InputBox("Please enter the URL of the RSS feed.", "Add RSS Feed", URL)

@@ -225,20 +225,20 @@ ErrHandler:
     ''' already in the file all fall through and return False.
     ''' </summary>
     Public Function SaveFormData(ByRef Domain As String, ByRef ID As String, ByRef Data As String) As Boolean
-        Dim Options As String, NewForm As String
+        Dim FileText As String, NewForm As String
 
         If IncludesAnyArrayB(LCase(Data), NoSave) Then
         ElseIf InStr(1, Domain, "www.google.com", CompareMethod.Text) Then
             'Don't bother saving searches
         Else
-            Options = LoadFileToString(AppPath & "\form.txt", False)
+            FileText = LoadFileToString(AppPath & "\form.txt", False)
             NewForm = Domain & vbTab & ID & vbTab & Data
             ' Line breaks are removed so one entry always fits on one line of form.txt, which
             ' LoadFormData splits on vbCrLf.
             NewForm = Replace(NewForm, vbCrLf, "")
             ' The duplicate test is a case-insensitive substring search over the whole file. An
             ' entry contained in a longer saved line therefore counts as already saved.
-            If InStr(1, Options, NewForm, CompareMethod.Text) Then
+            If InStr(1, FileText, NewForm, CompareMethod.Text) Then
             Else
                 ' All three arrays must grow together to stay index-aligned. The in-memory arrays
                 ' and form.txt are updated in the same step.
@@ -249,47 +249,44 @@ ErrHandler:
                 FormID(UBound(FormID)) = ID
                 FormData(UBound(FormData)) = Data
 
-                Options = Options & vbCrLf & NewForm
-                SaveStringToFile(Options, AppPath & "\form.txt", True)
+                FileText = FileText & vbCrLf & NewForm
+                SaveStringToFile(FileText, AppPath & "\form.txt", True)
                 Return True
             End If
         End If
     End Function
     Private Sub LoadFormData()
         Dim i As Short
-        Dim A As Object
-        Dim Options As String, Temp As String
+        Dim Lines As Object
+        Dim FileText As String
 
-        Temp = ""
-        Options = LoadFileToString(AppPath & "\form.txt", False)
+        FileText = LoadFileToString(AppPath & "\form.txt", False)
         ' A sample line stands in for an empty file, so the arrays always get at least one slot
         ' and UBound works.
-        If Options.Length = 0 Then Options = "http://www.example.com/" & vbTab & "txtformid" & vbTab & "pw"
+        If FileText.Length = 0 Then FileText = "http://www.example.com/" & vbTab & "txtformid" & vbTab & "pw"
 
         ' Repeated blank lines are collapsed one pair at a time until none remain. Three breaks in
         ' a row become one after two passes.
-        Do While InStr(Options, vbCrLf & vbCrLf) > 0
-            Options = Replace(Options, vbCrLf & vbCrLf, vbCrLf)
+        Do While InStr(FileText, vbCrLf & vbCrLf) > 0
+            FileText = Replace(FileText, vbCrLf & vbCrLf, vbCrLf)
         Loop
-        A = Split(Options, vbCrLf)
+        Lines = Split(FileText, vbCrLf)
 
-        ReDim FormPage(UBound(A))
-        ReDim FormID(UBound(A))
-        ReDim FormData(UBound(A))
-        For i = 0 To UBound(A)
-            If A(i).Length > 0 Then
-                Dim B = Split(A(i), vbTab)
-                If UBound(B) < 2 Then GoTo skip
+        ReDim FormPage(UBound(Lines))
+        ReDim FormID(UBound(Lines))
+        ReDim FormData(UBound(Lines))
+        For i = 0 To UBound(Lines)
+            If Lines(i).Length > 0 Then
+                Dim Fields = Split(Lines(i), vbTab)
+                If UBound(Fields) < 2 Then GoTo skip
                 ' Lines with a missing or empty ID or data field are skipped. Their slots, and
                 ' those of empty lines, stay Nothing.
-                For iii As Integer = 1 To 2
-                    If B(iii) = "" Then GoTo skip
+                For FieldIndex As Integer = 1 To 2
+                    If Fields(FieldIndex) = "" Then GoTo skip
                 Next
-                Temp = B(0)
-
-                FormPage(i) = B(0)
-                FormID(i) = B(1)
-                FormData(i) = B(2)
+                FormPage(i) = Fields(0)
+                FormID(i) = Fields(1)
+                FormData(i) = Fields(2)
             End If
 skip:
         Next

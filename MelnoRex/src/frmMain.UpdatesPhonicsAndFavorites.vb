@@ -119,7 +119,7 @@ Partial Public Class frmMain
 		Source = CleanString(Source, CharactersSpace)
 		subjects = Split(Source + " ", " ")
 		For Each SubjectWord In subjects
-			If Not InStr(1, "ABCDEFGHIJKLMNOPQRSTUVWXYZ", Strings.Left(SubjectWord, 1)) = 0 And SubjectWord.Length > 1 Then 'THE FIRST CHARACTER IS CAPITAL
+			If Not InStr(1, Upper, Strings.Left(SubjectWord, 1)) = 0 And SubjectWord.Length > 1 Then 'THE FIRST CHARACTER IS CAPITAL
 				CapitalWords.Append(Separator)
 				CapitalWords.Append(LCase(SubjectWord))
 				Separator = "+"
@@ -242,7 +242,7 @@ Partial Public Class frmMain
 		If Phonetic.Length > 0 Then
 			NumPhonemes = 0
 			For X = 1 To Phonetic.Length
-				If InStr(1, "AaokrwBCDEe4|FGdHIi5JKjLMN~ObgfyPRSzsTtXxqUuv@lnc3VWYZ", Mid(Phonetic, X, 1)) Then
+				If InStr(1, Functions.Phonemes, Mid(Phonetic, X, 1)) Then
 					Phonemes = Phonemes & Mid(Phonetic, X, 1)
 					NumPhonemes = NumPhonemes + 1
 					Html = Replace(SelectList.ToString, "lstPhonemes", "lstPhonemes" & NumPhonemes)
@@ -381,39 +381,39 @@ Partial Public Class frmMain
         LoadSubFolders(Nothing, FavoritesPath)
         tvFavorites.Nodes(Path.Combine(FavoritesPath, "Links")).Expand()
     End Sub
-    Private Sub LoadSubFolders(ByVal mNode As TreeNode, ByVal mPath As String)
+    Private Sub LoadSubFolders(ByVal ParentNode As TreeNode, ByVal FolderPath As String)
 
         'This routine goes through the favorites folder recurively, adding folders and favorites
-        Dim temp() As String 'temp array
-        Dim ptr As Short 'pointer in temp array
-        Dim temp3 As String = "" 'The type of node it is
-        Dim iRoot As Boolean 'True if this is of level 2
+        Dim Entries() As String 'Entries array
+        Dim LastIndex As Short 'pointer in Entries array
+        Dim IconKey As String = "" 'The type of node it is
+        Dim IsRoot As Boolean 'True if this is of level 2
         Dim NewNode As TreeNode
 
-        If mNode Is Nothing Then
-            iRoot = True
+        If ParentNode Is Nothing Then
+            IsRoot = True
         End If
         Try 'try to get files in this folder
             '---------------------------------------
             'First figure out the subfolders for this folder
             '---------------------------------------
-            temp = Directory.GetDirectories(mPath)
-            For Each sPath As String In temp
+            Entries = Directory.GetDirectories(FolderPath)
+            For Each sPath As String In Entries
                 My.Application.DoEvents()
                 NewNode = New TreeNode
-                Dim tArr() As String = Split(sPath, IO.Path.DirectorySeparatorChar, , CompareMethod.Text)
-                ptr = UBound(tArr)
+                Dim PathParts() As String = Split(sPath, IO.Path.DirectorySeparatorChar, , CompareMethod.Text)
+                LastIndex = UBound(PathParts)
                 With NewNode
                     .ImageIndex = 1
                     .SelectedImageIndex = 1
-                    .Text = tArr(ptr)
+                    .Text = PathParts(LastIndex)
                     .Tag = "folder"
                     .Name = sPath
                 End With
-                If iRoot Then
+                If IsRoot Then
                     tvFavorites.Nodes.Add(NewNode)
                 Else
-					mNode.Nodes.Add(NewNode)
+					ParentNode.Nodes.Add(NewNode)
 				End If
                 If InStr(sPath, IO.Path.DirectorySeparatorChar & "links", CompareMethod.Text) > 0 Then
                     LoadSubFolders(NewNode, sPath)
@@ -424,8 +424,8 @@ Partial Public Class frmMain
 			'----------------------------------------
 			'The subfolders are loaded; now do the favorites in this folder
 			'----------------------------------------
-			temp = Directory.GetFiles(mPath)
-			For Each sPath As String In temp
+			Entries = Directory.GetFiles(FolderPath)
+			For Each sPath As String In Entries
 				If InStr(sPath, ".ini", CompareMethod.Text) Then Continue For
 				If InStr(sPath, ".fmr", CompareMethod.Text) Then Continue For
                 NewNode = New TreeNode
@@ -435,19 +435,19 @@ Partial Public Class frmMain
                 NewNode.Text = NameArray(0)
                 NewNode.Name = sPath
                 NewNode.Tag = GetUrl(sPath)
-                temp3 = "Page"
-                GetFavIcon(NewNode.Tag, temp3)
-                If temp3 = "Page" Then
+                IconKey = "Page"
+                GetFavIcon(NewNode.Tag, IconKey)
+                If IconKey = "Page" Then
                     NewNode.ImageIndex = 3
                     NewNode.SelectedImageIndex = 3
                 Else
-                    NewNode.ImageKey = temp3
-                    NewNode.SelectedImageKey = temp3
+                    NewNode.ImageKey = IconKey
+                    NewNode.SelectedImageKey = IconKey
                 End If
-                If iRoot Then
+                If IsRoot Then
                     tvFavorites.Nodes.Add(NewNode)
                 Else
-					mNode.Nodes.Add(NewNode)
+					ParentNode.Nodes.Add(NewNode)
 				End If
 			Next
 		Catch ex As Exception

@@ -8,7 +8,7 @@ Friend Class frmSplash
     Const HWND_TOPMOST As Integer = -1
     Const SWP_NOSIZE As Integer = &H1
     Const SWP_NOMOVE As Integer = &H2
-    Dim c As Short
+    Dim TickCount As Short
 
     Private Sub frmSplash_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim Ans As String
@@ -65,8 +65,8 @@ Friend Class frmSplash
     Private Sub tmrLoading_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tmrLoading.Tick
         ' With a 1000 ms interval, ticks 1 to 19 each add a dot and tick 20 hides the splash,
         ' about 20 seconds in.
-        c = c + 1
-        If c < 20 Then
+        TickCount = TickCount + 1
+        If TickCount < 20 Then
             Me.lblLoading.Text = Me.lblLoading.Text & "."
         Else
             frmMain.HideSplashScreen()
