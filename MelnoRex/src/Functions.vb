@@ -453,14 +453,12 @@ Partial Module Functions
         '----------------------------------------------------------------------------
         'Purpose: Add each line of a text file to a list
         '----------------------------------------------------------------------------
-        Dim Source As String
         Dim F As Short
 
         F = FreeFile()
         FileOpen(F, Filename, OpenMode.Input)
         Do Until EOF(F)
-            Source = LineInput(F)
-            List.Items.Add(Source)
+            List.Items.Add(LineInput(F))
         Loop
         FileClose(F)
     End Sub
@@ -832,10 +830,7 @@ Partial Module Functions
         '----------------------------------------------------------------------------------------------
         'Purpose: Extract the domain name from a URL
         '----------------------------------------------------------------------------------------------
-        Dim iPos As Int32
-
-        iPos = 1
-        GetDomain = GetToken(iPos, LCase(URL) & "/", "//", "/")
+        GetDomain = GetToken(1, LCase(URL) & "/", "//", "/")
     End Function
 
     Public Function GetLinkURL(ByRef Filename As String) As String
@@ -850,9 +845,8 @@ Partial Module Functions
         Else
             ' The URL line must follow a CRLF and end with one. CreateHyperlink writes the file
             ' that way through PrintLine.
-            Dim i% = 1
             'below grabs everything between "url=" and the end of the Url.
-            Source = GetToken(i, Source, vbCrLf & "URL=", vbCrLf)
+            Source = GetToken(1, Source, vbCrLf & "URL=", vbCrLf)
         End If
 
         GetLinkURL = Source

@@ -368,12 +368,9 @@ Partial Public Class frmMain
 		Me.ActivateMdiChild(NewWin)
 	End Sub
 	Public Function OpenBookshelf() As frmDocument
-		Dim strURL As String
-		
 		OpenBookshelf = Nothing
 		If tvBookshelf.Nodes.Count > 0 Then
-			strURL = tvBookshelf.Nodes.Item(0).Name
-			OpenBookshelf = CreateNewDocument(strURL, True)
+			OpenBookshelf = CreateNewDocument(tvBookshelf.Nodes.Item(0).Name, True)
 		End If
 	End Function
 	Public Sub HideSplashScreen()

@@ -121,11 +121,9 @@ Partial Public Class frmMain
     Private Sub chkSummaryOnly_CheckedChanged(ByVal sender As System.Object, ByVal e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles chkSummaryOnly.CheckedChanged
 
         If ReadWin Is Nothing Then Exit Sub
-        Dim restart As Boolean
-        restart = Reading()
         ' Nothing changes unless reading is in progress. Refresh restores the full text when
         ' summary mode is switched off.
-        If restart Then
+        If Reading() Then
             ReadWin.StopReading("chkSummaryOnly")
             If chkSummaryOnly.Checked Then
                 ReadWin.Summarize(scrSummaryLevel.Value)

@@ -170,9 +170,7 @@ Partial Public Class frmMain
     End Function
 
     Public Function IsRSSXML(ByRef Source As String) As Boolean
-        Dim Temp As String
-        Temp = IncludesAnyArray(Strings.Left(Source, 5000), RealRSS)
-        IsRSSXML = (Temp.Length <> 0)
+        IsRSSXML = (IncludesAnyArray(Strings.Left(Source, 5000), RealRSS).Length <> 0)
 
     End Function
 

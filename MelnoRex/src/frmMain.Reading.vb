@@ -59,9 +59,7 @@ Partial Public Class frmMain
                     For i = PhonicsWordCount To NumWords
                         Phonetic = GetDictEntry(Words(i) & "")
                         If Phonetic.Length = 0 Then
-                            Dim TmpStr As String
-                            TmpStr = CleanString(Words(i), Characters)
-                            Phonetic = TmpStr
+                            Phonetic = CleanString(Words(i), Characters)
                         End If
                         WordCount = WordCount + 1
                         If i = PhonicsWordCount Then
@@ -548,11 +546,9 @@ Partial Public Class frmMain
         strSource = ""
         If System.IO.File.Exists(LocalFile) Then
             Try
-                Dim Temp
-                Temp = ImageList1.Images(icDomain)
                 ' Each domain's icon is loaded once, keyed by domain. A load error leaves NewIcon
                 ' as "Page" and returns an empty source.
-                If Temp Is Nothing Then ImageList1.Images.Add(icDomain, Image.FromFile(LocalFile))
+                If ImageList1.Images(icDomain) Is Nothing Then ImageList1.Images.Add(icDomain, Image.FromFile(LocalFile))
                 NewIcon = icDomain
                 strSource = LocalFile
             Catch exp As Exception

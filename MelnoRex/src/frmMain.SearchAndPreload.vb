@@ -20,7 +20,6 @@ Partial Public Class frmMain
         Dim MaxCount As Long
 
         Dim i, iMax As Integer
-        Dim j As Long
         Dim Entries As Object
         Dim s As String 'Unsorted List
         Dim NumAdded As Short
@@ -59,9 +58,7 @@ Partial Public Class frmMain
         ' from the highest count down.
         Array.Sort(Counts, Words)
 
-        j = UBound(Words)
-
-        i = j
+        i = UBound(Words)
         While i >= 0
             If Counts(i) >= Threshold Then
                 NewList.Append("|")
@@ -277,13 +274,13 @@ Selected:
                 ReturnValue = GetSelectedText()
             Case "Current page subjects" ' call it a search string
                 If Curwin.ReadingRange = False Then Curwin.SetReadingRange()
-                ReturnValue = GetXWords(Curwin.Subjects, CShort(5))
+                ReturnValue = GetXWords(Curwin.Subjects, 5)
                 ReadingRange = True
             Case "Your Interests" ' call it a search string
                 ' A copy is passed because SortList rewrites its first argument, so UserSubject
                 ' keeps its full counts. This takes the top five words seen at least twice.
                 Replacement = UserSubject
-                SortList(Replacement, CShort(2), CShort(5), ReturnValue)
+                SortList(Replacement, 2, 5, ReturnValue)
                 ReadingRange = True
             Case "Your zip code (weather)"
                 ReturnValue = GetPipelineX(UserInfo, 9)
@@ -395,7 +392,7 @@ Selected:
 
     Public Sub SetReadingButtons(ByVal IsReading As Boolean)
         ' set the buttons for reading mode
-        bRead.Checked = IIf(IsReading, True, False)
+        bRead.Checked = IsReading
         bRead.Text = IIf(IsReading, "Pause", "Start Reading")
     End Sub
 

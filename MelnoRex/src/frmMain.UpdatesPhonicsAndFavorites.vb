@@ -73,18 +73,14 @@ Partial Public Class frmMain
         Dim FileArray() As String
         Dim N As Integer
         Dim X As Integer
-        Dim test As Integer
-        Dim temp1 As String
-        Dim temp2 As String
+        Dim ExeName As String
 
 		'See if we need to upgrade MelnoRex
 		FileArray = Directory.GetFiles(AppPath, "fmru*.exe")
 		If FileArray.Length = 0 Then Exit Sub
 		For X = 0 To UBound(FileArray)
-            test = 1
-            temp1 = String.Concat(FileArray(X), "")
-            temp2 = "fmru"
-            N = CInt(Val(GetToken(test, temp1, temp2, ".exe")))
+            ExeName = FileArray(X)
+            N = CInt(Val(GetToken(1, ExeName, "fmru", ".exe")))
 			If N > Version Then 'MelnoRex has since been upgraded; install it
 				If MsgBox("An updated version of MelnoRex has been downloaded.  Would you like to install it now?", MsgBoxStyle.YesNo, "MelnoRex Update") = MsgBoxResult.Yes Then
 					SaveSetting("MelnoRex", "Program", "Version", CStr(N))
@@ -286,7 +282,7 @@ Partial Public Class frmMain
         'Message has been sent from the phonics interface; carry it out
         Dim Title As String 'Title of the document that was changed 
 
-        Title = CStr(e.text)
+        Title = e.text
         If InStr(Title, "MelnoRexPhonics", CompareMethod.Text) <= 0 Then Exit Sub
 		Title = Replace(Title, "MelnoRexPhonics ", "", , , CompareMethod.Text)
 		wbPhonics.Document.Title = "MelnoRex Phonics"

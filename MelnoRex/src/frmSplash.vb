@@ -42,7 +42,7 @@ Friend Class frmSplash
         ' argument is then handed over and this process quits.
         If uDataInter1.Receptors > 1 Then
             If My.Application.CommandLineArgs.Count > 0 Then
-                sText = My.Application.CommandLineArgs.Item(0).ToString
+                sText = My.Application.CommandLineArgs(0)
             Else
                 sText = ""
             End If
