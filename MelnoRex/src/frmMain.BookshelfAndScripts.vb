@@ -189,19 +189,19 @@ Partial Public Class frmMain
     ''' Inet control that is free. Inet_StateChanged writes each file, hands it on and starts the next.
     ''' </summary>
     Private Sub GetNextFile()
-        Dim Control As AxInetCtlsObjects.AxInet
+        Dim FreeInet As AxInetCtlsObjects.AxInet
         Do While CurInetFile < MaxInetFile
             If Not Inet.StillExecuting Then
-                Control = Inet
+                FreeInet = Inet
             ElseIf Not Inet2.StillExecuting Then
-                Control = Inet2
+                FreeInet = Inet2
             Else
                 Exit Sub
             End If
             CurInetFile += 1
-            Control.Tag = CurInetFile
+            FreeInet.Tag = CurInetFile
             Directory.CreateDirectory(Path.GetDirectoryName(Replace(LocalFiles(CurInetFile), "\", Path.DirectorySeparatorChar)))
-            Control.Execute(RemoteFiles(CurInetFile), "GET")
+            FreeInet.Execute(RemoteFiles(CurInetFile), "GET")
         Loop
     End Sub
 

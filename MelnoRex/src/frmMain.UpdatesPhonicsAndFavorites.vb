@@ -52,7 +52,7 @@ Partial Public Class frmMain
 		End Try
 	End Function
 
-	Public Function WriteKeyString(ByVal KeyName As String, ByVal SubKey As String, ByVal KeyValue As String) As Boolean
+	Public Function WriteKeyString(ByVal KeyName As String, ByVal ValueName As String, ByVal KeyValue As String) As Boolean
 
 		Dim myKey As RegistryKey
 		WriteKeyString = False
@@ -63,7 +63,7 @@ Partial Public Class frmMain
 			myKey = Registry.ClassesRoot.CreateSubKey(KeyName, RegistryKeyPermissionCheck.Default)
 		End If
 		If Not (myKey Is Nothing) Then
-			myKey.SetValue(SubKey, KeyValue)
+			myKey.SetValue(ValueName, KeyValue)
 			myKey.Close()
 			WriteKeyString = True
 		End If
